@@ -1,0 +1,55 @@
+Partial Class frmThoiKhoaBieuMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents cmdPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdExportExcel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdClose As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdSchedulingManual As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabSuKien As System.Windows.Forms.TabPage
+    Friend WithEvents TabLop As System.Windows.Forms.TabPage
+    Friend WithEvents TabGiaoVien As System.Windows.Forms.TabPage
+    Friend WithEvents TabPhong As System.Windows.Forms.TabPage
+    Friend WithEvents ImageList As System.Windows.Forms.ImageList
+    Friend WithEvents fgSuKien As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents fgGiaoVien As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents fgPhong As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents cmdStatistic As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuThongKeGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThongKeLop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtWid As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents txtHei As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents picLock As System.Windows.Forms.PictureBox
+    Friend WithEvents cmbTuan As System.Windows.Forms.ComboBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents lblNo As System.Windows.Forms.TextBox
+    Friend WithEvents cmdSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdSchedulingAuto As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdChucNangKhac As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents mnuSave_as As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDelete_as As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSchedulingAuto_as As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNgayNghi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuGiaoVienDay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmbHoc_ky As System.Windows.Forms.ComboBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents cmbNam_hoc As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents cmbID_bm As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents cmbID_toa_nha As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents fgLop As C1.Win.C1FlexGrid.C1FlexGrid
+    Friend WithEvents HeKhoaKhoaLop1 As HeKhoaKhoaLop
+    Friend WithEvents mnuTKBLopHocKy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdChuyenTKB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdXemLichGV As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdInTKB_lop_KH As System.Windows.Forms.ToolStripButton
+    Friend WithEvents cmdThongKeGioGiangTheoTuan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdPrintTKB As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents cmdTKB_GiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmdTKB_Lop As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,26 @@
+Module mdlEnumNConst
+    Public Enum CtrlType
+        None = 0
+        TextBox = 1
+        ComboBox = 2
+        ListBox = 3
+        CheckBox = 4
+        RadioButton = 5
+        DateTimePicker = 6
+        LinkLabel = 7
+    End Enum
+    Public Enum LoaiSuKien
+        Them
+        Sua
+        Xoa
+    End Enum
+
+    Public Enum DatabaseType
+        SQLExpress = 0
+        ''' <summary>
+        ''' Both members share 0, so a value of this type cannot tell them apart.
+        ''' </summary>
+        SQLServer = 0
+    End Enum
+
+End Module
