@@ -75,7 +75,7 @@ Public Class frmLogin
 
                     'Lien quan den phan bao mat (Kiem tra dung ten dang nhap)
                     objUsers_BLL = New GarviLin.BLL.Business.Users_BLL(1, CurrUserName)
-                    If objUsers_BLL.Count > 0 Then gobjUser = objUsers_BLL.get_Users(0)
+                    gobjUser = If(objUsers_BLL.Count > 0, objUsers_BLL.get_Users(0), New GarviLin.Entity.Entity.Users)
 
                     'Neu co quyen truy cap vao chuong trinh
                     If gobjUser.UserID > 0 And gobjUser.Active <> 0 Then

@@ -1,0 +1,11 @@
+''' <summary>The MDI main window: its menu opens every screen that no other form opens.</summary>
+Public Class frmMain
+    Private Sub mnuUniSoftInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUniSoftInfo.Click
+        Dim frm As New frmUniSoftInfo
+        frm.ShowDialog()
+    End Sub
+
+    Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
+        Me.Close()
+    End Sub
+End Class

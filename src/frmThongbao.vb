@@ -1,0 +1,2 @@
+Public Class frmThongbao
+End Class

@@ -1,0 +1,61 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Net.Sockets
+Imports System.Threading
+Imports Microsoft.Win32
+Imports GarviLin.Entity.Entity
+Imports GarviLin.UniLibrary
+
+Public Module mdlCommon
+    ' Gradient colours every form paints its background with.
+    Public gBgColor1 As Color = Color.White
+    Public gBgColor2 As Color = Color.LightSteelBlue
+    ' UI language chosen at sign-in: "vi-VN" or "ja-JP" (gLang_tran True).
+    Public gLanguage As String = "vi-VN"
+    Public gLang_tran As Boolean = False
+    ' The signed-in user.
+    Public gobjUser As Users
+
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        Dim frm As New frmLogin
+        frm.ShowDialog()
+        If frm.Tag = 1 Then
+            ApplyShortDate()
+            Application.Run(My.Forms.frmMain)
+        End If
+    End Sub
+
+    ''' <summary>Applies the short date that frmLogin writes to the registry (and 24-hour time) to
+    ''' the program's culture, as Windows does for its own programs.</summary>
+    Public Sub ApplyShortDate()
+        Dim ci As CultureInfo = CType(CultureInfo.CurrentCulture.Clone, CultureInfo)
+        ci.DateTimeFormat.ShortDatePattern = Registry.GetValue("HKEY_CURRENT_USER\Control Panel\International", "sShortDate", "dd/MM/yyyy")
+        ci.DateTimeFormat.ShortTimePattern = "HH:mm"
+        ci.DateTimeFormat.LongTimePattern = "HH:mm:ss"
+        Thread.CurrentThread.CurrentCulture = ci
+        CultureInfo.DefaultThreadCurrentCulture = ci
+    End Sub
+
+    ''' <summary>UnisoftSetup.ini beside the program, found as frmLogin finds it.</summary>
+    Public Function SetupIni() As IniFile
+        Return New IniFile(Path.GetDirectoryName(Application.ExecutablePath).ToLower & "\" & "UnisoftSetup.ini")
+    End Function
+
+    ''' <summary>True when the server named in the settings answers on its port.</summary>
+    Public Function UCheckUniSoftServer() As Boolean
+        Dim H As IniFile = SetupIni()
+        Try
+            Using client As New TcpClient
+                Return client.ConnectAsync(H.ReadValue("UNISOFT_SERVER", "Server"), CInt(H.ReadValue("UNISOFT_SERVER", "Port"))).Wait(3000)
+            End Using
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>Enter moves the focus on to the next control.</summary>
+    Public Sub HandleNextTAB(ByVal frm As Form)
+        frm.SelectNextControl(frm.ActiveControl, True, True, True, True)
+    End Sub
+End Module

@@ -1,0 +1,80 @@
+Imports System.IO
+Imports GarviLin.DAL
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>A fresh database unischedule_test made from the shipped schema file, and the
+''' program's UnisoftSetup.ini pointed at it.</summary>
+Public Class DatabaseFixture
+    Public Const Server As String = "Host=localhost;Port=5432;Username=unischedule;Password=unischedule;Pooling=false;Database="
+
+    Public Sub New()
+        DataAccess.ConnectionString = Server & "postgres"
+        DataAccess.ExecuteNonQuery("DROP DATABASE IF EXISTS unischedule_test WITH (FORCE)")
+        DataAccess.ExecuteNonQuery("CREATE DATABASE unischedule_test")
+        DataAccess.ConnectionString = Server & "unischedule_test"
+        Using r As New StreamReader(GetType(DataAccess).Assembly.GetManifestResourceStream("UniSchedule.sql"))
+            DataAccess.ExecuteNonQuery(r.ReadToEnd)
+        End Using
+        WriteSettings("localhost", "5432", "unischedule_test")
+        Assert.True(New Connect_data().ConnectDatabase())
+    End Sub
+
+    Public Shared Sub WriteSettings(ByVal host As String, ByVal port As String, ByVal database As String)
+        Dim H As GarviLin.UniLibrary.IniFile = SetupIni()
+        H.WriteValue("UNISOFT_SERVER", "Server", host)
+        H.WriteValue("UNISOFT_SERVER", "Port", port)
+        H.WriteValue("UNISOFT_SERVER", "Database", database)
+        H.WriteValue("UNISOFT_SERVER", "UserID", "unischedule")
+        H.WriteValue("UNISOFT_SERVER", "Password", "unischedule")
+        H.WriteValue("UNISOFT_LANG", "Lang", "0")
+    End Sub
+End Class
+
+<CollectionDefinition("db")>
+Public Class DatabaseCollection
+    Implements ICollectionFixture(Of DatabaseFixture)
+End Class
+
+''' <summary>Drives forms without waiting on a modal dialog: a timer on the test's own thread
+''' answers the dialog once it shows.</summary>
+Public Module UI
+    Public Sub WithDialog(Of T As Form)(ByVal answer As Action(Of T), ByVal act As Action)
+        Dim shown As Boolean = False
+        Using tm As New Timer With {.Interval = 20}
+            AddHandler tm.Tick, Sub()
+                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                    If f Is Nothing OrElse shown Then Return
+                                    shown = True
+                                    tm.Stop()
+                                    answer(f)
+                                End Sub
+            tm.Start()
+            act()
+        End Using
+        Assert.True(shown, GetType(T).Name & " did not show")
+    End Sub
+
+    ''' <summary>The messages Thongbao shows while act runs, each answered with answer.</summary>
+    Public Function Messages(ByVal act As Action, Optional ByVal answer As DialogResult = DialogResult.OK) As List(Of String)
+        Dim seen As New List(Of String)
+        Using tm As New Timer With {.Interval = 20}
+            AddHandler tm.Tick, Sub()
+                                    For Each f As frmThongbao In Application.OpenForms.OfType(Of frmThongbao)().Where(Function(x) x.Visible AndAlso x.DialogResult = DialogResult.None).ToList
+                                        seen.Add(f.lblThongbao.Text)
+                                        f.DialogResult = answer
+                                    Next
+                                End Sub
+            tm.Start()
+            act()
+        End Using
+        Return seen
+    End Function
+
+    ''' <summary>Signs in through a shown frmLogin; returns the messages it gave.</summary>
+    Public Function SignIn(ByVal frm As frmLogin, ByVal user As String, ByVal pass As String) As List(Of String)
+        frm.txtUserName.Text = user
+        frm.txtPassWord.Text = pass
+        Return Messages(Sub() frm.cmdDangNhap.PerformClick())
+    End Function
+End Module
