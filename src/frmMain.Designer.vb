@@ -17,6 +17,7 @@ Partial Class frmMain
         Me.MenuStrip = New System.Windows.Forms.MenuStrip
         Me.mnuHeThong = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuUniSoftInfo = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuReportDesigner = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThoat = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
@@ -28,7 +29,7 @@ Partial Class frmMain
         '
         'mnuHeThong
         '
-        Me.mnuHeThong.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuUniSoftInfo, Me.mnuThoat})
+        Me.mnuHeThong.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuReportDesigner, Me.mnuUniSoftInfo, Me.mnuThoat})
         Me.mnuHeThong.Name = "mnuHeThong"
         Me.mnuHeThong.Text = "Hệ thống"
         '
@@ -36,6 +37,12 @@ Partial Class frmMain
         '
         Me.mnuUniSoftInfo.Name = "mnuUniSoftInfo"
         Me.mnuUniSoftInfo.Text = "Thông tin về sản phẩm"
+        '
+        'mnuReportDesigner
+        '
+        Me.mnuReportDesigner.Image = My.Resources.Resources.Print
+        Me.mnuReportDesigner.Name = "mnuReportDesigner"
+        Me.mnuReportDesigner.Text = "Danh sách báo cáo"
         '
         'mnuThoat
         '
@@ -61,5 +68,6 @@ Partial Class frmMain
     Friend WithEvents MenuStrip As System.Windows.Forms.MenuStrip
     Friend WithEvents mnuHeThong As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuUniSoftInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuReportDesigner As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThoat As System.Windows.Forms.ToolStripMenuItem
 End Class

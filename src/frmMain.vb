@@ -5,6 +5,12 @@ Public Class frmMain
         frm.ShowDialog()
     End Sub
 
+    Private Sub mnuReportDesigner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReportDesigner.Click
+        Dim frm As New frmReportDesigner
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
+
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
         Me.Close()
     End Sub

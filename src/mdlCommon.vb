@@ -58,4 +58,13 @@ Public Module mdlCommon
     Public Sub HandleNextTAB(ByVal frm As Form)
         frm.SelectNextControl(frm.ActiveControl, True, True, True, True)
     End Sub
+    ''' <summary>The look every list grid shares; columns come from the designer, not the data.</summary>
+    Public Sub SetUpDataGridView(ByVal dgv As DataGridView)
+        dgv.AutoGenerateColumns = False
+        dgv.AllowUserToAddRows = False
+        dgv.AllowUserToDeleteRows = False
+        dgv.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+        dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
+        dgv.ColumnHeadersDefaultCellStyle.Font = New Font(dgv.Font, FontStyle.Bold)
+    End Sub
 End Module

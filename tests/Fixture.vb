@@ -39,11 +39,11 @@ End Class
 ''' <summary>Drives forms without waiting on a modal dialog: a timer on the test's own thread
 ''' answers the dialog once it shows.</summary>
 Public Module UI
-    Public Sub WithDialog(Of T As Form)(ByVal answer As Action(Of T), ByVal act As Action)
+    Public Sub WithDialog(Of T As Form)(ByVal answer As Action(Of T), ByVal act As Action, Optional ByVal typeName As String = Nothing)
         Dim shown As Boolean = False
         Using tm As New Timer With {.Interval = 20}
             AddHandler tm.Tick, Sub()
-                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+                                    Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso (typeName Is Nothing OrElse x.GetType.Name = typeName))
                                     If f Is Nothing OrElse shown Then Return
                                     shown = True
                                     tm.Stop()
@@ -77,4 +77,14 @@ Public Module UI
         frm.txtPassWord.Text = pass
         Return Messages(Sub() frm.cmdDangNhap.PerformClick())
     End Function
+    ''' <summary>Answers the save-file dialog shown while act runs with the path.</summary>
+    Public Sub SaveAs(ByVal path As String, ByVal act As Action)
+        WithDialog(Of Form)(Sub(f)
+                                Dim all As New List(Of Control)
+                                Dim walk As Action(Of Control) = Sub(c) all.AddRange(c.Controls.Cast(Of Control))
+                                walk(f)
+                                all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
+                                all.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                            End Sub, act, "DialogForm")
+    End Sub
 End Module

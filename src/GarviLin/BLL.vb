@@ -46,4 +46,22 @@ Namespace GarviLin.BLL.Business
             Return If(v Is Nothing OrElse IsDBNull(v), "", v.ToString)
         End Function
     End Class
+    ''' <summary>Report definitions stored under their names (htReport).</summary>
+    Public Class ReportView_BLL
+        Public Function Danh_sach_bao_cao() As DataTable
+            Return DataAccess.GetDataTable("SELECT Ten_bao_cao, Noi_dung FROM htReport ORDER BY Ten_bao_cao")
+        End Function
+
+        ''' <summary>The stored definition of the report; "" when there is none.</summary>
+        Public Function Load_ReportNote(ByVal Ten_bao_cao As String) As String
+            Dim v As Object = DataAccess.ExecuteScalar("SELECT Noi_dung FROM htReport WHERE Ten_bao_cao=@p0", Ten_bao_cao)
+            Return If(v Is Nothing, "", v.ToString)
+        End Function
+
+        ''' <summary>Stores the definition under the name, replacing the one there.</summary>
+        Public Sub ImportReportNote(ByVal Ten_bao_cao As String, ByVal Noi_dung As String)
+            DataAccess.ExecuteNonQuery("INSERT INTO htReport (Ten_bao_cao, Noi_dung) VALUES (@p0, @p1) " &
+                "ON CONFLICT (Ten_bao_cao) DO UPDATE SET Noi_dung = EXCLUDED.Noi_dung", Ten_bao_cao, Noi_dung)
+        End Sub
+    End Class
 End Namespace

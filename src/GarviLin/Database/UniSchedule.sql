@@ -68,3 +68,57 @@ INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri) VALUES
     ('So_tiet_mac_dinh_chia_cap_tiet_tu_dong_ly_thuyet', '3'),
     ('So_tiet_mac_dinh_chia_cap_tiet_tu_dong_thuc_hanh', '3')
 ON CONFLICT DO NOTHING;
+
+-- Report definitions (the report stand-in's XML), stored under their names.
+CREATE TABLE IF NOT EXISTS htReport (
+    Ten_bao_cao varchar(100) PRIMARY KEY,
+    Noi_dung text NOT NULL
+);
+-- One plain definition for every report the program prints: titles TieuDe1-4, every data column.
+INSERT INTO htReport (Ten_bao_cao, Noi_dung)
+    SELECT n, format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', n)
+    FROM unnest(ARRAY['RpKeHoachHocTapMonTrongKy', 'KeHoachChiTietMon_Mon', 'KeHoachGiangDayHocTapLop',
+        'ThongKeSoLieuMoLopTheoChuongTrinhKhung', 'KeHoachChiTietPhongHocHocKy', 'KeHoachChiTietMon_Lop', 'LichChuyenDe',
+        'KeHoachLopHocKyTheoTuan', 'rpThoiKhoaBieuTimKiemLop', 'rpThoiKhoaBieuTimKiemPhong', 'rpThoiKhoaBieuTimKiemGiaoVien',
+        'RpKeHoachGiangVienTrongKy', 'rpDanhSachDoiBuGio']) AS n
+ON CONFLICT DO NOTHING;
+
+-- Class catalogue: training systems (hệ), faculties (khoa), intakes (khóa học), majors (chuyên
+-- ngành), training programmes (chương trình đào tạo, ID_dt) and the classes (lớp).
+CREATE TABLE IF NOT EXISTS svHe (
+    ID_he serial PRIMARY KEY,
+    Ten_he varchar(100) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS svKhoa (
+    ID_khoa serial PRIMARY KEY,
+    Ten_khoa varchar(200) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS svKhoaHoc (
+    Khoa_hoc integer PRIMARY KEY
+);
+CREATE TABLE IF NOT EXISTS svChuyenNganh (
+    ID_chuyen_nganh serial PRIMARY KEY,
+    Ma_chuyen_nganh varchar(20) NOT NULL UNIQUE,
+    Chuyen_nganh varchar(200) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTao (
+    ID_dt serial PRIMARY KEY,
+    ID_he integer NOT NULL REFERENCES svHe,
+    ID_khoa integer NOT NULL REFERENCES svKhoa,
+    Khoa_hoc integer NOT NULL REFERENCES svKhoaHoc,
+    ID_chuyen_nganh integer NOT NULL REFERENCES svChuyenNganh
+);
+-- Ca_hoc: -1 no shift, 0/1/2 morning/afternoon/evening. Ra_truong: 0 still studying.
+CREATE TABLE IF NOT EXISTS svLop (
+    ID_lop serial PRIMARY KEY,
+    Ten_lop varchar(100) NOT NULL,
+    ID_he integer NOT NULL REFERENCES svHe,
+    ID_khoa integer NOT NULL REFERENCES svKhoa,
+    Khoa_hoc integer NOT NULL REFERENCES svKhoaHoc,
+    ID_chuyen_nganh integer NOT NULL REFERENCES svChuyenNganh,
+    ID_dt integer REFERENCES svChuongTrinhDaoTao,
+    Nien_khoa varchar(20) NOT NULL DEFAULT '',
+    So_sv integer NOT NULL DEFAULT 0,
+    Ca_hoc integer NOT NULL DEFAULT -1,
+    Ra_truong integer NOT NULL DEFAULT 0
+);

@@ -1,0 +1,50 @@
+Imports GarviLin.DAL
+
+Namespace GarviLin.BLL.Business
+    ''' <summary>Classes (svLop) with their hệ, khoa, khóa học, chuyên ngành and programme.</summary>
+    Public Class Lop_BLL
+        Private ReadOnly mdsID_lop As String
+
+        Public Sub New()
+            Me.New("-1")
+        End Sub
+
+        ''' <summary>dsID_lop: the classes to keep, a comma list ("-1,12,15") or a SELECT of ID_lop,
+        ''' spliced into ID_lop IN (…). A bare "-1" (or nothing) keeps every class.</summary>
+        Public Sub New(ByVal dsID_lop As String)
+            mdsID_lop = If(dsID_lop, "").Trim
+        End Sub
+
+        Private ReadOnly Property DkLop() As String
+            Get
+                If mdsID_lop = "" OrElse mdsID_lop = "-1" Then Return ""
+                Return " AND l.ID_lop IN (" & mdsID_lop & ")"
+            End Get
+        End Property
+
+        ''' <summary>The classes still studying (Ra_truong=0), ordered by hệ, khoa, khóa học,
+        ''' chuyên ngành, class name. ID_dt is 0 for a class without a programme; Chon is False.</summary>
+        Public Function Danh_sach_lop_dang_hoc() As DataTable
+            Return DataAccess.GetDataTable("SELECT l.ID_he, h.Ten_he, l.ID_khoa, k.Ten_khoa, l.Khoa_hoc, l.ID_chuyen_nganh, c.Chuyen_nganh," &
+                " l.ID_lop, l.Ten_lop, coalesce(l.ID_dt, 0) AS ID_dt, l.Nien_khoa, false AS ""Chon""" &
+                " FROM svLop l JOIN svHe h ON h.ID_he = l.ID_he JOIN svKhoa k ON k.ID_khoa = l.ID_khoa" &
+                " JOIN svChuyenNganh c ON c.ID_chuyen_nganh = l.ID_chuyen_nganh WHERE l.Ra_truong = 0" & DkLop &
+                " ORDER BY l.ID_he, l.ID_khoa, l.Khoa_hoc, l.ID_chuyen_nganh, l.Ten_lop, l.ID_lop")
+        End Function
+
+        ''' <summary>Training systems: ID_he, Ten_he.</summary>
+        Public Function He_dao_tao() As DataTable
+            Return DataAccess.GetDataTable("SELECT ID_he, Ten_he FROM svHe ORDER BY ID_he")
+        End Function
+
+        ''' <summary>Faculties: ID_khoa, Ten_khoa.</summary>
+        Public Function Khoa() As DataTable
+            Return DataAccess.GetDataTable("SELECT ID_khoa, Ten_khoa FROM svKhoa ORDER BY ID_khoa")
+        End Function
+
+        ''' <summary>Intakes: Khoa_hoc (the value) and its text for display.</summary>
+        Public Function Khoa_hoc() As DataTable
+            Return DataAccess.GetDataTable("SELECT Khoa_hoc, CAST(Khoa_hoc AS varchar) AS ""Ten_khoa_hoc"" FROM svKhoaHoc ORDER BY Khoa_hoc")
+        End Function
+    End Class
+End Namespace
