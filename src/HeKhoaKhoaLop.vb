@@ -85,7 +85,8 @@ Public Class HeKhoaKhoaLop
 
     Private Sub cmb_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles cmbID_he.KeyDown,
             cmbID_khoa.KeyDown, cmbKhoa_hoc.KeyDown, cmbID_chuyen_nganh.KeyDown, cmbID_lop.KeyDown
-        If e.KeyCode = Keys.Delete Then CType(sender, ComboBox).SelectedIndex = -1
+        ' Set twice: under Mono a bound combo on a later row first falls back to row 0.
+        If e.KeyCode = Keys.Delete Then CType(sender, ComboBox).SelectedIndex = -1 : CType(sender, ComboBox).SelectedIndex = -1
     End Sub
 
     Private Function Value(ByVal cmb As ComboBox) As Integer

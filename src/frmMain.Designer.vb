@@ -19,12 +19,14 @@ Partial Class frmMain
         Me.mnuUniSoftInfo = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuReportDesigner = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThoat = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuKeHoach = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip
         '
-        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong})
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong, Me.mnuKeHoach})
         Me.MenuStrip.Name = "MenuStrip"
         '
         'mnuHeThong
@@ -50,6 +52,17 @@ Partial Class frmMain
         Me.mnuThoat.Name = "mnuThoat"
         Me.mnuThoat.Text = "Thoát"
         '
+        'mnuKeHoach
+        '
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPhanGiaoVien})
+        Me.mnuKeHoach.Name = "mnuKeHoach"
+        Me.mnuKeHoach.Text = "Kế hoạch"
+        '
+        'mnuPhanGiaoVien
+        '
+        Me.mnuPhanGiaoVien.Name = "mnuPhanGiaoVien"
+        Me.mnuPhanGiaoVien.Text = "Phân giáo viên giảng dạy"
+        '
         'frmMain
         '
         Me.ClientSize = New System.Drawing.Size(1024, 700)
@@ -70,4 +83,6 @@ Partial Class frmMain
     Friend WithEvents mnuUniSoftInfo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuReportDesigner As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThoat As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKeHoach As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
 End Class

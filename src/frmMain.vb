@@ -11,6 +11,12 @@ Public Class frmMain
         frm.Show()
     End Sub
 
+    Private Sub mnuPhanGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhanGiaoVien.Click
+        Dim frm As New frmPhanGiaoVien
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
+
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
         Me.Close()
     End Sub

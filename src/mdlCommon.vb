@@ -67,4 +67,28 @@ Public Module mdlCommon
         dgv.AlternatingRowsDefaultCellStyle.BackColor = Color.AliceBlue
         dgv.ColumnHeadersDefaultCellStyle.Font = New Font(dgv.Font, FontStyle.Bold)
     End Sub
+    ''' <summary>Binds the combo to a DataTable or DataView; value and text are the first two
+    ''' columns unless named.</summary>
+    Public Sub FillCombo(ByVal cmb As ComboBox, ByVal src As Object, Optional ByVal ValueMember As String = Nothing, Optional ByVal DisplayMember As String = Nothing)
+        Dim dt As DataTable = If(TypeOf src Is DataView, src.Table, src)
+        cmb.DataSource = Nothing
+        cmb.ValueMember = If(ValueMember, dt.Columns(0).ColumnName)
+        cmb.DisplayMember = If(DisplayMember, dt.Columns(1).ColumnName)
+        cmb.DataSource = src
+    End Sub
+    ''' <summary>Enables the buttons (save, add, edit, delete; Nothing skips one) that the user's
+    ''' rights allow: Sua, Them, Sua, Xoa of any of gobjUser.Quyen.</summary>
+    Public Sub SetQuyenTruyCap(ByVal b1 As Object, ByVal b2 As Object, ByVal b3 As Object, ByVal b4 As Object)
+        Dim q As List(Of Quyen) = gobjUser.Quyen
+        If b1 IsNot Nothing Then b1.Enabled = q.Exists(Function(x) x.Sua <> 0)
+        If b2 IsNot Nothing Then b2.Enabled = q.Exists(Function(x) x.Them <> 0)
+        If b3 IsNot Nothing Then b3.Enabled = q.Exists(Function(x) x.Sua <> 0)
+        If b4 IsNot Nothing Then b4.Enabled = q.Exists(Function(x) x.Xoa <> 0)
+    End Sub
+    ''' <summary>Delete empties the form's active combo (set twice: under Mono a bound combo
+    ''' on a later row first falls back to row 0).</summary>
+    Public Sub HandleCombo_Delkey(ByVal frm As Form)
+        Dim cmb As ComboBox = TryCast(frm.ActiveControl, ComboBox)
+        If cmb IsNot Nothing Then cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
+    End Sub
 End Module

@@ -122,3 +122,94 @@ CREATE TABLE IF NOT EXISTS svLop (
     Ca_hoc integer NOT NULL DEFAULT -1,
     Ra_truong integer NOT NULL DEFAULT 0
 );
+
+-- Lecturers (Not_active: no longer teaching), departments (bộ môn) and each lecturer's
+-- departments; subjects; year plans (kế hoạch năm) and plan rows (kế hoạch môn), one per class ×
+-- subject × term (× group/stage). ID_cb 0 = no lecturer. Ca_hoc/Ca_thi/Thu_mac_dinh: -1 unset;
+-- Loai_gio 0 unset, 1 theory, 2 practice; ID_phong 0 = no room.
+CREATE TABLE IF NOT EXISTS tkbBoMon (
+    ID_bm serial PRIMARY KEY,
+    Bo_mon varchar(200) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbGiaoVien (
+    ID_cb serial PRIMARY KEY,
+    Ma_cb varchar(20) NOT NULL,
+    Ho_ten varchar(100) NOT NULL,
+    ID_gioi_tinh integer NOT NULL DEFAULT 0,
+    Ngay_sinh date,
+    ID_khoa integer NOT NULL DEFAULT 0,
+    ID_hoc_ham integer NOT NULL DEFAULT 0,
+    ID_hoc_vi integer NOT NULL DEFAULT 0,
+    ID_chuc_danh integer NOT NULL DEFAULT 0,
+    ID_chuc_vu integer NOT NULL DEFAULT 0,
+    So_dien_thoai varchar(50) NOT NULL DEFAULT '',
+    Dia_chi_lien_he varchar(250) NOT NULL DEFAULT '',
+    Email varchar(100) NOT NULL DEFAULT '',
+    Co_huu boolean NOT NULL DEFAULT false,
+    Thinh_giang boolean NOT NULL DEFAULT false,
+    Kiem_giang boolean NOT NULL DEFAULT false,
+    Not_active boolean NOT NULL DEFAULT false,
+    So_tai_khoan varchar(50) NOT NULL DEFAULT '',
+    Chu_tai_khoan varchar(100) NOT NULL DEFAULT '',
+    Ma_so_thue varchar(50) NOT NULL DEFAULT '',
+    CMTND varchar(50) NOT NULL DEFAULT '',
+    Ngay_cap_CMND date,
+    Noi_cap_CMND varchar(100) NOT NULL DEFAULT '',
+    Ten_ngan_hang varchar(200) NOT NULL DEFAULT '',
+    Chi_nhanh_ngan_hang varchar(200) NOT NULL DEFAULT '',
+    Chuyen_mon_dao_tao varchar(200) NOT NULL DEFAULT '',
+    Tham_nien_giang_day varchar(100) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS tkbBoMonGiangVien (
+    ID_cb integer NOT NULL REFERENCES tkbGiaoVien ON DELETE CASCADE,
+    ID_bm integer NOT NULL REFERENCES tkbBoMon,
+    PRIMARY KEY (ID_cb, ID_bm)
+);
+CREATE TABLE IF NOT EXISTS tkbMonHoc (
+    ID_mon serial PRIMARY KEY,
+    Ky_hieu varchar(20) NOT NULL,
+    Ten_mon varchar(200) NOT NULL,
+    So_hoc_trinh real NOT NULL DEFAULT 0,
+    ID_bm integer NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachNam (
+    ID_kh serial PRIMARY KEY,
+    Nam_hoc varchar(20) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachMon (
+    ID_kh_mon serial PRIMARY KEY,
+    ID_lop integer NOT NULL REFERENCES svLop,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    Hoc_ky integer NOT NULL,
+    Nam_hoc varchar(20) NOT NULL,
+    STT_mon integer NOT NULL DEFAULT 0,
+    So_hoc_trinh real NOT NULL DEFAULT 0,
+    Top_thu integer NOT NULL DEFAULT 0,
+    Tong_so_tiet integer NOT NULL DEFAULT 0,
+    So_tiet_ctdt integer NOT NULL DEFAULT 0,
+    So_tiet_tuan integer NOT NULL DEFAULT 0,
+    Giai_doan integer NOT NULL DEFAULT 0,
+    Tu_tuan integer NOT NULL DEFAULT 0,
+    Den_tuan integer NOT NULL DEFAULT 0,
+    Tu_ngay date,
+    Den_ngay date,
+    Loai_gio integer NOT NULL DEFAULT 0,
+    Chia_cap_tiet varchar(50) NOT NULL DEFAULT '',
+    Ca_hoc integer NOT NULL DEFAULT -1,
+    ID_phong integer NOT NULL DEFAULT 0,
+    Thu_mac_dinh integer NOT NULL DEFAULT -1,
+    ID_cb integer NOT NULL DEFAULT 0,
+    ID_cb_ho_tro integer NOT NULL DEFAULT 0,
+    Tuan_thi integer NOT NULL DEFAULT 0,
+    Ngay_thi date,
+    Ca_thi integer NOT NULL DEFAULT -1,
+    Hinh_thuc_thi varchar(50) NOT NULL DEFAULT ' ',
+    Ghi_chu varchar(250) NOT NULL DEFAULT '',
+    Locked_kh boolean NOT NULL DEFAULT false,
+    ID_lop_gep integer NOT NULL DEFAULT 0,
+    CreateUserName varchar(50) NOT NULL DEFAULT '',
+    CreateDate timestamp NOT NULL DEFAULT now(),
+    ModifyUserName varchar(50) NOT NULL DEFAULT '',
+    ModifyDate timestamp
+);

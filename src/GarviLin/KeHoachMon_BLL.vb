@@ -1,0 +1,33 @@
+Imports GarviLin.DAL
+
+Namespace GarviLin.BLL.Business
+    ''' <summary>Plan rows (tkbKeHoachMon) of a term: one per class × subject.</summary>
+    Partial Public Class KeHoachMon_BLL
+        Private ReadOnly mHoc_ky As Integer, mNam_hoc As String
+
+        Public Sub New()
+        End Sub
+
+        ''' <summary>The plan rows of term Hoc_ky of year Nam_hoc. The last two (department and
+        ''' faculty) are always 0.</summary>
+        Public Sub New(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_bm As Integer, ByVal ID_khoa As Integer)
+            mHoc_ky = Hoc_ky
+            mNam_hoc = Nam_hoc
+        End Sub
+
+        ''' <summary>The term's plan rows with their class, subject and lecturer (ID_cb 0, Ho_ten ""
+        ''' for none); Ca_hoc is the class's shift as the eCA_HOC member name (Sang, Chieu, Toi).</summary>
+        Public Function PhanBoGiaoVien() As DataTable
+            Return DataAccess.GetDataTable("SELECT k.ID_kh_mon, l.ID_he, l.ID_khoa, l.Khoa_hoc, k.ID_cb, m.ID_bm, l.Ten_lop," &
+                " (ARRAY['Sang', 'Chieu', 'Toi'])[l.Ca_hoc + 1] AS ""Ca_hoc"", m.Ten_mon, k.Tong_so_tiet AS ""So_tiet"", coalesce(g.Ho_ten, '') AS ""Ho_ten""" &
+                " FROM tkbKeHoachMon k JOIN svLop l ON l.ID_lop = k.ID_lop JOIN tkbMonHoc m ON m.ID_mon = k.ID_mon" &
+                " LEFT JOIN tkbGiaoVien g ON g.ID_cb = k.ID_cb WHERE k.Hoc_ky = @p0 AND k.Nam_hoc = @p1" &
+                " ORDER BY l.Ten_lop, m.Ten_mon, k.ID_kh_mon", mHoc_ky, mNam_hoc)
+        End Function
+
+        ''' <summary>Gives the plan row its lecturer; 0 = none.</summary>
+        Public Sub Update_KeHoachMon_GiaoVien(ByVal ID_kh_mon As Integer, ByVal ID_cb As Integer)
+            DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachMon SET ID_cb = @p1 WHERE ID_kh_mon = @p0", ID_kh_mon, ID_cb)
+        End Sub
+    End Class
+End Namespace
