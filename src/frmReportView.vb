@@ -38,11 +38,17 @@ Public Class frmReportView
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
+        ' The preview may keep its own controller on the document and render through it again on
+        ' a repaint (Mono does): print through the standard one, then give the preview its own back.
+        Dim preview As Drawing.Printing.PrintController = mReport.Document.PrintController
         Try
+            mReport.Document.PrintController = New PrintControllerWithStatusDialog(New Drawing.Printing.StandardPrintController)
             dlgPrint.Document = mReport.Document
             If dlgPrint.ShowDialog() = DialogResult.OK Then mReport.Document.Print()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        Finally
+            mReport.Document.PrintController = preview
         End Try
     End Sub
 

@@ -40,20 +40,24 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub ReportView_PreviewsTheDataWithItsTitlesAndExportsItsFields()
+    Public Sub ReportView_PreviewsAndPrintsTheDataAndExportsItsFields()
         Dim dt As New DataTable
         dt.Columns.Add("Ho_ten")
         dt.Columns.Add("So_tiet", GetType(Integer))
         dt.Rows.Add("Nguyễn Văn A", 4)
         dt.Rows.Add("Trần Thị B", 2)
         Dim xlsx As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
-        Dim pages As Integer = 0
+        Dim pages As Integer = 0, printed As Integer = 0
         Dim shownRows As Integer = 0
         WithDialog(Of frmReportView)(Sub(f)
+                                         f.ppvReport.Refresh()
                                          Dim preview As New PreviewPrintController
                                          f.ppvReport.Document.PrintController = preview
                                          f.ppvReport.Document.Print()
                                          pages = preview.GetPreviewPageInfo().Length
+                                         AddHandler f.ppvReport.Document.EndPrint, Sub(s, e) If Not CType(s, PrintDocument).PrintController.IsPreview Then printed += 1
+                                         WithDialog(Of Form)(Sub(d) d.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick(),
+                                                             Sub() f.cmdPrint.PerformClick(), "DialogForm")
                                          WithDialog(Of frmXemCacTruongDuLieu)(Sub(x)
                                                                                   shownRows = x.dgvDanhSach.Rows.Count
                                                                                   SaveAs(xlsx, Sub() x.cmdExportExcel.PerformClick())
@@ -62,6 +66,7 @@ Public Class ReportTests
                                          f.Close()
                                      End Sub, Sub() Call New frmReportView().ShowDialog("rpThoiKhoaBieuTimKiemLop", dt.DefaultView, "LỊCH HỌC", "Tuần 1", "", "", Nothing, "", Nothing, "", Nothing, Nothing))
         Assert.Equal(1, pages)
+        Assert.Equal(1, printed)
         Assert.Equal(2, shownRows)
         Using fs As New FileStream(xlsx, FileMode.Open)
             Dim sheet As ISheet = WorkbookFactory.Create(fs).GetSheetAt(0)
