@@ -4,7 +4,6 @@ Imports GarviLin.BLL.Business
 Public Class frmReportDesigner
     Private Sub frmReportDesigner_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            lstReport.Items.Clear()
             For Each r As DataRow In New ReportView_BLL().Danh_sach_bao_cao().Rows
                 lstReport.Items.Add(New ReportHolder(New C1.C1Report.C1Report With {.ReportName = r("Ten_bao_cao")}))
             Next

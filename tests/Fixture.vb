@@ -80,9 +80,7 @@ Public Module UI
     ''' <summary>Answers the save-file dialog shown while act runs with the path.</summary>
     Public Sub SaveAs(ByVal path As String, ByVal act As Action)
         WithDialog(Of Form)(Sub(f)
-                                Dim all As New List(Of Control)
-                                Dim walk As Action(Of Control) = Sub(c) all.AddRange(c.Controls.Cast(Of Control))
-                                walk(f)
+                                Dim all As List(Of Control) = f.Controls.Cast(Of Control).ToList
                                 all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
                                 all.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
                             End Sub, act, "DialogForm")

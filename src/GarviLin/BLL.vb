@@ -49,7 +49,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Report definitions stored under their names (htReport).</summary>
     Public Class ReportView_BLL
         Public Function Danh_sach_bao_cao() As DataTable
-            Return DataAccess.GetDataTable("SELECT Ten_bao_cao, Noi_dung FROM htReport ORDER BY Ten_bao_cao")
+            Return DataAccess.GetDataTable("SELECT Ten_bao_cao FROM htReport ORDER BY Ten_bao_cao")
         End Function
 
         ''' <summary>The stored definition of the report; "" when there is none.</summary>
