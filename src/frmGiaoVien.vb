@@ -82,7 +82,7 @@ Public Class frmGiaoVien
             objGiangVien.Chu_tai_khoan = txtChu_tai_khoan.Text.Trim
             objGiangVien.Ma_so_thue = txtMa_so_thue_ca_nhan.Text.Trim
             objGiangVien.CMTND = txtCMTND.Text.Trim
-            objGiangVien.Ngay_cap_CMND = dtpNgay_cap_CMND.Value.Date
+            If dtpNgay_cap_CMND.Checked Then objGiangVien.Ngay_cap_CMND = dtpNgay_cap_CMND.Value.Date
             objGiangVien.Noi_cap_CMND = txtNoi_cap_CMND.Text.Trim
             objGiangVien.Ten_ngan_hang = txtTen_ngan_hang.Text.Trim
             objGiangVien.Chi_nhanh_ngan_hang = txtChi_nhanh_ngan_hang.Text.Trim
@@ -103,7 +103,7 @@ Public Class frmGiaoVien
             LoadCombox()
             txtMaCanBo.Text = objGiangVien.Ma_cb
             txtHoTen.Text = objGiangVien.Ho_ten
-            If objGiangVien.ID_gioi_tinh = 1 Then
+            If objGiangVien.ID_gioi_tinh = 0 Then
                 rdbNam.Checked = True
             Else
                 rdbNu.Checked = True

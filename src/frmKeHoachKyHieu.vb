@@ -62,9 +62,19 @@ Public Class frmKeHoachKyHieu
     End Sub
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Try
-
+            If CheckSelectedGridView() AndAlso Thongbao("Chắc chắn bạn muốn xóa không?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
+                Dim obj As New BLL.Business.KeHoachKyHieu_BLL
+                obj.Delete_KeHoachKyHieu(mID_ky_hieu)
+                grdKyHieu.DataSource = obj.Load_KeHoachKyHieu_List().DefaultView
+            End If
         Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Enable_controls(False)
+        CheckSelectedGridView()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click

@@ -21,12 +21,17 @@ Partial Class frmMain
         Me.mnuThoat = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuKeHoach = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuPhanBoCaHoc = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuDanhMuc = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuThemGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuSuaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuKeHoachKyHieu = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip
         '
-        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong, Me.mnuKeHoach})
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong, Me.mnuDanhMuc, Me.mnuKeHoach})
         Me.MenuStrip.Name = "MenuStrip"
         '
         'mnuHeThong
@@ -54,7 +59,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPhanGiaoVien})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPhanGiaoVien, Me.mnuPhanBoCaHoc})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -62,6 +67,35 @@ Partial Class frmMain
         '
         Me.mnuPhanGiaoVien.Name = "mnuPhanGiaoVien"
         Me.mnuPhanGiaoVien.Text = "Phân giáo viên giảng dạy"
+        '
+        'mnuPhanBoCaHoc
+        '
+        Me.mnuPhanBoCaHoc.Name = "mnuPhanBoCaHoc"
+        Me.mnuPhanBoCaHoc.Text = "Phân bổ ca học cho lớp"
+        '
+        'mnuDanhMuc
+        '
+        Me.mnuDanhMuc.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuThemGiaoVien, Me.mnuSuaGiaoVien, Me.mnuKeHoachKyHieu})
+        Me.mnuDanhMuc.Name = "mnuDanhMuc"
+        Me.mnuDanhMuc.Text = "Danh mục"
+        '
+        'mnuThemGiaoVien
+        '
+        Me.mnuThemGiaoVien.Image = My.Resources.Resources.Add
+        Me.mnuThemGiaoVien.Name = "mnuThemGiaoVien"
+        Me.mnuThemGiaoVien.Text = "Thêm giảng viên"
+        '
+        'mnuSuaGiaoVien
+        '
+        Me.mnuSuaGiaoVien.DropDownItems.Add("")
+        Me.mnuSuaGiaoVien.Image = My.Resources.Resources.Edit
+        Me.mnuSuaGiaoVien.Name = "mnuSuaGiaoVien"
+        Me.mnuSuaGiaoVien.Text = "Sửa giảng viên"
+        '
+        'mnuKeHoachKyHieu
+        '
+        Me.mnuKeHoachKyHieu.Name = "mnuKeHoachKyHieu"
+        Me.mnuKeHoachKyHieu.Text = "Kế hoạch ký hiệu"
         '
         'frmMain
         '
@@ -85,4 +119,9 @@ Partial Class frmMain
     Friend WithEvents mnuThoat As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuKeHoach As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhanBoCaHoc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuDanhMuc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThemGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSuaGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKeHoachKyHieu As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -25,6 +25,8 @@ Public Class frmMonGiaoVien
         SetUpDataGridView(Me.grdLop)
         Add_Hocky(cmbHoc_ky)
         Add_Namhoc(cmbNam_hoc)
+        cmbHoc_ky.SelectedValue = mHoc_ky
+        cmbNam_hoc.Text = mNam_hoc
         ' Both the term and the year must be set. When the form is opened without them, the grid
         ' stays empty until a selection is made.
         If mHoc_ky > 0 And mNam_hoc <> "" Then

@@ -52,7 +52,7 @@ Public Class frmPhanBoCaHoc
                 grdViewLopCaHoc.DataSource = dtb.DefaultView
                 lblSo_lop.Text = dtb.Rows.Count
             Else
-                grdViewLop.DataSource = Nothing
+                grdViewLopCaHoc.DataSource = Nothing
             End If
 
         Catch ex As Exception

@@ -91,4 +91,17 @@ Public Module mdlCommon
         Dim cmb As ComboBox = TryCast(frm.ActiveControl, ComboBox)
         If cmb IsNot Nothing Then cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
     End Sub
+    ''' <summary>The terms (học kỳ) 1 and 2: value and text are the number.</summary>
+    Public Sub Add_Hocky(ByVal cmb As ComboBox)
+        Dim dt As New DataTable
+        dt.Columns.Add("Hoc_ky", GetType(Integer))
+        dt.Columns.Add("Ten_hoc_ky")
+        dt.Rows.Add(1, "1")
+        dt.Rows.Add(2, "2")
+        FillCombo(cmb, dt)
+    End Sub
+    ''' <summary>The school years of the year plans: value ID_kh, text Nam_hoc.</summary>
+    Public Sub Add_Namhoc(ByVal cmb As ComboBox)
+        FillCombo(cmb, New GarviLin.BLL.Business.KeHoachLop_BLL().Load_KeHoachNam_List, "ID_kh", "Nam_hoc")
+    End Sub
 End Module

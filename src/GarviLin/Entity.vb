@@ -49,4 +49,52 @@ Namespace GarviLin.Entity.Entity
         Public Sua As Integer
         Public Xoa As Integer
     End Class
+
+    ''' <summary>A lecturer (tkbGiaoVien) as frmGiaoVien shows and returns it. Ngay_sinh is a date
+    ''' or "" for none; Ngay_cap_CMND is Date.MinValue for none.</summary>
+    Public Class GiangVien
+        Public Ma_cb As String = ""
+        Public Ho_ten As String = ""
+        Public ID_gioi_tinh As Integer
+        Public Ngay_sinh As Object = ""
+        Public ID_khoa As Integer
+        Public ID_hoc_ham As Integer
+        Public ID_hoc_vi As Integer
+        Public ID_chuc_danh As Integer
+        Public ID_chuc_vu As Integer
+        Public So_dien_thoai As String = ""
+        Public Dia_chi_lien_he As String = ""
+        Public Email As String = ""
+        Public Co_huu As Boolean
+        Public Thinh_giang As Boolean
+        Public Kiem_giang As Boolean
+        Public Not_active As Boolean
+        Public So_tai_khoan As String = ""
+        Public Chu_tai_khoan As String = ""
+        Public Ma_so_thue As String = ""
+        Public CMTND As String = ""
+        Public Ngay_cap_CMND As Date
+        Public Noi_cap_CMND As String = ""
+        Public Ten_ngan_hang As String = ""
+        Public Chi_nhanh_ngan_hang As String = ""
+        Public Chuyen_mon_dao_tao As String = ""
+        Public Tham_nien_giang_day As String = ""
+        ''' <summary>The lecturer's departments (tkbBoMonGiangVien).</summary>
+        Public dsBoMon As New List(Of BoMon)
+    End Class
+
+    ''' <summary>A department (tkbBoMon).</summary>
+    Public Class BoMon
+        Public ID_bm As Integer
+    End Class
+
+    ''' <summary>A plan symbol (tkbKeHoachKyHieu).</summary>
+    Public Class KeHoachKyHieu
+        Public ID_ky_hieu As Integer
+        Public Ky_hieu As String = ""
+        Public Ten_ky_hieu As String = ""
+        Public bgColorName As String = ""
+        Public txtColorName As String = ""
+        Public Hoc_van_hoa As Boolean
+    End Class
 End Namespace

@@ -29,5 +29,29 @@ Namespace GarviLin.BLL.Business
         Public Sub Update_KeHoachMon_GiaoVien(ByVal ID_kh_mon As Integer, ByVal ID_cb As Integer)
             DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachMon SET ID_cb = @p1 WHERE ID_kh_mon = @p0", ID_kh_mon, ID_cb)
         End Sub
+
+        ''' <summary>The subjects planned for the term: ID_mon, Ky_hieu, Ten_mon, So_hoc_trinh (one row
+        ''' per plan row, so a subject may repeat).</summary>
+        Public Function DanhSachHocPhan() As DataTable
+            Return DataAccess.GetDataTable("SELECT m.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh FROM tkbKeHoachMon k" &
+                " JOIN tkbMonHoc m ON m.ID_mon = k.ID_mon WHERE k.Hoc_ky = @p0 AND k.Nam_hoc = @p1 ORDER BY m.ID_mon", mHoc_ky, mNam_hoc)
+        End Function
+
+        ''' <summary>The saved lecturer counts of the term: ID_mon, So_luong.</summary>
+        Public Function Load_MonGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String) As DataTable
+            Return DataAccess.GetDataTable("SELECT ID_mon, So_luong FROM tkbMonGiaoVien WHERE Hoc_ky = @p0 AND Nam_hoc = @p1", Hoc_ky, Nam_hoc)
+        End Function
+
+        Public Function CheckExist_MonGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_mon As Integer) As Boolean
+            Return CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM tkbMonGiaoVien WHERE Hoc_ky = @p0 AND Nam_hoc = @p1 AND ID_mon = @p2", Hoc_ky, Nam_hoc, ID_mon)) > 0
+        End Function
+
+        Public Sub Insert_MonGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_mon As Integer, ByVal So_luong As Integer)
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbMonGiaoVien (Hoc_ky, Nam_hoc, ID_mon, So_luong) VALUES (@p0, @p1, @p2, @p3)", Hoc_ky, Nam_hoc, ID_mon, So_luong)
+        End Sub
+
+        Public Sub Update_MonGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_mon As Integer, ByVal So_luong As Integer)
+            DataAccess.ExecuteNonQuery("UPDATE tkbMonGiaoVien SET So_luong = @p3 WHERE Hoc_ky = @p0 AND Nam_hoc = @p1 AND ID_mon = @p2", Hoc_ky, Nam_hoc, ID_mon, So_luong)
+        End Sub
     End Class
 End Namespace

@@ -46,5 +46,20 @@ Namespace GarviLin.BLL.Business
         Public Function Khoa_hoc() As DataTable
             Return DataAccess.GetDataTable("SELECT Khoa_hoc, CAST(Khoa_hoc AS varchar) AS ""Ten_khoa_hoc"" FROM svKhoaHoc ORDER BY Khoa_hoc")
         End Function
+
+        ''' <summary>The classes still studying in shift Ca_hoc (-1: no shift yet), each call with the
+        ''' same columns in the same order: Chon (False), ID_lop, Ten_lop, ID_he, Ten_he, ID_khoa,
+        ''' Ten_khoa, Khoa_hoc, Chuyen_nganh, Nien_khoa, So_sv, Ca_hoc.</summary>
+        Public Function DanhSachLopCaHoc(ByVal Ca_hoc As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT false AS ""Chon"", l.ID_lop, l.Ten_lop, l.ID_he, h.Ten_he, l.ID_khoa, k.Ten_khoa, l.Khoa_hoc," &
+                " c.Chuyen_nganh, l.Nien_khoa, l.So_sv, l.Ca_hoc FROM svLop l JOIN svHe h ON h.ID_he = l.ID_he JOIN svKhoa k ON k.ID_khoa = l.ID_khoa" &
+                " JOIN svChuyenNganh c ON c.ID_chuyen_nganh = l.ID_chuyen_nganh WHERE l.Ra_truong = 0 AND l.Ca_hoc = @p0" & DkLop &
+                " ORDER BY l.ID_he, l.ID_khoa, l.Khoa_hoc, l.Ten_lop", Ca_hoc)
+        End Function
+
+        ''' <summary>Puts the class in shift Ca_hoc (-1: none).</summary>
+        Public Sub Update_Lop_CaHoc(ByVal ID_lop As Integer, ByVal Ca_hoc As Integer)
+            DataAccess.ExecuteNonQuery("UPDATE svLop SET Ca_hoc = @p1 WHERE ID_lop = @p0", ID_lop, Ca_hoc)
+        End Sub
     End Class
 End Namespace

@@ -129,7 +129,8 @@ CREATE TABLE IF NOT EXISTS svLop (
 -- Loai_gio 0 unset, 1 theory, 2 practice; ID_phong 0 = no room.
 CREATE TABLE IF NOT EXISTS tkbBoMon (
     ID_bm serial PRIMARY KEY,
-    Bo_mon varchar(200) NOT NULL
+    Bo_mon varchar(200) NOT NULL,
+    ID_khoa integer NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS tkbGiaoVien (
     ID_cb serial PRIMARY KEY,
@@ -212,4 +213,46 @@ CREATE TABLE IF NOT EXISTS tkbKeHoachMon (
     CreateDate timestamp NOT NULL DEFAULT now(),
     ModifyUserName varchar(50) NOT NULL DEFAULT '',
     ModifyDate timestamp
+);
+
+-- A lecturer's title (chức danh), position (chức vụ), academic rank (học hàm) and degree (học vị);
+-- ID 0 is none.
+CREATE TABLE IF NOT EXISTS tkbChucDanh (
+    ID_chuc_danh integer PRIMARY KEY,
+    Chuc_danh varchar(100) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbChucVu (
+    ID_chuc_vu integer PRIMARY KEY,
+    Chuc_vu varchar(100) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbHocHam (
+    ID_hoc_ham integer PRIMARY KEY,
+    Hoc_ham varchar(100) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbHocVi (
+    ID_hoc_vi integer PRIMARY KEY,
+    Hoc_vi varchar(100) NOT NULL
+);
+INSERT INTO tkbChucDanh VALUES (0, ''), (1, 'Trợ giảng'), (2, 'Giảng viên'), (3, 'Giảng viên chính'), (4, 'Giảng viên cao cấp') ON CONFLICT DO NOTHING;
+INSERT INTO tkbChucVu VALUES (0, ''), (1, 'Hiệu trưởng'), (2, 'Phó hiệu trưởng'), (3, 'Trưởng khoa'), (4, 'Phó trưởng khoa'), (5, 'Trưởng bộ môn') ON CONFLICT DO NOTHING;
+INSERT INTO tkbHocHam VALUES (0, ''), (1, 'Phó giáo sư'), (2, 'Giáo sư') ON CONFLICT DO NOTHING;
+INSERT INTO tkbHocVi VALUES (0, ''), (1, 'Cử nhân'), (2, 'Kỹ sư'), (3, 'Thạc sĩ'), (4, 'Tiến sĩ'), (5, 'Tiến sĩ khoa học') ON CONFLICT DO NOTHING;
+
+-- Plan symbols (kế hoạch ký hiệu): the marks of the week calendar, with their colour names.
+CREATE TABLE IF NOT EXISTS tkbKeHoachKyHieu (
+    ID_ky_hieu serial PRIMARY KEY,
+    Ky_hieu varchar(20) NOT NULL,
+    Ten_ky_hieu varchar(200) NOT NULL DEFAULT '',
+    bgColorName varchar(50) NOT NULL DEFAULT '',
+    txtColorName varchar(50) NOT NULL DEFAULT '',
+    Hoc_van_hoa boolean NOT NULL DEFAULT false
+);
+
+-- How many lecturers teach each subject in a term (frmMonGiaoVien).
+CREATE TABLE IF NOT EXISTS tkbMonGiaoVien (
+    Hoc_ky integer NOT NULL,
+    Nam_hoc varchar(20) NOT NULL,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc ON DELETE CASCADE,
+    So_luong integer NOT NULL DEFAULT 0,
+    PRIMARY KEY (Hoc_ky, Nam_hoc, ID_mon)
 );
