@@ -22,6 +22,8 @@ Partial Class frmMain
         Me.mnuKeHoach = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPhanBoCaHoc = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuThoiKhoaBieu = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuQuanLyDoiBuGio = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDanhMuc = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThemGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuSuaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
@@ -31,7 +33,7 @@ Partial Class frmMain
         '
         'MenuStrip
         '
-        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong, Me.mnuDanhMuc, Me.mnuKeHoach})
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong, Me.mnuDanhMuc, Me.mnuKeHoach, Me.mnuThoiKhoaBieu})
         Me.MenuStrip.Name = "MenuStrip"
         '
         'mnuHeThong
@@ -72,6 +74,17 @@ Partial Class frmMain
         '
         Me.mnuPhanBoCaHoc.Name = "mnuPhanBoCaHoc"
         Me.mnuPhanBoCaHoc.Text = "Phân bổ ca học cho lớp"
+        '
+        'mnuThoiKhoaBieu
+        '
+        Me.mnuThoiKhoaBieu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuQuanLyDoiBuGio})
+        Me.mnuThoiKhoaBieu.Name = "mnuThoiKhoaBieu"
+        Me.mnuThoiKhoaBieu.Text = "Thời khóa biểu"
+        '
+        'mnuQuanLyDoiBuGio
+        '
+        Me.mnuQuanLyDoiBuGio.Name = "mnuQuanLyDoiBuGio"
+        Me.mnuQuanLyDoiBuGio.Text = "Quản lý đổi, bù giờ"
         '
         'mnuDanhMuc
         '
@@ -120,6 +133,8 @@ Partial Class frmMain
     Friend WithEvents mnuKeHoach As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPhanBoCaHoc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThoiKhoaBieu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuQuanLyDoiBuGio As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDanhMuc As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThemGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSuaGiaoVien As System.Windows.Forms.ToolStripMenuItem

@@ -27,6 +27,12 @@ Public Class frmMain
         frm.Show()
     End Sub
 
+    Private Sub mnuQuanLyDoiBuGio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuQuanLyDoiBuGio.Click
+        Dim frm As New frmQuanLyDoiBuGio
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
+
     Private Sub mnuKeHoachKyHieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachKyHieu.Click
         Dim frm As New frmKeHoachKyHieu
         frm.MdiParent = Me

@@ -61,5 +61,11 @@ Namespace GarviLin.BLL.Business
                 DataAccess.ExecuteNonQuery("INSERT INTO tkbBoMonGiangVien (ID_cb, ID_bm) VALUES (@p0, @p1) ON CONFLICT DO NOTHING", ID_cb, b.ID_bm)
             Next
         End Sub
+
+        ''' <summary>The lecturers of faculty ID_khoa and department ID_bm (0: all): ID_cb, Ho_ten, ID_khoa, by name.</summary>
+        Public Function DanhSachGiangVien(ByVal ID_khoa As Integer, ByVal ID_bm As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT g.ID_cb, g.Ho_ten, g.ID_khoa FROM tkbGiaoVien g WHERE (@p0 = 0 OR g.ID_khoa = @p0)" &
+                " AND (@p1 = 0 OR EXISTS (SELECT 1 FROM tkbBoMonGiangVien b WHERE b.ID_cb = g.ID_cb AND b.ID_bm = @p1)) ORDER BY g.Ho_ten, g.ID_cb", ID_khoa, ID_bm)
+        End Function
     End Class
 End Namespace

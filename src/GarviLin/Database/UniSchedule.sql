@@ -256,3 +256,22 @@ CREATE TABLE IF NOT EXISTS tkbMonGiaoVien (
     So_luong integer NOT NULL DEFAULT 0,
     PRIMARY KEY (Hoc_ky, Nam_hoc, ID_mon)
 );
+
+-- Lecturers' registrations to swap or make up hours (ID_trang_thai 2) or to take leave (3) for a
+-- plan row, and their approval: Duyet 0 not yet, 1 approved, 2 withdrawn.
+CREATE TABLE IF NOT EXISTS tkbDoiBuGio (
+    ID_doi_gio serial PRIMARY KEY,
+    ID_kh_mon integer NOT NULL REFERENCES tkbKeHoachMon ON DELETE CASCADE,
+    ID_cb integer NOT NULL REFERENCES tkbGiaoVien,
+    Tu_ngay date NOT NULL,
+    Tu_tiet integer NOT NULL,
+    Den_ngay date,
+    Den_tiet integer NOT NULL DEFAULT 0,
+    Ly_do varchar(250) NOT NULL DEFAULT '',
+    Ghi_chu varchar(250) NOT NULL DEFAULT '',
+    ID_trang_thai integer NOT NULL DEFAULT 2,
+    Duyet integer NOT NULL DEFAULT 0,
+    Ly_do_huy_duyet varchar(250) NOT NULL DEFAULT '',
+    Nguoi_duyet varchar(50) NOT NULL DEFAULT '',
+    Ngay_duyet timestamp
+);
