@@ -20,4 +20,8 @@ Public Class frmMain
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
         Me.Close()
     End Sub
+    Private Sub mnuLapKeHoachNam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLapKeHoachNam.Click
+        Dim frm As New frmLapKeHoachNamCreate
+        frm.ShowDialog(New GarviLin.BLL.Business.KeHoachLop_BLL)
+    End Sub
 End Class

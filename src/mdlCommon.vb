@@ -91,4 +91,23 @@ Public Module mdlCommon
         Dim cmb As ComboBox = TryCast(frm.ActiveControl, ComboBox)
         If cmb IsNot Nothing Then cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
     End Sub
+    ''' <summary>School years "Y-(Y+1)" from five years back to five ahead; the current
+    ''' one (this calendar year's) is selected.</summary>
+    Public Sub FillComboNamhoc(ByVal cmb As ComboBox)
+        cmb.DataSource = Nothing
+        cmb.Items.Clear()
+        For y As Integer = Today.Year - 5 To Today.Year + 5
+            cmb.Items.Add(y.ToString & "-" & (y + 1).ToString)
+        Next
+        cmb.SelectedItem = Today.Year.ToString & "-" & (Today.Year + 1).ToString
+    End Sub
+    ''' <summary>The terms "1", "2", none selected; read back as SelectedIndex + 1.</summary>
+    Public Sub FillComboHocky(ByVal cmb As ComboBox)
+        cmb.DataSource = Nothing
+        cmb.Items.Clear()
+        cmb.Items.AddRange(New Object() {"1", "2"})
+    End Sub
+    Public Sub Add_Hocky(ByVal cmb As ComboBox)
+        FillComboHocky(cmb)
+    End Sub
 End Module

@@ -7,5 +7,32 @@ Namespace GarviLin.BLL.Business
         Public Function Load_KeHoachNam_List() As DataTable
             Return DataAccess.GetDataTable("SELECT ID_kh, Nam_hoc FROM tkbKeHoachNam ORDER BY Nam_hoc")
         End Function
+        ''' <summary>The ID_kh of the year plan of Nam_hoc; 0 when there is none.</summary>
+        Public Function CheckExist_tkbKeHoachNam(ByVal Nam_hoc As String) As Integer
+            Dim v As Object = DataAccess.ExecuteScalar("SELECT ID_kh FROM tkbKeHoachNam WHERE Nam_hoc = @p0 ORDER BY ID_kh LIMIT 1", Nam_hoc)
+            Return If(v Is Nothing, 0, CInt(v))
+        End Function
+
+        ''' <summary>Adds the year plan; returns its ID_kh.</summary>
+        Public Function Insert_KeHoachNam(ByVal Nam_hoc As String, ByVal Tu_ngay As Date, ByVal Den_ngay As Date) As Integer
+            Return CInt(DataAccess.ExecuteScalar("INSERT INTO tkbKeHoachNam (Nam_hoc, Tu_ngay, Den_ngay) VALUES (@p0, @p1, @p2) RETURNING ID_kh", Nam_hoc, Tu_ngay.Date, Den_ngay.Date))
+        End Function
+
+        Public Sub Update_KeHoachNam(ByVal ID_kh As Integer, ByVal Nam_hoc As String, ByVal Tu_ngay As Date, ByVal Den_ngay As Date)
+            DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachNam SET Nam_hoc = @p1, Tu_ngay = @p2, Den_ngay = @p3 WHERE ID_kh = @p0", ID_kh, Nam_hoc, Tu_ngay.Date, Den_ngay.Date)
+        End Sub
+
+        ''' <summary>The weeks of the year plan: Tuan_thu, ID_kh, ID_kh_tuan, by week.</summary>
+        Public Function Load_KeHoachTuan_List(ByVal ID_kh As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT Tuan_thu, ID_kh, ID_kh_tuan FROM tkbKeHoachTuan WHERE ID_kh = @p0 ORDER BY Tuan_thu", ID_kh)
+        End Function
+
+        Public Sub Insert_KeHoachTuan(ByVal ID_kh As Integer, ByVal Tuan_thu As Integer, ByVal Tu_ngay As Date, ByVal Den_ngay As Date)
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachTuan (ID_kh, Tuan_thu, Tu_ngay, Den_ngay) VALUES (@p0, @p1, @p2, @p3)", ID_kh, Tuan_thu, Tu_ngay.Date, Den_ngay.Date)
+        End Sub
+
+        Public Sub Update_KeHoachTuan(ByVal ID_kh_tuan As Integer, ByVal ID_kh As Integer, ByVal Tuan_thu As Integer, ByVal Tu_ngay As Date, ByVal Den_ngay As Date)
+            DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachTuan SET ID_kh = @p1, Tuan_thu = @p2, Tu_ngay = @p3, Den_ngay = @p4 WHERE ID_kh_tuan = @p0", ID_kh_tuan, ID_kh, Tuan_thu, Tu_ngay.Date, Den_ngay.Date)
+        End Sub
     End Class
 End Namespace

@@ -129,7 +129,8 @@ CREATE TABLE IF NOT EXISTS svLop (
 -- Loai_gio 0 unset, 1 theory, 2 practice; ID_phong 0 = no room.
 CREATE TABLE IF NOT EXISTS tkbBoMon (
     ID_bm serial PRIMARY KEY,
-    Bo_mon varchar(200) NOT NULL
+    Bo_mon varchar(200) NOT NULL,
+    ID_khoa integer NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS tkbGiaoVien (
     ID_cb serial PRIMARY KEY,
@@ -174,7 +175,9 @@ CREATE TABLE IF NOT EXISTS tkbMonHoc (
 );
 CREATE TABLE IF NOT EXISTS tkbKeHoachNam (
     ID_kh serial PRIMARY KEY,
-    Nam_hoc varchar(20) NOT NULL
+    Nam_hoc varchar(20) NOT NULL,
+    Tu_ngay date,
+    Den_ngay date
 );
 CREATE TABLE IF NOT EXISTS tkbKeHoachMon (
     ID_kh_mon serial PRIMARY KEY,
@@ -212,4 +215,98 @@ CREATE TABLE IF NOT EXISTS tkbKeHoachMon (
     CreateDate timestamp NOT NULL DEFAULT now(),
     ModifyUserName varchar(50) NOT NULL DEFAULT '',
     ModifyDate timestamp
+);
+
+-- Plan weeks of a year plan: week Tuan_thu of plan ID_kh, its dates (Monday to Sunday, the
+-- first one may be shorter). Weeks up to 26 belong to term 1, later ones to term 2.
+CREATE TABLE IF NOT EXISTS tkbKeHoachTuan (
+    ID_kh_tuan serial PRIMARY KEY,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    Tuan_thu integer NOT NULL,
+    Tu_ngay date NOT NULL,
+    Den_ngay date NOT NULL
+);
+
+-- Curricula: each programme's subjects (Ky_thu the programme's term 1-12, ID_kien_thuc its
+-- knowledge block, Khong_tinh_TBCHT left out of the grade average), the certificate types and
+-- the subjects each certificate type takes from a programme; students' grade rows, which carry
+-- the programme they were graded under.
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoKienThuc (
+    ID_kien_thuc serial PRIMARY KEY,
+    Ten_kien_thuc varchar(200) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (
+    ID_dt integer NOT NULL REFERENCES svChuongTrinhDaoTao ON DELETE CASCADE,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
+    STT_mon integer NOT NULL DEFAULT 0,
+    So_hoc_trinh real NOT NULL DEFAULT 0,
+    Tong_so_tiet integer NOT NULL DEFAULT 0,
+    Ly_thuyet integer NOT NULL DEFAULT 0,
+    Thuc_hanh integer NOT NULL DEFAULT 0,
+    Bai_tap integer NOT NULL DEFAULT 0,
+    Bai_tap_lon integer NOT NULL DEFAULT 0,
+    Thuc_tap integer NOT NULL DEFAULT 0,
+    So_top integer NOT NULL DEFAULT 0,
+    ID_kien_thuc integer NOT NULL DEFAULT 0,
+    Ky_thu integer NOT NULL DEFAULT 1,
+    Khong_tinh_TBCHT boolean NOT NULL DEFAULT false,
+    PRIMARY KEY (ID_dt, ID_mon)
+);
+CREATE TABLE IF NOT EXISTS svLoaiChungchi (
+    ID_chung_chi serial PRIMARY KEY,
+    Loai_chung_chi varchar(200) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS svLoaiChungChiDanhSachMon (
+    ID_chung_chi integer NOT NULL REFERENCES svLoaiChungchi,
+    ID_dt integer NOT NULL,
+    ID_mon integer NOT NULL,
+    PRIMARY KEY (ID_chung_chi, ID_dt, ID_mon),
+    FOREIGN KEY (ID_dt, ID_mon) REFERENCES svChuongTrinhDaoTaoChiTiet ON DELETE CASCADE
+);
+CREATE TABLE IF NOT EXISTS svSinhVien (
+    ID_sv serial PRIMARY KEY,
+    Ma_sv varchar(20) NOT NULL,
+    Ho_ten varchar(100) NOT NULL,
+    ID_lop integer NOT NULL REFERENCES svLop
+);
+CREATE TABLE IF NOT EXISTS svDiem (
+    ID_diem serial PRIMARY KEY,
+    ID_sv integer NOT NULL REFERENCES svSinhVien ON DELETE CASCADE,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
+    ID_dt integer,
+    Diem real
+);
+INSERT INTO svChuongTrinhDaoTaoKienThuc (ID_kien_thuc, Ten_kien_thuc) VALUES
+    (1, 'Kiến thức giáo dục đại cương'), (2, 'Kiến thức cơ sở ngành'), (3, 'Kiến thức chuyên ngành')
+ON CONFLICT DO NOTHING;
+INSERT INTO svLoaiChungchi (ID_chung_chi, Loai_chung_chi) VALUES
+    (1, 'Chứng chỉ Giáo dục thể chất'), (2, 'Chứng chỉ Giáo dục quốc phòng'), (3, 'Chứng chỉ Ngoại ngữ'), (4, 'Chứng chỉ Tin học')
+ON CONFLICT DO NOTHING;
+SELECT setval(pg_get_serial_sequence('svChuongTrinhDaoTaoKienThuc', 'id_kien_thuc'), (SELECT max(ID_kien_thuc) FROM svChuongTrinhDaoTaoKienThuc));
+SELECT setval(pg_get_serial_sequence('svLoaiChungchi', 'id_chung_chi'), (SELECT max(ID_chung_chi) FROM svLoaiChungchi));
+
+-- The lecturer assignment plan of a term: the planned periods of each class's subject and the
+-- lecturer (ID_cb 0 = none) who takes them.
+CREATE TABLE IF NOT EXISTS tkbKeHoachPhanGiaoVien (
+    ID_kh_giao_vien serial PRIMARY KEY,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    Hoc_ky integer NOT NULL,
+    Nam_hoc varchar(20) NOT NULL,
+    ID_lop integer NOT NULL REFERENCES svLop,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
+    So_tiet_ke_hoach integer NOT NULL DEFAULT 0,
+    ID_cb integer NOT NULL DEFAULT 0,
+    UNIQUE (ID_kh, Hoc_ky, ID_lop, ID_mon)
+);
+
+-- A lecturer's extra-curricular calendar: an event (Mo_ta) in plan week ID_kh_tuan on day Thu
+-- (0 = Monday) from period pair Tiet (0-based), So_tiet periods long.
+CREATE TABLE IF NOT EXISTS tkbLichNgoaiKhoa (
+    ID_kh_tuan integer NOT NULL REFERENCES tkbKeHoachTuan ON DELETE CASCADE,
+    ID_cb integer NOT NULL REFERENCES tkbGiaoVien ON DELETE CASCADE,
+    Thu integer NOT NULL,
+    Tiet integer NOT NULL,
+    So_tiet integer NOT NULL DEFAULT 0,
+    Mo_ta varchar(500) NOT NULL DEFAULT '',
+    PRIMARY KEY (ID_kh_tuan, ID_cb, Thu, Tiet)
 );
