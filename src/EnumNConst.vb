@@ -6,4 +6,11 @@ Public Module EnumNConst
         Chieu = 1
         Toi = 2
     End Enum
+    ''' <summary>The customer code (system parameter Don_vi_su_dung), read by Doc_tham_so_he_thong.</summary>
+    Public Don_vi_su_dung As String = ""
+
+    ''' <summary>Reads the system parameters into the fields above.</summary>
+    Public Sub Doc_tham_so_he_thong()
+        Don_vi_su_dung = New GarviLin.BLL.Business.ThamSoHeThong_BLL().Doc_tham_so("Don_vi_su_dung")
+    End Sub
 End Module

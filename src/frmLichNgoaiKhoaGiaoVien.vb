@@ -293,12 +293,12 @@ Public Class frmLichNgoaiKhoaGiaoVien
         ' feed gets ThucHanh_Style, and other text gets LyThuyet_Style.
         For i As Integer = fg.Rows.Fixed To fg.Rows.Count - 1
             ' tuần
-            For j As Integer = fg.Cols.Fixed + 2 To fg.Cols.Count - 1
+            For j As Integer = fg.Cols.Fixed + 3 To fg.Cols.Count - 1
                 If fg(i, j) Is System.DBNull.Value Then
                     fg.SetCellStyle(i, j, fg.Styles("Normal_Style"))
                 Else
                     Dim l_str As String = fg(i, j).ToString()
-                    If l_str(l_str.Length - 1) = ControlChars.Lf Then
+                    If l_str.EndsWith(ControlChars.Lf) Then
                         fg.SetCellStyle(i, j, fg.Styles("ThucHanh_Style"))
                     Else
                         fg.SetCellStyle(i, j, fg.Styles("LyThuyet_Style"))

@@ -22,6 +22,7 @@ Partial Class frmMain
         Me.mnuKeHoach = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuLapKeHoachNam = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuLichNgoaiKhoaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -55,7 +56,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuPhanGiaoVien})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuPhanGiaoVien, Me.mnuLichNgoaiKhoaGiaoVien})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -68,6 +69,11 @@ Partial Class frmMain
         '
         Me.mnuLapKeHoachNam.Name = "mnuLapKeHoachNam"
         Me.mnuLapKeHoachNam.Text = "Lập kế hoạch năm học"
+        '
+        'mnuLichNgoaiKhoaGiaoVien
+        '
+        Me.mnuLichNgoaiKhoaGiaoVien.Name = "mnuLichNgoaiKhoaGiaoVien"
+        Me.mnuLichNgoaiKhoaGiaoVien.Text = "Lịch ngoại khoá của giáo viên"
         '
         'frmMain
         '
@@ -92,4 +98,5 @@ Partial Class frmMain
     Friend WithEvents mnuKeHoach As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuLapKeHoachNam As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLichNgoaiKhoaGiaoVien As System.Windows.Forms.ToolStripMenuItem
 End Class

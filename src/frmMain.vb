@@ -24,4 +24,9 @@ Public Class frmMain
         Dim frm As New frmLapKeHoachNamCreate
         frm.ShowDialog(New GarviLin.BLL.Business.KeHoachLop_BLL)
     End Sub
+    Private Sub mnuLichNgoaiKhoaGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLichNgoaiKhoaGiaoVien.Click
+        Dim frm As New frmLichNgoaiKhoaGiaoVien
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
 End Class

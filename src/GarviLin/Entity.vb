@@ -49,4 +49,27 @@ Namespace GarviLin.Entity.Entity
         Public Sua As Integer
         Public Xoa As Integer
     End Class
+    ''' <summary>A week of a year plan (tkbKeHoachTuan).</summary>
+    Public Class KeHoachTuan
+        Public ID_kh_tuan As Integer
+        Public Tuan_thu As Integer
+        Public Tu_ngay As Date
+        Public Den_ngay As Date
+    End Class
+
+    ''' <summary>Whose calendar an event belongs to.</summary>
+    Public Enum eLOAI_SK
+        SK_giao_vien = 1
+    End Enum
+
+    ''' <summary>A lecturer's extra-curricular event: week, day (0 = Monday), period pair
+    ''' (0-based), periods, description.</summary>
+    Public Class Sukien_gv
+        Public ID_kh_tuan As Integer
+        Public Thu As Integer
+        Public Tiet As Integer
+        Public ID_cb As Integer
+        Public So_tiet As Integer
+        Public Mo_ta As String = ""
+    End Class
 End Namespace
