@@ -23,6 +23,8 @@ Partial Class frmMain
         Me.mnuPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuLapKeHoachNam = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuLichNgoaiKhoaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuChungChiAddMonHoc = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuChuongTrinhDaoTaoGanLop = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -56,7 +58,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuPhanGiaoVien, Me.mnuLichNgoaiKhoaGiaoVien})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuPhanGiaoVien, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -74,6 +76,16 @@ Partial Class frmMain
         '
         Me.mnuLichNgoaiKhoaGiaoVien.Name = "mnuLichNgoaiKhoaGiaoVien"
         Me.mnuLichNgoaiKhoaGiaoVien.Text = "Lịch ngoại khoá của giáo viên"
+        '
+        'mnuChungChiAddMonHoc
+        '
+        Me.mnuChungChiAddMonHoc.Name = "mnuChungChiAddMonHoc"
+        Me.mnuChungChiAddMonHoc.Text = "Môn học chứng chỉ của chương trình đào tạo"
+        '
+        'mnuChuongTrinhDaoTaoGanLop
+        '
+        Me.mnuChuongTrinhDaoTaoGanLop.Name = "mnuChuongTrinhDaoTaoGanLop"
+        Me.mnuChuongTrinhDaoTaoGanLop.Text = "Gán lớp cho chương trình đào tạo"
         '
         'frmMain
         '
@@ -99,4 +111,6 @@ Partial Class frmMain
     Friend WithEvents mnuPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuLapKeHoachNam As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuLichNgoaiKhoaGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChungChiAddMonHoc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChuongTrinhDaoTaoGanLop As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -29,4 +29,31 @@ Public Class frmMain
         frm.MdiParent = Me
         frm.Show()
     End Sub
+    ''' <summary>Lists the curricula under the two curriculum items each time the menu opens;
+    ''' choosing one opens that screen for it.</summary>
+    Private Sub mnuKeHoach_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuKeHoach.DropDownOpening
+        Try
+            Dim clsCTDT As New GarviLin.BLL.Business.ChuongTrinhDaoTao_BLL
+            mnuChuongTrinhDaoTaoGanLop.DropDownItems.Clear()
+            mnuChungChiAddMonHoc.DropDownItems.Clear()
+            For i As Integer = 0 To clsCTDT.Count - 1
+                Dim ct As GarviLin.Entity.Entity.ChuongTrinhDaoTao = clsCTDT.get_ChuongTrinhDaoTao(i)
+                mnuChuongTrinhDaoTaoGanLop.DropDownItems.Add(ct.Ten_chuong_trinh, Nothing, Sub()
+                                                                                              Dim frm As New frmChuongTrinhDaoTaoGanLop
+                                                                                              frm.ShowDialog(clsCTDT, ct.ID_he, ct.ID_khoa, ct.Khoa_hoc, ct.ID_chuyen_nganh, ct.ID_dt)
+                                                                                          End Sub)
+                mnuChungChiAddMonHoc.DropDownItems.Add(ct.Ten_chuong_trinh, Nothing, Sub()
+                                                                                        Dim frm As New frmChungChiAddMonHoc
+                                                                                        frm.clsCTDT = clsCTDT
+                                                                                        frm.mID_he = ct.ID_he
+                                                                                        frm.mID_khoa = ct.ID_khoa
+                                                                                        frm.mKhoa_hoc = ct.Khoa_hoc
+                                                                                        frm.mID_chuyen_nganh = ct.ID_chuyen_nganh
+                                                                                        frm.ShowDialog()
+                                                                                    End Sub)
+            Next
+        Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        End Try
+    End Sub
 End Class

@@ -72,4 +72,20 @@ Namespace GarviLin.Entity.Entity
         Public So_tiet As Integer
         Public Mo_ta As String = ""
     End Class
+    ''' <summary>A curriculum (svChuongTrinhDaoTao): its hệ, khoa, khóa học, chuyên ngành, a
+    ''' name made of theirs, and its detail.</summary>
+    Public Class ChuongTrinhDaoTao
+        Public ID_dt As Integer
+        Public ID_he As Integer
+        Public ID_khoa As Integer
+        Public Khoa_hoc As Integer
+        Public ID_chuyen_nganh As Integer
+        Public Ten_chuong_trinh As String = ""
+        Public ChuongTrinhDaoTaoChiTiet As New ChuongTrinhDaoTaoChiTiet
+    End Class
+
+    ''' <summary>What the forms mark on a curriculum's detail.</summary>
+    Public Class ChuongTrinhDaoTaoChiTiet
+        Public Khong_tinh_TBCHT As Boolean
+    End Class
 End Namespace
