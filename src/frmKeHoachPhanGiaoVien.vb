@@ -458,5 +458,24 @@ Public Class frmKeHoachPhanGiaoVien
     End Sub
 
     Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExcel.Click
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            Dim clsExcel As New UniLibrary.ExportToExcel
+            clsExcel.ExportFromDataGridViewToExcel(grdViewKHGiaoVien, Nothing, 1, 1, "Times New Roman", 12)
+        Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
+        End Try
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    Private Sub chkAll1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAll1.CheckedChanged
+        Try
+            Dim dv As DataView = DirectCast(grdViewKHGiaoVien.DataSource, DataView)
+            For i As Integer = 0 To dv.Count - 1
+                dv(i).Item("Chon") = chkAll1.Checked
+            Next
+        Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
+        End Try
     End Sub
 End Class

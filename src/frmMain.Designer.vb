@@ -25,6 +25,7 @@ Partial Class frmMain
         Me.mnuLichNgoaiKhoaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuChungChiAddMonHoc = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuChuongTrinhDaoTaoGanLop = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuKeHoachPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -58,7 +59,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuPhanGiaoVien, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuKeHoachPhanGiaoVien, Me.mnuPhanGiaoVien, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -87,6 +88,11 @@ Partial Class frmMain
         Me.mnuChuongTrinhDaoTaoGanLop.Name = "mnuChuongTrinhDaoTaoGanLop"
         Me.mnuChuongTrinhDaoTaoGanLop.Text = "Gán lớp cho chương trình đào tạo"
         '
+        'mnuKeHoachPhanGiaoVien
+        '
+        Me.mnuKeHoachPhanGiaoVien.Name = "mnuKeHoachPhanGiaoVien"
+        Me.mnuKeHoachPhanGiaoVien.Text = "Kế hoạch phân giáo viên theo học kỳ"
+        '
         'frmMain
         '
         Me.ClientSize = New System.Drawing.Size(1024, 700)
@@ -113,4 +119,5 @@ Partial Class frmMain
     Friend WithEvents mnuLichNgoaiKhoaGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuChungChiAddMonHoc As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuChuongTrinhDaoTaoGanLop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKeHoachPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -56,4 +56,9 @@ Public Class frmMain
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
+    Private Sub mnuKeHoachPhanGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachPhanGiaoVien.Click
+        Dim frm As New frmKeHoachPhanGiaoVien
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
 End Class

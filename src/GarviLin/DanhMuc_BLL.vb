@@ -7,5 +7,18 @@ Namespace GarviLin.BLL.Business
         Public Function DanhMuc_Load(ByVal Table As String, ByVal ID As String, ByVal Name As String) As DataTable
             Return DataAccess.GetDataTable("SELECT " & ID & ", " & Name & " FROM " & Table & " ORDER BY " & ID)
         End Function
+        ''' <summary>The rows of a catalogue query.</summary>
+        Public Function DanhMuc_Load(ByVal sql As String) As DataTable
+            Return DataAccess.GetDataTable(sql)
+        End Function
+
+        Public Function LoadDanhMuc(ByVal sql As String) As DataTable
+            Return DataAccess.GetDataTable(sql)
+        End Function
+
+        ''' <summary>The database server's date and time.</summary>
+        Public Function GetDateServer() As Date
+            Return CDate(DataAccess.ExecuteScalar("SELECT localtimestamp"))
+        End Function
     End Class
 End Namespace

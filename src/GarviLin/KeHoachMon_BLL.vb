@@ -29,5 +29,13 @@ Namespace GarviLin.BLL.Business
         Public Sub Update_KeHoachMon_GiaoVien(ByVal ID_kh_mon As Integer, ByVal ID_cb As Integer)
             DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachMon SET ID_cb = @p1 WHERE ID_kh_mon = @p0", ID_kh_mon, ID_cb)
         End Sub
+        ''' <summary>The subjects of curriculum ID_dt in order: Chon False, ID_mon, STT_mon, Ten_mon,
+        ''' So_hoc_trinh, the periods (Tong_so_tiet, Ly_thuyet, Thuc_hanh, Bai_tap, Bai_tap_lon,
+        ''' Thuc_tap), So_top, Kien_thuc (the knowledge block's ID), Ky_thu (the curriculum's term).</summary>
+        Public Function ChuongtrinhDaotao_ChiTiet(ByVal ID_dt As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT false AS ""Chon"", c.ID_mon, c.STT_mon, m.Ten_mon, c.So_hoc_trinh, c.Tong_so_tiet, c.Ly_thuyet, c.Thuc_hanh," &
+                " c.Bai_tap, c.Bai_tap_lon, c.Thuc_tap, c.So_top, c.ID_kien_thuc AS ""Kien_thuc"", c.Ky_thu FROM svChuongTrinhDaoTaoChiTiet c" &
+                " JOIN tkbMonHoc m ON m.ID_mon = c.ID_mon WHERE c.ID_dt = @p0 ORDER BY c.Ky_thu, c.STT_mon, c.ID_mon", ID_dt)
+        End Function
     End Class
 End Namespace
