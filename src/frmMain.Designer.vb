@@ -26,6 +26,7 @@ Partial Class frmMain
         Me.mnuChungChiAddMonHoc = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuChuongTrinhDaoTaoGanLop = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuKeHoachPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuThongKeGioGiang = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -59,7 +60,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuKeHoachPhanGiaoVien, Me.mnuPhanGiaoVien, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuKeHoachPhanGiaoVien, Me.mnuPhanGiaoVien, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien, Me.mnuThongKeGioGiang})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -93,6 +94,11 @@ Partial Class frmMain
         Me.mnuKeHoachPhanGiaoVien.Name = "mnuKeHoachPhanGiaoVien"
         Me.mnuKeHoachPhanGiaoVien.Text = "Kế hoạch phân giáo viên theo học kỳ"
         '
+        'mnuThongKeGioGiang
+        '
+        Me.mnuThongKeGioGiang.Name = "mnuThongKeGioGiang"
+        Me.mnuThongKeGioGiang.Text = "Thống kê giờ giảng của giáo viên"
+        '
         'frmMain
         '
         Me.ClientSize = New System.Drawing.Size(1024, 700)
@@ -120,4 +126,5 @@ Partial Class frmMain
     Friend WithEvents mnuChungChiAddMonHoc As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuChuongTrinhDaoTaoGanLop As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuKeHoachPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThongKeGioGiang As System.Windows.Forms.ToolStripMenuItem
 End Class

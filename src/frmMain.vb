@@ -61,4 +61,9 @@ Public Class frmMain
         frm.MdiParent = Me
         frm.Show()
     End Sub
+    Private Sub mnuThongKeGioGiang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThongKeGioGiang.Click
+        Dim frm As New frmThongKeGioGiang
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
 End Class

@@ -310,3 +310,25 @@ CREATE TABLE IF NOT EXISTS tkbLichNgoaiKhoa (
     Mo_ta varchar(500) NOT NULL DEFAULT '',
     PRIMARY KEY (ID_kh_tuan, ID_cb, Thu, Tiet)
 );
+
+-- The timetable (thời khóa biểu), as the timetable engine keeps it: one row per placed session of
+-- a plan row in a plan week and class. Thu 0 = Monday; Tu_tiet the first period of the day
+-- (1-based); Loai_tiet 0 theory, 1 practice; Top_thu the practice group. The teaching-hours
+-- statistics total its So_tiet.
+CREATE TABLE IF NOT EXISTS tkbThoiKhoaBieu (
+    ID_tkb serial PRIMARY KEY,
+    ID_kh_tuan integer NOT NULL REFERENCES tkbKeHoachTuan ON DELETE CASCADE,
+    Tuan_thu integer NOT NULL,
+    ID_kh_mon integer NOT NULL REFERENCES tkbKeHoachMon ON DELETE CASCADE,
+    Buoi integer NOT NULL,
+    ID_lop integer NOT NULL,
+    ID_lop_gep integer NOT NULL DEFAULT 0,
+    ID_mon integer NOT NULL,
+    ID_cb integer NOT NULL DEFAULT 0,
+    ID_phong integer NOT NULL DEFAULT 0,
+    Thu integer NOT NULL,
+    Tu_tiet integer NOT NULL,
+    So_tiet integer NOT NULL,
+    Loai_tiet integer NOT NULL DEFAULT 0,
+    Top_thu integer NOT NULL DEFAULT 0
+);
