@@ -7,6 +7,10 @@ Public Class LichNgoaiKhoaTests
     <Fact>
     Public Sub Calendar_ShowsWeeksAddsAnEventWithANoteAndDeletesIt()
         Dim s As New SchoolData
+        ' Lecturer 1's practice session in week 3, Monday periods 4-8: the second and third pairs.
+        Dim khm As Integer = SchoolData.Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, ID_cb) VALUES (@p0, @p1, @p2, 1, @p3, @p4) RETURNING ID_kh_mon", s.Lop(0), s.Mon(0), s.ID_kh, s.Nam_hoc, s.Gv(1))
+        DataAccess.ExecuteNonQuery("INSERT INTO tkbThoiKhoaBieu (ID_kh_tuan, Tuan_thu, ID_kh_mon, Buoi, ID_lop, ID_mon, ID_cb, Thu, Tu_tiet, So_tiet, Loai_tiet) VALUES (@p0, 3, @p1, 0, @p2, @p3, @p4, 0, 4, 5, 1)",
+            s.Tuan(2), khm, s.Lop(0), s.Mon(0), s.Gv(1))
         Using main As New frmMain
             main.Show()
             Assert.Empty(Messages(Sub() main.mnuLichNgoaiKhoaGiaoVien.PerformClick()))
@@ -27,6 +31,8 @@ Public Class LichNgoaiKhoaTests
             Assert.Equal(w2.Day.ToString("00") & " " & w2.AddDays(6).Day.ToString("00"), fg(3, 7))
             Assert.Equal({"2", "Sáng", "1"}, {fg(4, 0).ToString, fg(4, 1).ToString, fg(4, 2).ToString})
             Assert.Equal({"3", "Tối", "6"}, {fg(15, 0).ToString, fg(15, 1).ToString, fg(15, 2).ToString})
+            Dim session As String = "M0" & s.Tag & " L0" & s.Tag & vbLf
+            Assert.Equal({DBNull.Value, session, session, DBNull.Value}, {fg(4, 8), fg(5, 8), fg(6, 8), fg(7, 8)})
 
             ' Monday's first two pairs in weeks 1 and 2.
             fg.Row = 4 : fg.Col = 6 : fg.RowSel = 5 : fg.ColSel = 7

@@ -6,12 +6,14 @@ Namespace GarviLin.BLL.Business
     Partial Public Class Scheduling_BLL
         ''' <summary>Period pairs ("cặp tiết") of one shift; a day has three shifts.</summary>
         Private Const So_cap_tiet_ca As Integer = 2
+        ''' <summary>Periods of a pair (an added event spans one pair).</summary>
+        Private Const So_tiet_cap As Integer = 3
 
         ''' <summary>The calendar of lecturer ID_cb (Nothing: none) in the weeks of term Hoc_ky of
         ''' plan ID_kh (term 1 weeks 1-26, term 2 from week 24): one row per day Thu (from the
         ''' parameters Thu_bat_dau to Thu_ket_thuc), shift Ca (0-2) and period pair Tiet of the
-        ''' day (from 1), then one column "T.ID_kh_tuan" per week holding the event's description,
-        ''' NULL where there is none.</summary>
+        ''' day (from 1), then one column "T.ID_kh_tuan" per week: the lecturer's timetable session
+        ''' or event there, NULL where there is none.</summary>
         Public Function LoadLichNgoaiKhoa(ByVal Loai As eLOAI_SK, ByVal ID_kh As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_cb As Object) As DataTable
             Dim dt As New DataTable
             dt.Columns.Add("Thu", GetType(Integer))
@@ -28,6 +30,18 @@ Namespace GarviLin.BLL.Business
             Next
             If ID_cb Is Nothing OrElse IsDBNull(ID_cb) Then Return dt
             Dim first As Integer = CInt(dt.Rows(0)("Thu"))
+            ' The lecturer's timetable sessions first ("subject class", a practice one ending in a
+            ' line feed) over the pairs their periods fall in, then the events over them.
+            For Each t As DataRow In DataAccess.GetDataTable("SELECT t.ID_kh_tuan, t.Thu, t.Tu_tiet, t.So_tiet, t.Loai_tiet, m.Ky_hieu, l.Ten_lop FROM tkbThoiKhoaBieu t" &
+                    " JOIN tkbKeHoachTuan b ON b.ID_kh_tuan = t.ID_kh_tuan JOIN tkbMonHoc m ON m.ID_mon = t.ID_mon JOIN svLop l ON l.ID_lop = t.ID_lop" &
+                    " WHERE b.ID_kh = @p0 AND t.ID_cb = @p1 ORDER BY t.Tu_tiet", ID_kh, CInt(ID_cb)).Rows
+                For cap As Integer = (t("Tu_tiet") - 1) \ So_tiet_cap To (t("Tu_tiet") + t("So_tiet") - 2) \ So_tiet_cap
+                    Dim row As Integer = (t("Thu") + 2 - first) * 3 * So_cap_tiet_ca + cap, col As String = "T." & t("ID_kh_tuan").ToString
+                    If dt.Columns.Contains(col) AndAlso row >= 0 AndAlso row < dt.Rows.Count AndAlso cap < 3 * So_cap_tiet_ca Then
+                        dt.Rows(row)(col) = t("Ky_hieu") & " " & t("Ten_lop") & If(t("Loai_tiet") = 1, vbLf, "")
+                    End If
+                Next
+            Next
             For Each sk As DataRow In DataAccess.GetDataTable("SELECT s.ID_kh_tuan, s.Thu, s.Tiet, s.Mo_ta FROM tkbLichNgoaiKhoa s JOIN tkbKeHoachTuan b ON b.ID_kh_tuan = s.ID_kh_tuan" &
                     " WHERE b.ID_kh = @p0 AND s.ID_cb = @p1", ID_kh, CInt(ID_cb)).Rows
                 Dim col As String = "T." & sk("ID_kh_tuan").ToString, row As Integer = (sk("Thu") + 2 - first) * 3 * So_cap_tiet_ca + sk("Tiet")
