@@ -78,7 +78,7 @@ Public Class KeHoachPhanGiaoVienTests
         Using fs As New FileStream(xlsx, FileMode.Open)
             Dim sheet As ISheet = WorkbookFactory.Create(fs).GetSheetAt(0)
             Assert.Equal(6, sheet.LastRowNum)
-            Assert.Equal({"L0" & s.Tag, "M1" & s.Tag, "40"}, sheet.GetRow(2).Cells.Skip(1).Take(4).Where(Function(c, i) i <> 2).Select(Function(c) c.ToString))
+            Assert.Equal({"L0" & s.Tag, "M1" & s.Tag, "40", "Giáo viên 1" & s.Tag}, sheet.GetRow(2).Cells.Skip(1).Take(5).Where(Function(c, i) i <> 2).Select(Function(c) c.ToString))
         End Using
     End Sub
 End Class

@@ -21,7 +21,8 @@ Namespace GarviLin.UniLibrary
     End Class
 
     ''' <summary>Writes a grid's visible columns to an Excel file the user picks: the titles first,
-    ''' then from startRow/startCol (1-based) the column headers and the rows.</summary>
+    ''' then from startRow/startCol (1-based) the column headers and the rows (a drop-down column's
+    ''' shown text).</summary>
     Public Class ExportToExcel
         ''' <summary>True writes the older .xls format, False .xlsx.</summary>
         Public OfficeXP As Boolean = False
@@ -31,10 +32,21 @@ Namespace GarviLin.UniLibrary
             Dim cols As List(Of DataGridViewColumn) = grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).ToList
             rows.Add(cols.Select(Function(c) CObj(c.HeaderText)).ToArray)
             For Each r As DataGridViewRow In grid.Rows
-                If Not r.IsNewRow AndAlso r.Visible Then rows.Add(cols.Select(Function(c) r.Cells(c.Index).Value).ToArray)
+                If Not r.IsNewRow AndAlso r.Visible Then rows.Add(cols.Select(Function(c) Shown(c, r.Cells(c.Index).Value)).ToArray)
             Next
             Save(rows, titles, startRow, startCol, fontName, fontSize)
         End Sub
+
+        ''' <summary>A drop-down column's text for the value (the value when its list lacks it).</summary>
+        Private Shared Function Shown(ByVal c As DataGridViewColumn, ByVal v As Object) As Object
+            Dim cb As DataGridViewComboBoxColumn = TryCast(c, DataGridViewComboBoxColumn)
+            If cb Is Nothing OrElse cb.DataSource Is Nothing Then Return v
+            For Each item As Object In CType(ListBindingHelper.GetList(cb.DataSource), IEnumerable)
+                Dim props As System.ComponentModel.PropertyDescriptorCollection = System.ComponentModel.TypeDescriptor.GetProperties(item)
+                If Object.Equals(props(cb.ValueMember).GetValue(item), v) Then Return props(cb.DisplayMember).GetValue(item)
+            Next
+            Return v
+        End Function
 
         ''' <summary>Every row of the grid, fixed rows included, in its visible columns.</summary>
         Public Sub ExportFromC1flexgridToExcel(ByVal grid As C1.Win.C1FlexGrid.C1FlexGrid, ByVal titles As ArrayList, ByVal startRow As Integer, ByVal startCol As Integer, ByVal flag As Boolean, ByVal fontName As String, ByVal fontSize As Integer, ByVal s1 As String, ByVal s2 As String)
