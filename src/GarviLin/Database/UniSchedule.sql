@@ -217,6 +217,11 @@ CREATE TABLE IF NOT EXISTS tkbKeHoachMon (
     ModifyDate timestamp
 );
 
+-- Columns added since these tables were first made (a database made before gets them here).
+ALTER TABLE tkbKeHoachNam ADD COLUMN IF NOT EXISTS Tu_ngay date;
+ALTER TABLE tkbKeHoachNam ADD COLUMN IF NOT EXISTS Den_ngay date;
+ALTER TABLE tkbBoMon ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+
 -- Plan weeks of a year plan: week Tuan_thu of plan ID_kh, its dates (Monday to Sunday, the
 -- first one may be shorter). Weeks up to 26 belong to term 1, later ones to term 2.
 CREATE TABLE IF NOT EXISTS tkbKeHoachTuan (
