@@ -80,6 +80,7 @@ Public Class frmChuongTrinhDaoTaoGanLop
 
     Private Sub btnUpdateCTDT_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateCTDT.Click
         Try
+            grdViewLop.EndEdit()
             Dim dv As DataView = grdViewLop.DataSource
             Dim idx As Integer = mclsCTDT.Tim_idx(mID_dt)
             Dim loopTo As Integer

@@ -27,9 +27,13 @@ Public Class ChuongTrinhDaoTaoTests
                                                           Dim dv As DataView = f.grdViewLop.DataSource
                                                           Assert.Equal({"L0" & s.Tag & "|True", "L1" & s.Tag & "|True", "L2" & s.Tag & "|False"},
                                                                        dv.Cast(Of DataRowView).Select(Function(r) r("Ten_lop") & "|" & r("Chon")))
-                                                          f.chkAll1.Checked = True
-                                                          Assert.Equal({"Đã cập nhật thành công !"}, Messages(Sub() f.cmdSave.PerformClick()))
+                                                          ' L2 ticked in its cell, still being edited, then pushed and saved.
+                                                          f.grdViewLop.CurrentCell = f.grdViewLop.Rows(2).Cells("Chon")
+                                                          f.grdViewLop.BeginEdit(True)
+                                                          CType(f.grdViewLop.CurrentCell, DataGridViewCheckBoxCell).EditingCellFormattedValue = True
+                                                          f.grdViewLop.NotifyCurrentCellDirty(True)
                                                           Assert.Equal({"Cập nhật chương trình đào tạo ở bảng điểm thành công !"}, Messages(Sub() f.btnUpdateCTDT.PerformClick()))
+                                                          Assert.Equal({"Đã cập nhật thành công !"}, Messages(Sub() f.cmdSave.PerformClick()))
                                                           f.cmdClose.PerformClick()
                                                       End Sub, Sub() Item(main, main.mnuChuongTrinhDaoTaoGanLop, s).PerformClick())
             main.mnuKeHoach.HideDropDown()
