@@ -20,15 +20,18 @@ Public Class frmMain
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
         Me.Close()
     End Sub
+
     Private Sub mnuLapKeHoachNam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLapKeHoachNam.Click
         Dim frm As New frmLapKeHoachNamCreate
         frm.ShowDialog(New GarviLin.BLL.Business.KeHoachLop_BLL)
     End Sub
+
     Private Sub mnuLichNgoaiKhoaGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLichNgoaiKhoaGiaoVien.Click
         Dim frm As New frmLichNgoaiKhoaGiaoVien
         frm.MdiParent = Me
         frm.Show()
     End Sub
+
     ''' <summary>Lists the curricula under the two curriculum items each time the menu opens;
     ''' choosing one opens that screen for it.</summary>
     Private Sub mnuKeHoach_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuKeHoach.DropDownOpening
@@ -56,11 +59,13 @@ Public Class frmMain
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
+
     Private Sub mnuKeHoachPhanGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachPhanGiaoVien.Click
         Dim frm As New frmKeHoachPhanGiaoVien
         frm.MdiParent = Me
         frm.Show()
     End Sub
+
     Private Sub mnuThongKeGioGiang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThongKeGioGiang.Click
         Dim frm As New frmThongKeGioGiang
         frm.MdiParent = Me

@@ -7,6 +7,7 @@ Namespace GarviLin.BLL.Business
         Public Function DanhMuc_Load(ByVal Table As String, ByVal ID As String, ByVal Name As String) As DataTable
             Return DataAccess.GetDataTable("SELECT " & ID & ", " & Name & " FROM " & Table & " ORDER BY " & ID)
         End Function
+
         ''' <summary>The rows of a catalogue query.</summary>
         Public Function DanhMuc_Load(ByVal sql As String) As DataTable
             Return DataAccess.GetDataTable(sql)

@@ -49,6 +49,7 @@ Namespace GarviLin.Entity.Entity
         Public Sua As Integer
         Public Xoa As Integer
     End Class
+
     ''' <summary>A week of a year plan (tkbKeHoachTuan).</summary>
     Public Class KeHoachTuan
         Public ID_kh_tuan As Integer

@@ -8,6 +8,7 @@ Namespace GarviLin.BLL.Business
             Return DataAccess.GetDataTable("SELECT false AS ""Chon"", g.Ma_cb, g.Ho_ten, g.ID_cb, coalesce(b.ID_bm, 0) AS ""ID_bm""" &
                 " FROM tkbGiaoVien g LEFT JOIN tkbBoMonGiangVien b ON b.ID_cb = g.ID_cb WHERE NOT g.Not_active ORDER BY g.Ma_cb, b.ID_bm")
         End Function
+
         Private ReadOnly mDang_day As Boolean
 
         Public Sub New()

@@ -7,6 +7,7 @@ Namespace GarviLin.BLL.Business
         Public Function Load_KeHoachNam_List() As DataTable
             Return DataAccess.GetDataTable("SELECT ID_kh, Nam_hoc FROM tkbKeHoachNam ORDER BY Nam_hoc")
         End Function
+
         ''' <summary>The ID_kh of the year plan of Nam_hoc; 0 when there is none.</summary>
         Public Function CheckExist_tkbKeHoachNam(ByVal Nam_hoc As String) As Integer
             Dim v As Object = DataAccess.ExecuteScalar("SELECT ID_kh FROM tkbKeHoachNam WHERE Nam_hoc = @p0 ORDER BY ID_kh LIMIT 1", Nam_hoc)

@@ -29,6 +29,7 @@ Namespace GarviLin.BLL.Business
         Public Sub Update_KeHoachMon_GiaoVien(ByVal ID_kh_mon As Integer, ByVal ID_cb As Integer)
             DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachMon SET ID_cb = @p1 WHERE ID_kh_mon = @p0", ID_kh_mon, ID_cb)
         End Sub
+
         ''' <summary>The subjects of curriculum ID_dt in order: Chon False, ID_mon, STT_mon, Ten_mon,
         ''' So_hoc_trinh, the periods (Tong_so_tiet, Ly_thuyet, Thuc_hanh, Bai_tap, Bai_tap_lon,
         ''' Thuc_tap), So_top, Kien_thuc (the knowledge block's ID), Ky_thu (the curriculum's term).</summary>

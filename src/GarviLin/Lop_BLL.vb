@@ -46,11 +46,12 @@ Namespace GarviLin.BLL.Business
         Public Function Khoa_hoc() As DataTable
             Return DataAccess.GetDataTable("SELECT Khoa_hoc, CAST(Khoa_hoc AS varchar) AS ""Ten_khoa_hoc"" FROM svKhoaHoc ORDER BY Khoa_hoc")
         End Function
-        ''' <summary>The classes still studying of hệ, khoa, khóa học and chuyên ngành (0 = any), by
+
+        ''' <summary>The classes of hệ, khoa, khóa học and chuyên ngành (0 = any), graduated ones too, by
         ''' name: ID_dt (0 for none), Chon False, ID_lop, Ten_lop, Nien_khoa.</summary>
         Public Function Danh_sach_lop(ByVal ID_he As Integer, ByVal ID_khoa As Integer, ByVal Khoa_hoc As Integer, ByVal ID_chuyen_nganh As Integer) As DataTable
             Return DataAccess.GetDataTable("SELECT coalesce(l.ID_dt, 0) AS ID_dt, false AS ""Chon"", l.ID_lop, l.Ten_lop, l.Nien_khoa FROM svLop l" &
-                " WHERE l.Ra_truong = 0 AND (@p0 = 0 OR l.ID_he = @p0) AND (@p1 = 0 OR l.ID_khoa = @p1) AND (@p2 = 0 OR l.Khoa_hoc = @p2)" &
+                " WHERE (@p0 = 0 OR l.ID_he = @p0) AND (@p1 = 0 OR l.ID_khoa = @p1) AND (@p2 = 0 OR l.Khoa_hoc = @p2)" &
                 " AND (@p3 = 0 OR l.ID_chuyen_nganh = @p3)" & DkLop & " ORDER BY l.Ten_lop, l.ID_lop", ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh)
         End Function
     End Class

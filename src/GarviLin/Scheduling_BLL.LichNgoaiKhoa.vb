@@ -13,7 +13,8 @@ Namespace GarviLin.BLL.Business
         ''' plan ID_kh (term 1 weeks 1-26, term 2 from week 24): one row per day Thu (from the
         ''' parameters Thu_bat_dau to Thu_ket_thuc), shift Ca (0-2) and period pair Tiet of the
         ''' day (from 1), then one column "T.ID_kh_tuan" per week: the lecturer's timetable session
-        ''' or event there, NULL where there is none.</summary>
+        ''' or event there, NULL where there is none. Loai is SK_giao_vien, the one kind of calendar
+        ''' kept; the plan ID_kh names the year.</summary>
         Public Function LoadLichNgoaiKhoa(ByVal Loai As eLOAI_SK, ByVal ID_kh As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_cb As Object) As DataTable
             Dim dt As New DataTable
             dt.Columns.Add("Thu", GetType(Integer))
