@@ -22,18 +22,24 @@ Partial Class frmMain
         Me.mnuKeHoach = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPhanBoCaHoc = New System.Windows.Forms.ToolStripMenuItem
-        Me.mnuThoiKhoaBieu = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuTKB = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuQuanLyDoiBuGio = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDanhMuc = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThemGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuSuaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuKeHoachKyHieu = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuLapKeHoachNam = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuLichNgoaiKhoaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuChungChiAddMonHoc = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuChuongTrinhDaoTaoGanLop = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuKeHoachPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuThongKeGioGiang = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
         'MenuStrip
         '
-        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong, Me.mnuDanhMuc, Me.mnuKeHoach, Me.mnuThoiKhoaBieu})
+        Me.MenuStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuHeThong, Me.mnuDanhMuc, Me.mnuKeHoach, Me.mnuTKB})
         Me.MenuStrip.Name = "MenuStrip"
         '
         'mnuHeThong
@@ -61,7 +67,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPhanGiaoVien, Me.mnuPhanBoCaHoc})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuKeHoachPhanGiaoVien, Me.mnuPhanGiaoVien, Me.mnuPhanBoCaHoc, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien, Me.mnuThongKeGioGiang})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -75,11 +81,11 @@ Partial Class frmMain
         Me.mnuPhanBoCaHoc.Name = "mnuPhanBoCaHoc"
         Me.mnuPhanBoCaHoc.Text = "Phân bổ ca học cho lớp"
         '
-        'mnuThoiKhoaBieu
+        'mnuTKB
         '
-        Me.mnuThoiKhoaBieu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuQuanLyDoiBuGio})
-        Me.mnuThoiKhoaBieu.Name = "mnuThoiKhoaBieu"
-        Me.mnuThoiKhoaBieu.Text = "Thời khóa biểu"
+        Me.mnuTKB.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuQuanLyDoiBuGio})
+        Me.mnuTKB.Name = "mnuTKB"
+        Me.mnuTKB.Text = "Thời khóa biểu"
         '
         'mnuQuanLyDoiBuGio
         '
@@ -109,6 +115,35 @@ Partial Class frmMain
         '
         Me.mnuKeHoachKyHieu.Name = "mnuKeHoachKyHieu"
         Me.mnuKeHoachKyHieu.Text = "Kế hoạch ký hiệu"
+        'mnuLapKeHoachNam
+        '
+        Me.mnuLapKeHoachNam.Name = "mnuLapKeHoachNam"
+        Me.mnuLapKeHoachNam.Text = "Lập kế hoạch năm học"
+        '
+        'mnuLichNgoaiKhoaGiaoVien
+        '
+        Me.mnuLichNgoaiKhoaGiaoVien.Name = "mnuLichNgoaiKhoaGiaoVien"
+        Me.mnuLichNgoaiKhoaGiaoVien.Text = "Lịch ngoại khoá của giáo viên"
+        '
+        'mnuChungChiAddMonHoc
+        '
+        Me.mnuChungChiAddMonHoc.Name = "mnuChungChiAddMonHoc"
+        Me.mnuChungChiAddMonHoc.Text = "Môn học chứng chỉ của chương trình đào tạo"
+        '
+        'mnuChuongTrinhDaoTaoGanLop
+        '
+        Me.mnuChuongTrinhDaoTaoGanLop.Name = "mnuChuongTrinhDaoTaoGanLop"
+        Me.mnuChuongTrinhDaoTaoGanLop.Text = "Gán lớp cho chương trình đào tạo"
+        '
+        'mnuKeHoachPhanGiaoVien
+        '
+        Me.mnuKeHoachPhanGiaoVien.Name = "mnuKeHoachPhanGiaoVien"
+        Me.mnuKeHoachPhanGiaoVien.Text = "Kế hoạch phân giáo viên theo học kỳ"
+        '
+        'mnuThongKeGioGiang
+        '
+        Me.mnuThongKeGioGiang.Name = "mnuThongKeGioGiang"
+        Me.mnuThongKeGioGiang.Text = "Thống kê giờ giảng của giáo viên"
         '
         'frmMain
         '
@@ -133,10 +168,16 @@ Partial Class frmMain
     Friend WithEvents mnuKeHoach As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPhanBoCaHoc As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents mnuThoiKhoaBieu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTKB As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuQuanLyDoiBuGio As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDanhMuc As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThemGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSuaGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuKeHoachKyHieu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLapKeHoachNam As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLichNgoaiKhoaGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChungChiAddMonHoc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuChuongTrinhDaoTaoGanLop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKeHoachPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThongKeGioGiang As System.Windows.Forms.ToolStripMenuItem
 End Class

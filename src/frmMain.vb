@@ -27,6 +27,17 @@ Public Class frmMain
         frm.Show()
     End Sub
 
+    Private Sub mnuLapKeHoachNam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLapKeHoachNam.Click
+        Dim frm As New frmLapKeHoachNamCreate
+        frm.ShowDialog(New GarviLin.BLL.Business.KeHoachLop_BLL)
+    End Sub
+
+    Private Sub mnuLichNgoaiKhoaGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLichNgoaiKhoaGiaoVien.Click
+        Dim frm As New frmLichNgoaiKhoaGiaoVien
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
+
     Private Sub mnuQuanLyDoiBuGio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuQuanLyDoiBuGio.Click
         Dim frm As New frmQuanLyDoiBuGio
         frm.MdiParent = Me
@@ -67,5 +78,45 @@ Public Class frmMain
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
+    End Sub
+
+    ''' <summary>Lists the curricula under the two curriculum items each time the menu opens;
+    ''' choosing one opens that screen for it.</summary>
+    Private Sub mnuKeHoach_DropDownOpening(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuKeHoach.DropDownOpening
+        Try
+            Dim clsCTDT As New GarviLin.BLL.Business.ChuongTrinhDaoTao_BLL
+            mnuChuongTrinhDaoTaoGanLop.DropDownItems.Clear()
+            mnuChungChiAddMonHoc.DropDownItems.Clear()
+            For i As Integer = 0 To clsCTDT.Count - 1
+                Dim ct As GarviLin.Entity.Entity.ChuongTrinhDaoTao = clsCTDT.get_ChuongTrinhDaoTao(i)
+                mnuChuongTrinhDaoTaoGanLop.DropDownItems.Add(ct.Ten_chuong_trinh, Nothing, Sub()
+                                                                                              Dim frm As New frmChuongTrinhDaoTaoGanLop
+                                                                                              frm.ShowDialog(clsCTDT, ct.ID_he, ct.ID_khoa, ct.Khoa_hoc, ct.ID_chuyen_nganh, ct.ID_dt)
+                                                                                          End Sub)
+                mnuChungChiAddMonHoc.DropDownItems.Add(ct.Ten_chuong_trinh, Nothing, Sub()
+                                                                                        Dim frm As New frmChungChiAddMonHoc
+                                                                                        frm.clsCTDT = clsCTDT
+                                                                                        frm.mID_he = ct.ID_he
+                                                                                        frm.mID_khoa = ct.ID_khoa
+                                                                                        frm.mKhoa_hoc = ct.Khoa_hoc
+                                                                                        frm.mID_chuyen_nganh = ct.ID_chuyen_nganh
+                                                                                        frm.ShowDialog()
+                                                                                    End Sub)
+            Next
+        Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        End Try
+    End Sub
+
+    Private Sub mnuKeHoachPhanGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachPhanGiaoVien.Click
+        Dim frm As New frmKeHoachPhanGiaoVien
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
+
+    Private Sub mnuThongKeGioGiang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThongKeGioGiang.Click
+        Dim frm As New frmThongKeGioGiang
+        frm.MdiParent = Me
+        frm.Show()
     End Sub
 End Class

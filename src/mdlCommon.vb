@@ -104,4 +104,20 @@ Public Module mdlCommon
     Public Sub Add_Namhoc(ByVal cmb As ComboBox)
         FillCombo(cmb, New GarviLin.BLL.Business.KeHoachLop_BLL().Load_KeHoachNam_List, "ID_kh", "Nam_hoc")
     End Sub
+    ''' <summary>School years "Y-(Y+1)" from five years back to five ahead; the current
+    ''' one (this calendar year's) is selected.</summary>
+    Public Sub FillComboNamhoc(ByVal cmb As ComboBox)
+        cmb.DataSource = Nothing
+        cmb.Items.Clear()
+        For y As Integer = Today.Year - 5 To Today.Year + 5
+            cmb.Items.Add(y.ToString & "-" & (y + 1).ToString)
+        Next
+        cmb.SelectedItem = Today.Year.ToString & "-" & (Today.Year + 1).ToString
+    End Sub
+    ''' <summary>The terms "1", "2", none selected; read back as SelectedIndex + 1.</summary>
+    Public Sub FillComboHocky(ByVal cmb As ComboBox)
+        cmb.DataSource = Nothing
+        cmb.Items.Clear()
+        cmb.Items.AddRange(New Object() {"1", "2"})
+    End Sub
 End Module

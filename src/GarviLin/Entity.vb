@@ -97,4 +97,44 @@ Namespace GarviLin.Entity.Entity
         Public txtColorName As String = ""
         Public Hoc_van_hoa As Boolean
     End Class
+
+    ''' <summary>A week of a year plan (tkbKeHoachTuan).</summary>
+    Public Class KeHoachTuan
+        Public ID_kh_tuan As Integer
+        Public Tuan_thu As Integer
+        Public Tu_ngay As Date
+        Public Den_ngay As Date
+    End Class
+
+    ''' <summary>Whose calendar an event belongs to.</summary>
+    Public Enum eLOAI_SK
+        SK_giao_vien = 1
+    End Enum
+
+    ''' <summary>A lecturer's extra-curricular event: week, day (0 = Monday), period pair
+    ''' (0-based), periods, description.</summary>
+    Public Class Sukien_gv
+        Public ID_kh_tuan As Integer
+        Public Thu As Integer
+        Public Tiet As Integer
+        Public ID_cb As Integer
+        Public So_tiet As Integer
+        Public Mo_ta As String = ""
+    End Class
+    ''' <summary>A curriculum (svChuongTrinhDaoTao): its hệ, khoa, khóa học, chuyên ngành, a
+    ''' name made of theirs, and its detail.</summary>
+    Public Class ChuongTrinhDaoTao
+        Public ID_dt As Integer
+        Public ID_he As Integer
+        Public ID_khoa As Integer
+        Public Khoa_hoc As Integer
+        Public ID_chuyen_nganh As Integer
+        Public Ten_chuong_trinh As String = ""
+        Public ChuongTrinhDaoTaoChiTiet As New ChuongTrinhDaoTaoChiTiet
+    End Class
+
+    ''' <summary>What the forms mark on a curriculum's detail.</summary>
+    Public Class ChuongTrinhDaoTaoChiTiet
+        Public Khong_tinh_TBCHT As Boolean
+    End Class
 End Namespace

@@ -53,5 +53,13 @@ Namespace GarviLin.BLL.Business
         Public Sub Update_MonGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_mon As Integer, ByVal So_luong As Integer)
             DataAccess.ExecuteNonQuery("UPDATE tkbMonGiaoVien SET So_luong = @p3 WHERE Hoc_ky = @p0 AND Nam_hoc = @p1 AND ID_mon = @p2", Hoc_ky, Nam_hoc, ID_mon, So_luong)
         End Sub
+        ''' <summary>The subjects of curriculum ID_dt in order: Chon False, ID_mon, STT_mon, Ten_mon,
+        ''' So_hoc_trinh, the periods (Tong_so_tiet, Ly_thuyet, Thuc_hanh, Bai_tap, Bai_tap_lon,
+        ''' Thuc_tap), So_top, Kien_thuc (the knowledge block's ID), Ky_thu (the curriculum's term).</summary>
+        Public Function ChuongtrinhDaotao_ChiTiet(ByVal ID_dt As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT false AS ""Chon"", c.ID_mon, c.STT_mon, m.Ten_mon, c.So_hoc_trinh, c.Tong_so_tiet, c.Ly_thuyet, c.Thuc_hanh," &
+                " c.Bai_tap, c.Bai_tap_lon, c.Thuc_tap, c.So_top, c.ID_kien_thuc AS ""Kien_thuc"", c.Ky_thu FROM svChuongTrinhDaoTaoChiTiet c" &
+                " JOIN tkbMonHoc m ON m.ID_mon = c.ID_mon WHERE c.ID_dt = @p0 ORDER BY c.Ky_thu, c.STT_mon, c.ID_mon", ID_dt)
+        End Function
     End Class
 End Namespace
