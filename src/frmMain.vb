@@ -20,4 +20,10 @@ Public Class frmMain
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
         Me.Close()
     End Sub
+
+    Private Sub mnuThoiKhoaBieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoiKhoaBieu.Click
+        Dim frm As New frmThoiKhoaBieuMain
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
 End Class

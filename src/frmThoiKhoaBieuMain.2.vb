@@ -248,7 +248,7 @@ Partial Public Class frmThoiKhoaBieuMain
             If us4 Is Nothing Then Exit Sub
             ' The previous week is built only after week 1. Otherwise us_truoc keeps its earlier
             ' value when passed to Algo.
-            If tuan_thu > 1 Then us_truoc = New Scheduling_BLL(tuan_no - 1, CInt(Hoc_ky), Nam_hoc, tuan_thu, gobjUser.ID_khoa)
+            If tuan_thu > 1 Then us_truoc = New Scheduling_BLL(tuan_no - 1, CInt(Hoc_ky), Nam_hoc, tuan_thu - 1, gobjUser.ID_khoa)
 
             Dim frm As frmTKB_sapxep_auto_lop = New frmTKB_sapxep_auto_lop
             frm.ShowDialog()

@@ -91,4 +91,19 @@ Public Module mdlCommon
         Dim cmb As ComboBox = TryCast(frm.ActiveControl, ComboBox)
         If cmb IsNot Nothing Then cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
     End Sub
+    ''' <summary>The named cell styles the timetable grids use: Fixed_Style, Normal_Style (empty
+    ''' slot), LyThuyet_Style / ThucHanh_Style (theory / practice session), Chon_Style (cut cell).</summary>
+    Public Sub Flexgrid_setup(ByVal fg As C1.Win.C1FlexGrid.C1FlexGrid)
+        Dim f As New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
+        Dim backs() As Color = {Color.FromName("Control"), Color.Azure, Color.CornflowerBlue, Color.Peru, Color.Tomato}
+        Dim names() As String = {"Fixed_Style", "Normal_Style", "LyThuyet_Style", "ThucHanh_Style", "Chon_Style"}
+        For i As Integer = 0 To names.Length - 1
+            Dim cs As C1.Win.C1FlexGrid.CellStyle = fg.Styles.Add(names(i))
+            cs.BackColor = backs(i)
+            cs.ForeColor = If(i >= 2, Color.White, Color.Black)
+            cs.Font = If(i = 0, New Font("Arial", 8, FontStyle.Bold), f)
+            cs.WordWrap = True
+            cs.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
+        Next
+    End Sub
 End Module

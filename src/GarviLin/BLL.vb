@@ -45,6 +45,18 @@ Namespace GarviLin.BLL.Business
             Dim v As Object = DataAccess.ExecuteScalar("SELECT Gia_tri FROM htThamSoHeThong WHERE ID_tham_so=@p0", ID_tham_so)
             Return If(v Is Nothing OrElse IsDBNull(v), "", v.ToString)
         End Function
+
+        Public Sub New()
+        End Sub
+
+        ''' <summary>The same; the mode is always 1 (every parameter).</summary>
+        Public Sub New(ByVal mode As Integer)
+        End Sub
+
+        ''' <summary>Every parameter: ID_tham_so, Gia_tri.</summary>
+        Public Function Load_ThamSoHeThong() As DataTable
+            Return DataAccess.GetDataTable("SELECT ID_tham_so, Gia_tri FROM htThamSoHeThong ORDER BY ID_tham_so")
+        End Function
     End Class
     ''' <summary>Report definitions stored under their names (htReport).</summary>
     Public Class ReportView_BLL

@@ -7,5 +7,10 @@ Namespace GarviLin.BLL.Business
         Public Function DanhMuc_Load(ByVal Table As String, ByVal ID As String, ByVal Name As String) As DataTable
             Return DataAccess.GetDataTable("SELECT " & ID & ", " & Name & " FROM " & Table & " ORDER BY " & ID)
         End Function
+
+        ''' <summary>Runs a whole SELECT written by the form.</summary>
+        Public Function LoadDanhMuc(ByVal sql As String) As DataTable
+            Return DataAccess.GetDataTable(sql)
+        End Function
     End Class
 End Namespace

@@ -104,6 +104,16 @@ Namespace My.Resources
                 Return Image("Save")
             End Get
         End Property
+        Friend ReadOnly Property HosoSV() As Global.System.Drawing.Bitmap
+            Get
+                Return Image("HosoSV")
+            End Get
+        End Property
+        Friend ReadOnly Property ThongKe() As Global.System.Drawing.Bitmap
+            Get
+                Return Image("ThongKe")
+            End Get
+        End Property
         Friend ReadOnly Property Search() As Global.System.Drawing.Bitmap
             Get
                 Return Image("Search")

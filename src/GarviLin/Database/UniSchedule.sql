@@ -213,3 +213,82 @@ CREATE TABLE IF NOT EXISTS tkbKeHoachMon (
     ModifyUserName varchar(50) NOT NULL DEFAULT '',
     ModifyDate timestamp
 );
+
+-- Plan weeks of a year plan (also owned by issue 7): week Tuan_thu of plan ID_kh, its dates.
+-- Weeks up to 26 belong to term 1, later ones to term 2.
+CREATE TABLE IF NOT EXISTS tkbKeHoachTuan (
+    ID_kh_tuan serial PRIMARY KEY,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    Tuan_thu integer NOT NULL,
+    Tu_ngay date NOT NULL,
+    Den_ngay date NOT NULL
+);
+
+-- Buildings and rooms (also owned by issue 8).
+CREATE TABLE IF NOT EXISTS tkbToaNha (
+    ID_nha serial PRIMARY KEY,
+    Ten_nha varchar(100) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbPhongHoc (
+    ID_phong serial PRIMARY KEY,
+    Ten_phong varchar(100) NOT NULL,
+    ID_nha integer NOT NULL DEFAULT 0
+);
+
+-- Plan symbols (also owned by issue 6), each class's symbol per week and the whole-school days
+-- off (also owned by the year-plan work): read by the term prints of the timetable.
+CREATE TABLE IF NOT EXISTS tkbKeHoachKyHieu (
+    Ky_hieu varchar(20) PRIMARY KEY,
+    Ten_ky_hieu varchar(100) NOT NULL DEFAULT '',
+    Hoc_van_hoa boolean NOT NULL DEFAULT false
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachLop (
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    ID_lop integer NOT NULL REFERENCES svLop,
+    Tuan_thu integer NOT NULL,
+    Ky_hieu varchar(20) NOT NULL,
+    PRIMARY KEY (ID_kh, ID_lop, Tuan_thu)
+);
+CREATE TABLE IF NOT EXISTS tkbNgayNghiToanTruong (
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    Tuan_thu integer NOT NULL,
+    Ngay_nghi date NOT NULL,
+    PRIMARY KEY (ID_kh, Ngay_nghi)
+);
+
+-- The timetable (thời khóa biểu): one row per placed session of a plan row in a plan week and
+-- class. Thu 0 = Monday; Tu_tiet the first period of the day (1-based); Loai_tiet 0 theory,
+-- 1 practice; Top_thu the practice group.
+CREATE TABLE IF NOT EXISTS tkbThoiKhoaBieu (
+    ID_tkb serial PRIMARY KEY,
+    ID_kh_tuan integer NOT NULL REFERENCES tkbKeHoachTuan ON DELETE CASCADE,
+    Tuan_thu integer NOT NULL,
+    ID_kh_mon integer NOT NULL REFERENCES tkbKeHoachMon ON DELETE CASCADE,
+    Buoi integer NOT NULL,
+    ID_lop integer NOT NULL,
+    ID_lop_gep integer NOT NULL DEFAULT 0,
+    ID_mon integer NOT NULL,
+    ID_cb integer NOT NULL DEFAULT 0,
+    ID_phong integer NOT NULL DEFAULT 0,
+    Thu integer NOT NULL,
+    Tu_tiet integer NOT NULL,
+    So_tiet integer NOT NULL,
+    Loai_tiet integer NOT NULL DEFAULT 0,
+    Top_thu integer NOT NULL DEFAULT 0
+);
+CREATE INDEX IF NOT EXISTS tkbThoiKhoaBieu_tuan ON tkbThoiKhoaBieu (ID_kh_tuan, ID_lop);
+
+-- Merged classes (also owned by issue 8): the plan rows with this ID_lop_gep are taught together.
+CREATE TABLE IF NOT EXISTS tkbLopGep (
+    ID_lop_gep serial PRIMARY KEY,
+    Ten_lop_gep varchar(200) NOT NULL,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
+    Hoc_ky integer NOT NULL,
+    Nam_hoc varchar(20) NOT NULL
+);
+
+-- Report definitions of the timetable's prints (the shown week; a class's term).
+INSERT INTO htReport (Ten_bao_cao, Noi_dung)
+    SELECT n, format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', n)
+    FROM unnest(ARRAY['ThoiKhoaBieuTuan', 'ThoiKhoaBieuLopHocKy']) AS n
+ON CONFLICT DO NOTHING;

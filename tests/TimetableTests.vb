@@ -1,0 +1,180 @@
+Imports System.Reflection
+Imports C1.Win.C1FlexGrid
+Imports GarviLin.DAL
+
+''' <summary>J34–J36: the weekly timetable frmThoiKhoaBieuMain from the main menu, on a year plan
+''' with three weeks and a term plan of six classes, ten subjects, five lecturers and four rooms.</summary>
+<Collection("db")>
+Public Class TimetableTests
+    Private Tag As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+    Private ID_kh As Integer
+    Private tuan(2) As Integer
+
+    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+        Return CInt(DataAccess.ExecuteScalar(sql, values))
+    End Function
+
+    ''' <summary>L0–L3 study in the morning, L4–L5 in the afternoon; L0 and L1 take M9 together as
+    ''' a merged class. 21 sessions a week.</summary>
+    Public Sub New()
+        Using frm As New frmLogin
+            frm.Show()
+            Assert.Empty(SignIn(frm, "admin", "admin"))
+        End Using
+        DataAccess.ExecuteNonQuery("INSERT INTO svKhoaHoc (Khoa_hoc) VALUES (2023) ON CONFLICT DO NOTHING")
+        Dim he As Integer = Id("INSERT INTO svHe (Ten_he) VALUES (@p0) RETURNING ID_he", "He" & Tag)
+        Dim khoa As Integer = Id("INSERT INTO svKhoa (Ten_khoa) VALUES (@p0) RETURNING ID_khoa", "K" & Tag)
+        Dim cn As Integer = Id("INSERT INTO svChuyenNganh (Ma_chuyen_nganh, Chuyen_nganh) VALUES (@p0, @p0) RETURNING ID_chuyen_nganh", "CN" & Tag)
+        Dim lop(5), mon(9), gv(4), phong(3) As Integer
+        For i As Integer = 0 To 5
+            lop(i) = Id("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, Ca_hoc) VALUES (@p0, @p1, @p2, 2023, @p3, @p4) RETURNING ID_lop",
+                "L" & i & Tag, he, khoa, cn, If(i < 4, 0, 1))
+        Next
+        For i As Integer = 0 To 9
+            mon(i) = Id("INSERT INTO tkbMonHoc (Ky_hieu, Ten_mon) VALUES (@p0, @p1) RETURNING ID_mon", "M" & i & Tag, "Môn " & i & Tag)
+        Next
+        For i As Integer = 0 To 4
+            gv(i) = Id("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES (@p0, @p1) RETURNING ID_cb", "GV" & i & Tag, "Giáo viên " & i & Tag)
+        Next
+        Dim nha As Integer = Id("INSERT INTO tkbToaNha (Ten_nha) VALUES (@p0) RETURNING ID_nha", "Nhà " & Tag)
+        For i As Integer = 0 To 3
+            phong(i) = Id("INSERT INTO tkbPhongHoc (Ten_phong, ID_nha) VALUES (@p0, @p1) RETURNING ID_phong", "P" & i & Tag, nha)
+        Next
+        Dim Nam_hoc As String = "NH" & Tag
+        ID_kh = Id("INSERT INTO tkbKeHoachNam (Nam_hoc) VALUES (@p0) RETURNING ID_kh", Nam_hoc)
+        For w As Integer = 0 To 2
+            tuan(w) = Id("INSERT INTO tkbKeHoachTuan (ID_kh, Tuan_thu, Tu_ngay, Den_ngay) VALUES (@p0, @p1, @p2, @p3) RETURNING ID_kh_tuan",
+                ID_kh, w + 1, New Date(2024, 9, 2).AddDays(7 * w), New Date(2024, 9, 8).AddDays(7 * w))
+        Next
+        Dim gep As Integer = Id("INSERT INTO tkbLopGep (Ten_lop_gep, ID_mon, Hoc_ky, Nam_hoc) VALUES (@p0, @p1, 1, @p2) RETURNING ID_lop_gep", "G" & Tag, mon(9), Nam_hoc)
+        ' class, subject, periods a week, split, lecturer, room, merged class
+        Dim plan(,) As Object = {{0, 0, 6, "", 0, 0, 0}, {0, 1, 3, "", 1, 0, 0}, {0, 9, 3, "", 4, 3, gep},
+            {1, 0, 6, "", 0, 1, 0}, {1, 2, 5, "3-2", 2, 1, 0}, {1, 9, 3, "", 4, 3, gep},
+            {2, 3, 6, "", 1, 2, 0}, {2, 4, 3, "", 2, 2, 0}, {3, 5, 3, "", 3, 0, 0}, {3, 6, 6, "", 0, 2, 0},
+            {4, 7, 6, "", 3, 0, 0}, {4, 8, 3, "", 1, 1, 0}, {5, 7, 3, "", 3, 1, 0}, {5, 8, 6, "", 2, 2, 0}}
+        For k As Integer = 0 To plan.GetLength(0) - 1
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, So_tiet_tuan, Chia_cap_tiet, Tu_tuan, Den_tuan, Loai_gio, ID_cb, ID_phong, ID_lop_gep)" &
+                " VALUES (@p0, @p1, @p2, 1, @p3, @p4, @p5, 1, 3, 1, @p6, @p7, @p8)", lop(plan(k, 0)), mon(plan(k, 1)), ID_kh, Nam_hoc, plan(k, 2), plan(k, 3),
+                gv(plan(k, 4)), phong(plan(k, 5)), plan(k, 6))
+        Next
+    End Sub
+
+    ''' <summary>Opens the timetable from the main menu on week 2 of the plan.</summary>
+    Private Function Mo(ByVal main As frmMain) As frmThoiKhoaBieuMain
+        main.Show()
+        Assert.Empty(Messages(Sub() main.mnuThoiKhoaBieu.PerformClick()))
+        Dim f As frmThoiKhoaBieuMain = main.MdiChildren.OfType(Of frmThoiKhoaBieuMain).Single
+        Assert.Empty(Messages(Sub()
+                                  f.cmbNam_hoc.SelectedValue = ID_kh
+                                  f.cmbHoc_ky.SelectedIndex = 0
+                                  f.cmbTuan.SelectedValue = 2
+                              End Sub))
+        Return f
+    End Function
+
+    Private Sub XepTuDong(ByVal f As frmThoiKhoaBieuMain)
+        Dim seen As List(Of String) = Nothing
+        WithDialog(Of frmTKB_sapxep_auto_lop)(Sub(d)
+                                                   d.TreeViewLopCheck1.chkAll1.Checked = True
+                                                   d.cmdOK.PerformClick()
+                                               End Sub, Sub() seen = Messages(Sub() f.cmdSchedulingAuto.PerformClick()))
+        Assert.Equal({"Số lượng sự kiện chưa thể xếp lịch là : 0"}, seen)
+    End Sub
+
+    ''' <summary>Places stored in week w that share a slot with another session of the same class,
+    ''' lecturer or room (a merged class's sessions count once), or sit outside the class's shift.</summary>
+    Private Function Trung(ByVal w As Integer) As Integer
+        Dim n As Integer = 0
+        For Each col As String In {"ID_lop", "ID_cb", "ID_phong"}
+            n += Id("SELECT count(*) FROM (SELECT 1 FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0 GROUP BY " & col & ", Thu, Tu_tiet" &
+                " HAVING count(DISTINCT CASE WHEN ID_lop_gep > 0 AND '" & col & "' <> 'ID_lop' THEN -ID_lop_gep ELSE ID_tkb END) > 1) x", tuan(w))
+        Next
+        Return n + Id("SELECT count(*) FROM tkbThoiKhoaBieu t JOIN svLop l ON l.ID_lop = t.ID_lop WHERE t.ID_kh_tuan = @p0 AND (t.Tu_tiet - 1) / 6 <> l.Ca_hoc", tuan(w))
+    End Function
+
+    <Fact>
+    Public Sub Week_ShowsItsUnscheduledEventsAndCounter()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            Assert.Equal("21/21", f.lblNo.Text)
+            Assert.Equal(22, f.fgSuKien.Rows.Count)
+            Dim mons As List(Of String) = Enumerable.Range(1, 21).Select(Function(r) f.fgSuKien(r, "Ten_mon").ToString).ToList
+            Assert.Equal(2, mons.Where(Function(m) m = "Môn 2" & Tag).Count())
+            ' The class view lists the six classes, one row each, with nothing placed.
+            Assert.Equal(Enumerable.Range(0, 6).Select(Function(i) "L" & i & Tag), Enumerable.Range(2, f.fgLop.Rows.Count - 2).Select(Function(r) f.fgLop(r, 0).ToString))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AutoScheduling_PlacesEveryEventWithoutClashAndSavesWeekRanges()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            XepTuDong(f)
+            Assert.Equal("0/21", f.lblNo.Text)
+            Assert.Equal(21, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", tuan(1)))
+            Assert.Equal(0, Trung(1))
+            ' The merged class's two sessions share their slot.
+            Assert.Equal(1, Id("SELECT count(DISTINCT (Thu, Tu_tiet)) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0 AND ID_lop_gep > 0", tuan(1)))
+
+            ' Weeks 1 to 3 at once ("Chuyển TKB"): each week placed in full, week 3 keeping week 2's slots.
+            Dim seen As List(Of String) = Nothing
+            WithDialog(Of frmTKB_Chuyen)(Sub(d)
+                                             d.cmbTu_tuan.SelectedIndex = 0
+                                             d.cmbDen_tuan.SelectedIndex = 2
+                                             d.TreeViewLopCheck1.chkAll1.Checked = True
+                                             d.cmdOK.PerformClick()
+                                         End Sub, Sub() seen = Messages(Sub() f.cmdChuyenTKB.PerformClick()))
+            Assert.Equal({"Đã sắp xếp xong TKB các tuần !!!"}, seen)
+            For w As Integer = 0 To 2
+                Assert.Equal(21, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", tuan(w)))
+                Assert.Equal(0, Trung(w))
+            Next
+            Assert.Equal(0, Id("SELECT count(*) FROM tkbThoiKhoaBieu a JOIN tkbThoiKhoaBieu b ON b.ID_kh_mon = a.ID_kh_mon AND b.Buoi = a.Buoi" &
+                " WHERE a.ID_kh_tuan = @p0 AND b.ID_kh_tuan = @p1 AND (a.Thu, a.Tu_tiet) <> (b.Thu, b.Tu_tiet)", tuan(1), tuan(2)))
+        End Using
+    End Sub
+
+    ''' <summary>Raises the grid's KeyPress as the keyboard does.</summary>
+    Private Sub Phim(ByVal fg As C1FlexGrid, ByVal row As Integer, ByVal col As Integer, ByVal key As Char)
+        fg.Row = row
+        fg.Col = col
+        GetType(Control).GetMethod("OnKeyPress", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(fg, {New KeyPressEventArgs(key)})
+    End Sub
+
+    Private Function Cot(ByVal fg As C1FlexGrid, ByVal row As Integer, ByVal has As Func(Of String, Boolean)) As Integer
+        Return Enumerable.Range(fg.Cols.Fixed, fg.Cols.Count - fg.Cols.Fixed).First(Function(j) fg.Cols(j).Name.Contains(".") AndAlso has(If(fg(row, j), "").ToString))
+    End Function
+
+    <Fact>
+    Public Sub CutAndPaste_MovesAnEventInItsRowAndRefusesAClash()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            XepTuDong(f)
+            Dim fg As C1FlexGrid = f.fgLop
+            Dim r0 As Integer = Enumerable.Range(2, fg.Rows.Count - 2).First(Function(r) fg(r, 0).ToString = "L0" & Tag)
+            ' Môn 1 (Giáo viên 1) of L0 to an empty slot of L0's row.
+            Dim a As Integer = Cot(fg, r0, Function(s) s.StartsWith("Môn 1" & Tag)), b As Integer = Cot(fg, r0, Function(s) s = "")
+            Dim text As String = fg(r0, a).ToString
+            Phim(fg, r0, a, ChrW(24))
+            Assert.Equal({"Đã chuyển xong giữa 2 ô lịch !"}, Messages(Sub() Phim(fg, r0, b, ChrW(22))))
+            Assert.Equal(text, fg(r0, b))
+            Assert.Equal("", If(fg(r0, a), "").ToString)
+
+            ' Môn 0 of L0 (Giáo viên 0) onto the slot where Giáo viên 0 teaches L1: refused, nothing moves.
+            Dim r1 As Integer = Enumerable.Range(2, fg.Rows.Count - 2).First(Function(r) fg(r, 0).ToString = "L1" & Tag)
+            Dim c As Integer = Cot(fg, r1, Function(s) s.StartsWith("Môn 0" & Tag)), m As Integer = Cot(fg, r0, Function(s) s.StartsWith("Môn 0" & Tag))
+            Dim before As String = If(fg(r0, c), "").ToString
+            Phim(fg, r0, m, ChrW(24))
+            Dim refused As List(Of String) = Messages(Sub() Phim(fg, r0, c, ChrW(22)))
+            Assert.Single(refused)
+            Assert.StartsWith("Không chuyển được lịch giữa 2 ô lịch", refused(0))
+            Assert.Equal(before, If(fg(r0, c), "").ToString)
+
+            Assert.Equal({"Đã lưu thành công !"}, Messages(Sub() f.cmdSave.PerformClick()))
+            Assert.Equal(0, Trung(1))
+            Dim slot() As String = fg.Cols(b).Name.Split("."c)
+            Assert.Equal(1, Id("SELECT count(*) FROM tkbThoiKhoaBieu t JOIN tkbMonHoc m ON m.ID_mon = t.ID_mon WHERE t.ID_kh_tuan = @p0 AND m.Ten_mon = @p1 AND t.Thu = @p2 AND t.Tu_tiet = @p3",
+                tuan(1), "Môn 1" & Tag, CInt(slot(0)), CInt(slot(1)) * 3 + 1))
+        End Using
+    End Sub
+End Class
