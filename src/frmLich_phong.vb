@@ -1,12 +1,12 @@
 Imports GarviLin.BLL.Business
-''' <summary>Hand scheduling of the room on row i of the week's room view.</summary>
+''' <summary>Hand scheduling of the room on data row i (as last drawn) of the week's room view.</summary>
 Public Class frmLich_phong
     Inherits frmLich_su_kien
     Public Sub New(ByVal us4 As Scheduling_BLL, ByVal i As Integer, ByVal Ten_tuan As String)
         MyBase.New()
         us = us4
         mCot = "ID_phong"
-        mID = CInt(us4.Baocao_TKB_Phong().Rows(i)("STT"))
-        Me.Text = "Xếp lịch phòng " & us4.Baocao_TKB_Phong().Rows(i)("Ten_phong").ToString & " - " & Ten_tuan
+        mID = CInt(us4.Dong_phong(i)("STT"))
+        Me.Text = "Xếp lịch phòng " & us4.Dong_phong(i)("Ten_phong").ToString & " - " & Ten_tuan
     End Sub
 End Class

@@ -87,14 +87,12 @@ Partial Public Class frmThoiKhoaBieuMain
             Case "TabLop"
                 Ve_lop()
             Case "TabGiaoVien"
-                Dim dt As DataTable = us4.Baocao_TKB_GiaoVien()
-                If cmbGiaoVien.SelectedIndex < 0 Then Nap_chon(cmbGiaoVien, Loc(dt, "ID_bm", cmbID_bm), "Ten_giaovien")
-                show_giaovien(Loc(Loc(dt, "ID_bm", cmbID_bm), "STT", cmbGiaoVien))
+                If cmbGiaoVien.SelectedIndex < 0 Then Nap_chon(cmbGiaoVien, us4.Baocao_TKB_GiaoVien(Chon(cmbID_bm)), "Ten_giaovien")
+                show_giaovien(us4.Baocao_TKB_GiaoVien(Chon(cmbID_bm), Chon(cmbGiaoVien)))
                 Set_Style(fgGiaoVien)
             Case "TabPhong"
-                Dim dt As DataTable = us4.Baocao_TKB_Phong()
-                If cmbPhongHoc.SelectedIndex < 0 Then Nap_chon(cmbPhongHoc, Loc(dt, "ID_nha", cmbID_toa_nha), "Ten_phong")
-                show_phong(Loc(Loc(dt, "ID_nha", cmbID_toa_nha), "STT", cmbPhongHoc))
+                If cmbPhongHoc.SelectedIndex < 0 Then Nap_chon(cmbPhongHoc, us4.Baocao_TKB_Phong(Chon(cmbID_toa_nha)), "Ten_phong")
+                show_phong(us4.Baocao_TKB_Phong(Chon(cmbID_toa_nha), Chon(cmbPhongHoc)))
                 Set_Style(fgPhong)
             Case Else
                 Dim dv As DataView = us4.List_su_kien().DefaultView
@@ -114,10 +112,10 @@ Partial Public Class frmThoiKhoaBieuMain
         End Try
     End Sub
 
-    ''' <summary>The rows of dt whose column col is the combo's chosen value (all when none).</summary>
-    Private Shared Function Loc(ByVal dt As DataTable, ByVal col As String, ByVal cmb As ComboBox) As DataTable
-        If cmb.SelectedIndex < 0 OrElse cmb.SelectedValue Is Nothing Then Return dt
-        Return New DataView(dt, col & " = " & CInt(cmb.SelectedValue), "", DataViewRowState.CurrentRows).ToTable
+    ''' <summary>The combo's chosen value; 0 when none.</summary>
+    Private Shared Function Chon(ByVal cmb As ComboBox) As Integer
+        If cmb.SelectedIndex < 0 OrElse cmb.SelectedValue Is Nothing Then Return 0
+        Return CInt(cmb.SelectedValue)
     End Function
 
     ''' <summary>The class grid of the picker's classes (the user's classes when none is chosen).</summary>

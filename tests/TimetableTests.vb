@@ -177,4 +177,119 @@ Public Class TimetableTests
                 tuan(1), "Môn 1" & Tag, CInt(slot(0)), CInt(slot(1)) * 3 + 1))
         End Using
     End Sub
+    Private Function Dong(ByVal fg As C1FlexGrid, ByVal text As String) As Integer
+        Return Enumerable.Range(fg.Rows.Fixed, fg.Rows.Count - fg.Rows.Fixed).First(Function(r) fg(r, 0).ToString = text)
+    End Function
+
+    ''' <summary>Picks unplaced session mon in the hand-scheduling form and places it at (Thu,
+    ''' Nhom); returns the messages shown.</summary>
+    Private Function Xep(ByVal d As frmLich_su_kien, ByVal mon As String, ByVal Thu As Integer, ByVal Nhom As Integer) As List(Of String)
+        Dim r As DataGridViewRow = d.grdSuKien.Rows.Cast(Of DataGridViewRow).First(Function(x) x.Cells("Ten_mon").Value.ToString = mon & Tag AndAlso x.Cells("Lich").Value Is DBNull.Value)
+        d.grdSuKien.CurrentCell = r.Cells("Ten_mon")
+        d.cmbThu.SelectedIndex = Thu
+        d.cmbNhom.SelectedIndex = Nhom
+        Return Messages(Sub() d.cmdXep.PerformClick())
+    End Function
+
+    <Fact>
+    Public Sub ManualScheduling_OfAClassALecturerAndARoom()
+        ' frmLich_lop goes into the program's main window (My.Forms.frmMain).
+        Using main As frmMain = Global.UniSchedule.My.MyProject.Forms.frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            ' L2 by hand (an MDI child): Môn 4 on Monday's first morning group, saved.
+            f.fgLop.Row = Dong(f.fgLop, "L2" & Tag)
+            Assert.Empty(Messages(Sub() f.cmdSchedulingManual.PerformClick()))
+            Dim lop As frmLich_lop = main.MdiChildren.OfType(Of frmLich_lop).Single
+            Assert.Empty(Xep(lop, "Môn 4", 0, 0))
+            Assert.Equal({"Đã lưu thành công !"}, Messages(Sub() lop.cmdSave.PerformClick()))
+            lop.Close()
+            Assert.Equal(1, Id("SELECT count(*) FROM tkbThoiKhoaBieu t JOIN svLop l ON l.ID_lop = t.ID_lop WHERE t.ID_kh_tuan = @p0 AND l.Ten_lop = @p1 AND t.Thu = 0 AND t.Tu_tiet = 1", tuan(1), "L2" & Tag))
+
+            ' Giáo viên 1: Môn 3 of L2 on the same slot clashes with L2's Môn 4; the next group is free.
+            f.TabControl1.SelectedTab = f.TabGiaoVien
+            f.fgGiaoVien.Row = Dong(f.fgGiaoVien, "Giáo viên 1" & Tag)
+            Dim refused As List(Of String) = Nothing, placed As List(Of String) = Nothing
+            WithDialog(Of frmLich_gv)(Sub(d)
+                                          refused = Xep(d, "Môn 3", 0, 0)
+                                          placed = Xep(d, "Môn 3", 0, 1)
+                                          d.cmdClose.PerformClick()
+                                      End Sub, Sub() f.cmdSchedulingManual.PerformClick())
+            Assert.StartsWith("Không xếp được sự kiện vào ô lịch này", Assert.Single(refused))
+            Assert.Empty(placed)
+            Assert.Equal("19/21", f.lblNo.Text)
+
+            ' Room P3 holds the merged class: placing its session places it for L0 and L1.
+            f.TabControl1.SelectedTab = f.TabPhong
+            f.fgPhong.Row = Dong(f.fgPhong, "P3" & Tag)
+            WithDialog(Of frmLich_phong)(Sub(d)
+                                             Assert.Empty(Xep(d, "Môn 9", 1, 0))
+                                             Assert.Equal(2, d.grdSuKien.Rows.Cast(Of DataGridViewRow).Where(Function(x) x.Cells("Lich").Value IsNot DBNull.Value).Count())
+                                             d.cmdClose.PerformClick()
+                                         End Sub, Sub() f.cmdSchedulingManual.PerformClick())
+            Assert.Equal("17/21", f.lblNo.Text)
+            Assert.Contains("Môn 9" & Tag, f.fgPhong(Dong(f.fgPhong, "P3" & Tag), "1.0").ToString)
+        End Using
+    End Sub
+
+    ''' <summary>The class node named text in the class tree (hệ / khoa / khóa / ngành / lớp).</summary>
+    Private Function Nut(ByVal tv As TreeView, ByVal text As String) As TreeNode
+        Dim all As IEnumerable(Of TreeNode) = tv.Nodes.Cast(Of TreeNode)()
+        For i As Integer = 1 To 4
+            all = all.SelectMany(Function(n) n.Nodes.Cast(Of TreeNode))
+        Next
+        Return all.First(Function(n) n.Text = text)
+    End Function
+
+    <Fact>
+    Public Sub Delete_ChosenClassesWeekAndAMergedClassWeek()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            XepTuDong(f)
+            Dim seen As List(Of String) = Nothing
+            WithDialog(Of frmTKB_Delete_lop)(Sub(d)
+                                                 Nut(d.TreeViewLopCheck1.trvLop, "L2" & Tag).Checked = True
+                                                 d.cmdDelete.PerformClick()
+                                             End Sub, Sub() seen = Messages(Sub() f.cmdDelete.PerformClick()))
+            Assert.Equal({"Đã xóa thời khóa biểu thành công !"}, seen)
+            Assert.Equal(18, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", tuan(1)))
+            Assert.Equal("3/21", f.lblNo.Text)
+
+            ' "Xoá TKB lớp ghép": the merged class's week goes, its classes' other sessions stay.
+            f.cmdXoaTKBLopGhep.PerformClick()
+            Dim lg As frmLopGepList = Application.OpenForms.OfType(Of frmLopGepList).Single
+            Dim dv As DataView = lg.grdViewLopGep.DataSource
+            Assert.Equal(1, dv.Count)
+            dv(0)("Chon") = True
+            Assert.Equal({"Chắc chắn bạn muốn Thời khóa biểu của các lớp đã chọn?", "Đã xóa Thời khóa biểu lớp ghép thành công !"}, Messages(Sub() lg.cmdXoaTKB.PerformClick(), DialogResult.Yes))
+            lg.Close()
+            Assert.Equal(16, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", tuan(1)))
+            Assert.Equal(0, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_lop_gep > 0 AND ID_kh_tuan = @p0", tuan(1)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Statistics_PerLecturerPerClassAndWeeklyHours()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            XepTuDong(f)
+            Dim gv As String = Nothing, lop As String = Nothing, tuan2 As Object = Nothing
+            WithDialog(Of frmThoiKhoaBieuThongKeGiaoVien)(Sub(d)
+                                                              Dim r As Integer = Enumerable.Range(1, d.fg.Rows.Count - 1).First(Function(x) d.fg(x, "Ten_giaovien").ToString = "Giáo viên 0" & Tag)
+                                                              gv = String.Join("|", {"Sang", "Chieu", "Toi", "Tong"}.Select(Function(c) d.fg(r, c)))
+                                                              d.Close()
+                                                          End Sub, Sub() f.mnuThongKeGiaoVien.PerformClick())
+            Assert.Equal("6|0|0|6", gv)
+            WithDialog(Of frmThoiKhoaBieuThongKeLop)(Sub(d)
+                                                         Dim r As Integer = Enumerable.Range(1, d.fg.Rows.Count - 1).First(Function(x) d.fg(x, "Ten_lop").ToString = "L5" & Tag)
+                                                         lop = String.Join("|", {"Sang", "Chieu", "Toi", "Tong"}.Select(Function(c) d.fg(r, c)))
+                                                         d.Close()
+                                                     End Sub, Sub() f.mnuThongKeLop.PerformClick())
+            Assert.Equal("0|3|0|3", lop)
+            WithDialog(Of frmThongKeGioGiangGiaoVienTuan)(Sub(d)
+                                                              tuan2 = d.grdGioGiang.Rows.Cast(Of DataGridViewRow).First(Function(x) x.Cells("Ho_ten").Value.ToString = "Giáo viên 2" & Tag).Cells("T2").Value
+                                                              d.Close()
+                                                          End Sub, Sub() f.cmdThongKeGioGiangTheoTuan.PerformClick())
+            Assert.Equal(14, tuan2)
+        End Using
+    End Sub
 End Class

@@ -21,6 +21,7 @@ Namespace GarviLin.BLL.Business
         Private mNgay_tuan As Integer = 6
         ''' <summary>The week's sessions; Thu and Nhom are -1 while unplaced.</summary>
         Private ReadOnly mSK As New DataTable
+        Private mGV, mPhong As DataTable
 
         Public Sub New()
         End Sub
@@ -177,26 +178,38 @@ Namespace GarviLin.BLL.Business
             Return {"Sáng", "Chiều", "Tối"}(Math.Max(0, Math.Min(2, Ca)))
         End Function
 
-        ''' <summary>Lecturer rows (STT = ID_cb) over every slot of the day.</summary>
-        Public Function Baocao_TKB_GiaoVien() As DataTable
+        ''' <summary>Lecturer rows (STT = ID_cb) over every slot of the day, of department ID_bm and
+        ''' lecturer ID_cb (0 = all); kept for Dong_giaovien.</summary>
+        Public Function Baocao_TKB_GiaoVien(Optional ByVal ID_bm As Integer = 0, Optional ByVal ID_cb As Integer = 0) As DataTable
             Dim dt As DataTable = Pivot({"STT", "Ten_giaovien", "ID_bm"}, So_nhom_tiet_ngay)
+            mGV = dt
             Dim rows As New Dictionary(Of Integer, DataRow)
-            For Each r As DataRow In mSK.Select("ID_cb > 0", "Ten_giaovien, ID_cb")
+            For Each r As DataRow In mSK.Select("ID_cb > 0" & If(ID_bm > 0, " AND ID_bm = " & ID_bm, "") & If(ID_cb > 0, " AND ID_cb = " & ID_cb, ""), "Ten_giaovien, ID_cb")
                 If Not rows.ContainsKey(CInt(r("ID_cb"))) Then rows(CInt(r("ID_cb"))) = dt.Rows.Add(r("ID_cb"), r("Ten_giaovien"), r("ID_bm"))
                 If Da_xep(r) Then Ghi_o(rows(CInt(r("ID_cb"))), r("Thu").ToString & "." & r("Nhom").ToString, Text_o(r, "Ten_lop", "Ten_phong"))
             Next
             Return dt
         End Function
 
-        ''' <summary>Room rows (STT = ID_phong) over every slot of the day.</summary>
-        Public Function Baocao_TKB_Phong() As DataTable
+        ''' <summary>Room rows (STT = ID_phong) over every slot of the day, of building ID_nha and
+        ''' room ID_phong (0 = all); kept for Dong_phong.</summary>
+        Public Function Baocao_TKB_Phong(Optional ByVal ID_nha As Integer = 0, Optional ByVal ID_phong As Integer = 0) As DataTable
             Dim dt As DataTable = Pivot({"STT", "Ten_phong", "ID_nha"}, So_nhom_tiet_ngay)
+            mPhong = dt
             Dim rows As New Dictionary(Of Integer, DataRow)
-            For Each r As DataRow In mSK.Select("ID_phong > 0", "Ten_phong, ID_phong")
+            For Each r As DataRow In mSK.Select("ID_phong > 0" & If(ID_nha > 0, " AND ID_nha = " & ID_nha, "") & If(ID_phong > 0, " AND ID_phong = " & ID_phong, ""), "Ten_phong, ID_phong")
                 If Not rows.ContainsKey(CInt(r("ID_phong"))) Then rows(CInt(r("ID_phong"))) = dt.Rows.Add(r("ID_phong"), r("Ten_phong"), r("ID_nha"))
                 If Da_xep(r) Then Ghi_o(rows(CInt(r("ID_phong"))), r("Thu").ToString & "." & r("Nhom").ToString, Text_o(r, "Ten_lop", "Ten_giaovien"))
             Next
             Return dt
+        End Function
+        ''' <summary>Data row i of the lecturer / room view last built.</summary>
+        Public Function Dong_giaovien(ByVal i As Integer) As DataRow
+            Return mGV.Rows(i)
+        End Function
+
+        Public Function Dong_phong(ByVal i As Integer) As DataRow
+            Return mPhong.Rows(i)
         End Function
 #End Region
 

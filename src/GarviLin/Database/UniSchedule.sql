@@ -292,3 +292,6 @@ INSERT INTO htReport (Ten_bao_cao, Noi_dung)
     SELECT n, format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', n)
     FROM unnest(ARRAY['ThoiKhoaBieuTuan', 'ThoiKhoaBieuLopHocKy']) AS n
 ON CONFLICT DO NOTHING;
+
+-- Periods a lecturer teaches in a normal week (the term grid marks cells above twice this).
+INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri) VALUES ('Tongso_tiet_tuan', '20') ON CONFLICT DO NOTHING;
