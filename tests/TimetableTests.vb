@@ -292,4 +292,77 @@ Public Class TimetableTests
             Assert.Equal(14, tuan2)
         End Using
     End Sub
+    ''' <summary>The rows frmReportView is handed while act runs (it is closed at once).</summary>
+    Private Function In_bao_cao(ByVal act As Action) As DataView
+        Dim dv As DataView = Nothing
+        WithDialog(Of frmReportView)(Sub(d)
+                                         dv = d.mdtData
+                                         d.Close()
+                                     End Sub, act)
+        Return dv
+    End Function
+
+    ''' <summary>Cell (row, col) of the first sheet of an exported workbook, as text.</summary>
+    Private Function O_excel(ByVal file As String, ByVal row As Integer, ByVal col As Integer) As String
+        Using fs As New IO.FileStream(file, IO.FileMode.Open)
+            Return NPOI.SS.UserModel.WorkbookFactory.Create(fs).GetSheetAt(0).GetRow(row).GetCell(col).ToString
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub LecturerTermGrid_ShowsTheWeeksAndExports()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            XepTuDong(f)
+            Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
+            Dim t2 As Integer = 0, head As Object = Nothing, seen As List(Of String) = Nothing
+            WithDialog(Of frmThoiKhoaBieuGiaoVienHocKy)(Sub(d)
+                                                            seen = Messages(Sub()
+                                                                                d.cmbGiaoVien.SelectedValue = Id("SELECT ID_cb FROM tkbGiaoVien WHERE Ma_cb = @p0", "GV2" & Tag)
+                                                                                d.cmdHienthiTKB.PerformClick()
+                                                                            End Sub)
+                                                            t2 = Enumerable.Range(d.fg.Rows.Fixed, d.fg.Rows.Count - d.fg.Rows.Fixed).Sum(Function(r) CInt(If(IsDBNull(d.fg(r, "T2")), 0, d.fg(r, "T2"))))
+                                                            head = d.fg(2, "T2")
+                                                            SaveAs(xlsx, Sub() d.cmdExcel.PerformClick())
+                                                            d.Close()
+                                                        End Sub, Sub() f.cmdXemLichGV.PerformClick())
+            Assert.Empty(seen)
+            Assert.Equal(14, t2)
+            Assert.Equal(2, CInt(head))
+            Assert.Equal("THỜI KHÓA BIỂU GIÁO VIÊN HỌC KỲ 1 NĂM HỌC NH" & Tag, O_excel(xlsx, 0, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Prints_TheWeekTheTermPlansAndAClassTermAndExportsTheWeek()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            XepTuDong(f)
+            Assert.Equal(6, In_bao_cao(Sub() f.cmdPrint.PerformClick()).Count)
+            Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
+            SaveAs(xlsx, Sub() f.cmdExportExcel.PerformClick())
+            Assert.Equal("THỜI KHOÁ BIỂU TOÀN TRƯỜNG", O_excel(xlsx, 0, 0))
+
+            ' Term plan of class L0: its four sessions, each taught in week 2.
+            Dim L0 As Integer = Id("SELECT ID_lop FROM svLop WHERE Ten_lop = @p0", "L0" & Tag)
+            f.HeKhoaKhoaLop1.cmbID_lop.SelectedValue = L0
+            Dim lop As DataView = In_bao_cao(Sub() f.cmdTKB_Lop.PerformClick())
+            Assert.Equal(4, lop.Count)
+            Assert.True(lop.Cast(Of DataRowView).All(Function(r) r("Tuan_hoc").ToString = "2"))
+            f.TabControl1.SelectedTab = f.TabGiaoVien
+            Assert.Equal(4, In_bao_cao(Sub() f.cmdTKB_GiaoVien.PerformClick()).Count)
+            f.TabControl1.SelectedTab = f.TabPhong
+            f.cmbPhongHoc.SelectedIndex = 0
+            Assert.Equal(4, In_bao_cao(Sub() f.cmdTKB_PhongHoc.PerformClick()).Count)
+
+            ' A class's term timetable.
+            Dim term As DataView = Nothing
+            WithDialog(Of frmThoiKhoaBieuInLopHocKy)(Sub(d)
+                                                         d.HeKhoaKhoaLop1.cmbID_lop.SelectedValue = L0
+                                                         term = In_bao_cao(Sub() d.cmdPrint.PerformClick())
+                                                         d.Close()
+                                                     End Sub, Sub() f.cmdInTKB_lop_KH.PerformClick())
+            Assert.Equal(4, term.Count)
+        End Using
+    End Sub
 End Class
