@@ -365,4 +365,52 @@ Public Class TimetableTests
             Assert.Equal(4, term.Count)
         End Using
     End Sub
+    ''' <summary>Runs one of the week-range menus through frmTKB_Chuyen over weeks 1 to 3 (indices
+    ''' from, to) for every class; returns the messages shown.</summary>
+    Private Function Nhieu_tuan(ByVal item As ToolStripItem, ByVal tu As Integer, ByVal den As Integer) As List(Of String)
+        Dim seen As List(Of String) = Nothing
+        WithDialog(Of frmTKB_Chuyen)(Sub(d)
+                                         d.cmbTu_tuan.SelectedIndex = tu
+                                         d.cmbDen_tuan.SelectedIndex = den
+                                         d.TreeViewLopCheck1.chkAll1.Checked = True
+                                         d.cmdOK.PerformClick()
+                                     End Sub, Sub() seen = Messages(Sub() item.PerformClick()))
+        Return seen
+    End Function
+
+    <Fact>
+    Public Sub WeekRanges_TheWeekSavedIntoOthersThenDeleted()
+        Using main As New frmMain
+            Dim f As frmThoiKhoaBieuMain = Mo(main)
+            XepTuDong(f)
+            Assert.Equal({"Đã lưu TKB thành nhiều tuần !"}, Nhieu_tuan(f.mnuSave_as, 0, 2))
+            For Each w As Integer In {0, 2}
+                Assert.Equal(0, Id("SELECT count(*) FROM tkbThoiKhoaBieu a LEFT JOIN tkbThoiKhoaBieu b ON b.ID_kh_mon = a.ID_kh_mon AND b.Buoi = a.Buoi AND b.Thu = a.Thu AND b.Tu_tiet = a.Tu_tiet AND b.ID_kh_tuan = @p1" &
+                    " WHERE a.ID_kh_tuan = @p0 AND b.ID_tkb IS NULL", tuan(1), tuan(w)))
+                Assert.Equal(21, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", tuan(w)))
+            Next
+            Assert.Equal({"Đã xóa thời khóa biểu các tuần !"}, Nhieu_tuan(f.mnuDelete_as, 1, 2))
+            Assert.Equal({21, 0, 0}, tuan.Select(Function(w) Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", w)))
+            Assert.Equal("21/21", f.lblNo.Text)
+        End Using
+    End Sub
+
+    ''' <summary>MELVOZA: a subject's sessions of the week are placed side by side on one day.</summary>
+    <Fact>
+    Public Sub AutoScheduling_Melvoza_KeepsASubjectsSessionsTogether()
+        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'MELVOZA' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Try
+            Using main As New frmMain
+                Dim f As frmThoiKhoaBieuMain = Mo(main)
+                Assert.Equal({"Đã sắp xếp xong TKB các tuần !!!"}, Nhieu_tuan(f.cmdChuyenTKB, 1, 1))
+                Assert.Equal(21, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", tuan(1)))
+                Assert.Equal(0, Trung(1))
+                ' The seven plan rows with two sessions: one day, consecutive period groups.
+                Assert.Equal(7, Id("SELECT count(*) FROM (SELECT ID_kh_mon FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0 GROUP BY ID_kh_mon" &
+                    " HAVING count(*) = 2 AND count(DISTINCT Thu) = 1 AND max(Tu_tiet) - min(Tu_tiet) = 3) x", tuan(1)))
+            End Using
+        Finally
+            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        End Try
+    End Sub
 End Class

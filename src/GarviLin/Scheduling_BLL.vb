@@ -412,9 +412,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>Stores the week's timetable of the classes in dsID_lop (replacing what was stored).</summary>
         Public Sub SaveDB(ByVal dsID_lop As String)
             Dim lops As HashSet(Of Integer) = Lop_IDs(dsID_lop)
-            For Each ID_lop As Integer In lops
-                DataAccess.ExecuteNonQuery("DELETE FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0 AND ID_lop = @p1", mID_kh_tuan, ID_lop)
-            Next
+            DataAccess.ExecuteNonQuery("DELETE FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0 AND ID_lop = ANY(@p1)", mID_kh_tuan, lops.ToArray)
             For Each r As DataRow In SK_lop(lops)
                 If Not Da_xep(r) Then Continue For
                 DataAccess.ExecuteNonQuery("INSERT INTO tkbThoiKhoaBieu (ID_kh_tuan, Tuan_thu, ID_kh_mon, Buoi, ID_lop, ID_lop_gep, ID_mon, ID_cb, ID_phong, Thu, Tu_tiet, So_tiet, Loai_tiet, Top_thu)" &
@@ -425,9 +423,7 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>Deletes the stored timetable of the classes in dsID_lop in week Tuan_thu of year plan ID_kh.</summary>
         Public Sub DeleteDB_List(ByVal ID_kh As Integer, ByVal Tuan_thu As Integer, ByVal dsID_lop As String)
-            For Each ID_lop As Integer In Lop_IDs(dsID_lop)
-                DataAccess.ExecuteNonQuery("DELETE FROM tkbThoiKhoaBieu WHERE ID_lop = @p2 AND ID_kh_tuan IN (SELECT ID_kh_tuan FROM tkbKeHoachTuan WHERE ID_kh = @p0 AND Tuan_thu = @p1)", ID_kh, Tuan_thu, ID_lop)
-            Next
+            DataAccess.ExecuteNonQuery("DELETE FROM tkbThoiKhoaBieu WHERE ID_lop = ANY(@p2) AND ID_kh_tuan IN (SELECT ID_kh_tuan FROM tkbKeHoachTuan WHERE ID_kh = @p0 AND Tuan_thu = @p1)", ID_kh, Tuan_thu, Lop_IDs(dsID_lop).ToArray)
         End Sub
 
         ''' <summary>Deletes the stored timetable of merged class ID_lop_gep in plan week ID_kh_tuan.</summary>
