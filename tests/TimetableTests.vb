@@ -315,7 +315,7 @@ Public Class TimetableTests
             Dim f As frmThoiKhoaBieuMain = Mo(main)
             XepTuDong(f)
             Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
-            Dim t2 As Integer = 0, head As Object = Nothing, seen As List(Of String) = Nothing
+            Dim t2 As Integer = 0, head As Object = Nothing, seen As List(Of String) = Nothing, ten As String = Nothing
             WithDialog(Of frmThoiKhoaBieuGiaoVienHocKy)(Sub(d)
                                                             seen = Messages(Sub()
                                                                                 d.cmbGiaoVien.SelectedValue = Id("SELECT ID_cb FROM tkbGiaoVien WHERE Ma_cb = @p0", "GV2" & Tag)
@@ -323,10 +323,12 @@ Public Class TimetableTests
                                                                             End Sub)
                                                             t2 = Enumerable.Range(d.fg.Rows.Fixed, d.fg.Rows.Count - d.fg.Rows.Fixed).Sum(Function(r) CInt(If(IsDBNull(d.fg(r, "T2")), 0, d.fg(r, "T2"))))
                                                             head = d.fg(2, "T2")
+                                                            ten = d.cmbGiaoVien.Text
                                                             SaveAs(xlsx, Sub() d.cmdExcel.PerformClick())
                                                             d.Close()
                                                         End Sub, Sub() f.cmdXemLichGV.PerformClick())
             Assert.Empty(seen)
+            Assert.Equal("Giáo viên 2" & Tag & "()", ten)
             Assert.Equal(14, t2)
             Assert.Equal(2, CInt(head))
             Assert.Equal("THỜI KHÓA BIỂU GIÁO VIÊN HỌC KỲ 1 NĂM HỌC NH" & Tag, O_excel(xlsx, 0, 0))
