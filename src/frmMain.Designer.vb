@@ -34,6 +34,7 @@ Partial Class frmMain
         Me.mnuChuongTrinhDaoTaoGanLop = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuKeHoachPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThongKeGioGiang = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuThoiKhoaBieu = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -83,7 +84,7 @@ Partial Class frmMain
         '
         'mnuTKB
         '
-        Me.mnuTKB.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuQuanLyDoiBuGio})
+        Me.mnuTKB.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuThoiKhoaBieu, Me.mnuQuanLyDoiBuGio})
         Me.mnuTKB.Name = "mnuTKB"
         Me.mnuTKB.Text = "Thời khóa biểu"
         '
@@ -144,6 +145,10 @@ Partial Class frmMain
         '
         Me.mnuThongKeGioGiang.Name = "mnuThongKeGioGiang"
         Me.mnuThongKeGioGiang.Text = "Thống kê giờ giảng của giáo viên"
+        'mnuThoiKhoaBieu
+        '
+        Me.mnuThoiKhoaBieu.Name = "mnuThoiKhoaBieu"
+        Me.mnuThoiKhoaBieu.Text = "Thời khóa biểu toàn trường"
         '
         'frmMain
         '
@@ -180,4 +185,5 @@ Partial Class frmMain
     Friend WithEvents mnuChuongTrinhDaoTaoGanLop As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuKeHoachPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThongKeGioGiang As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuThoiKhoaBieu As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -119,4 +119,10 @@ Public Class frmMain
         frm.MdiParent = Me
         frm.Show()
     End Sub
+
+    Private Sub mnuThoiKhoaBieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoiKhoaBieu.Click
+        Dim frm As New frmThoiKhoaBieuMain
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
 End Class

@@ -27,5 +27,10 @@ Namespace GarviLin.BLL.Business
         Public Sub Delete_KeHoachKyHieu(ByVal ID_ky_hieu As Integer)
             DataAccess.ExecuteNonQuery("DELETE FROM tkbKeHoachKyHieu WHERE ID_ky_hieu = @p0", ID_ky_hieu)
         End Sub
+
+        ''' <summary>The symbols whose Hoc_van_hoa flag is the one given: Ky_hieu, Ten_ky_hieu.</summary>
+        Public Function Load_KeHoachKyHieu_HocVanHoa_List(ByVal Hoc_van_hoa As Boolean) As DataTable
+            Return DataAccess.GetDataTable("SELECT Ky_hieu, Ten_ky_hieu FROM tkbKeHoachKyHieu WHERE Hoc_van_hoa = @p0 ORDER BY Ky_hieu", Hoc_van_hoa)
+        End Function
     End Class
 End Namespace

@@ -35,5 +35,14 @@ Namespace GarviLin.BLL.Business
         Public Sub Update_KeHoachTuan(ByVal ID_kh_tuan As Integer, ByVal ID_kh As Integer, ByVal Tuan_thu As Integer, ByVal Tu_ngay As Date, ByVal Den_ngay As Date)
             DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachTuan SET ID_kh = @p1, Tuan_thu = @p2, Tu_ngay = @p3, Den_ngay = @p4 WHERE ID_kh_tuan = @p0", ID_kh_tuan, ID_kh, Tuan_thu, Tu_ngay.Date, Den_ngay.Date)
         End Sub
+        ''' <summary>Each class's symbol per week of year plan ID_kh: ID_lop, Tuan_thu, Ky_hieu.</summary>
+        Public Function Load_KeHoachLop_List(ByVal ID_kh As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT ID_lop, Tuan_thu, Ky_hieu FROM tkbKeHoachLop WHERE ID_kh = @p0 ORDER BY ID_lop, Tuan_thu", ID_kh)
+        End Function
+
+        ''' <summary>The whole-school days off of year plan ID_kh: Tuan_thu, Ngay_nghi.</summary>
+        Public Function Load_SkKhacTruongHocKy_List(ByVal ID_kh As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT Tuan_thu, Ngay_nghi FROM tkbNgayNghiToanTruong WHERE ID_kh = @p0 ORDER BY Ngay_nghi", ID_kh)
+        End Function
     End Class
 End Namespace

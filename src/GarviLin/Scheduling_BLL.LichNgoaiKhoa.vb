@@ -11,8 +11,8 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The calendar of lecturer ID_cb (Nothing: none) in the weeks of term Hoc_ky of
         ''' plan ID_kh (term 1 weeks 1-26, term 2 from week 24): one row per day Thu (from the
-        ''' parameters Thu_bat_dau to Thu_ket_thuc), shift Ca (0-2) and period pair Tiet of the
-        ''' day (from 1), then one column "T.ID_kh_tuan" per week: the lecturer's timetable session
+        ''' parameters Thu_bat_dau to Thu_ket_thuc) and period pair Tiet of the day (from 1; Ca is
+        ''' the same pair from 0, whose shift fonction.Get_Ca names), then one column "T.ID_kh_tuan" per week: the lecturer's timetable session
         ''' or event there, NULL where there is none. Loai is SK_giao_vien, the one kind of calendar
         ''' kept; the plan ID_kh names the year.</summary>
         Public Function LoadLichNgoaiKhoa(ByVal Loai As eLOAI_SK, ByVal ID_kh As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_cb As Object) As DataTable
@@ -26,7 +26,7 @@ Namespace GarviLin.BLL.Business
             Dim ts As New ThamSoHeThong_BLL
             For Thu As Integer = CInt(ts.Doc_tham_so("Thu_bat_dau")) To CInt(ts.Doc_tham_so("Thu_ket_thuc"))
                 For Tiet As Integer = 1 To 3 * So_cap_tiet_ca
-                    dt.Rows.Add(Thu, (Tiet - 1) \ So_cap_tiet_ca, Tiet)
+                    dt.Rows.Add(Thu, Tiet - 1, Tiet)
                 Next
             Next
             If ID_cb Is Nothing OrElse IsDBNull(ID_cb) Then Return dt

@@ -381,6 +381,33 @@ CREATE TABLE IF NOT EXISTS tkbLichNgoaiKhoa (
 -- a plan row in a plan week and class. Thu 0 = Monday; Tu_tiet the first period of the day
 -- (1-based); Loai_tiet 0 theory, 1 practice; Top_thu the practice group. The teaching-hours
 -- statistics total its So_tiet.
+-- Buildings and rooms.
+CREATE TABLE IF NOT EXISTS tkbToaNha (
+    ID_nha serial PRIMARY KEY,
+    Ten_nha varchar(100) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbPhongHoc (
+    ID_phong serial PRIMARY KEY,
+    Ten_phong varchar(100) NOT NULL,
+    ID_nha integer NOT NULL DEFAULT 0
+);
+
+-- Each class's plan symbol per week and the whole-school days off: read by the term prints of
+-- the timetable.
+CREATE TABLE IF NOT EXISTS tkbKeHoachLop (
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    ID_lop integer NOT NULL REFERENCES svLop,
+    Tuan_thu integer NOT NULL,
+    Ky_hieu varchar(20) NOT NULL,
+    PRIMARY KEY (ID_kh, ID_lop, Tuan_thu)
+);
+CREATE TABLE IF NOT EXISTS tkbNgayNghiToanTruong (
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
+    Tuan_thu integer NOT NULL,
+    Ngay_nghi date NOT NULL,
+    PRIMARY KEY (ID_kh, Ngay_nghi)
+);
+
 CREATE TABLE IF NOT EXISTS tkbThoiKhoaBieu (
     ID_tkb serial PRIMARY KEY,
     ID_kh_tuan integer NOT NULL REFERENCES tkbKeHoachTuan ON DELETE CASCADE,
@@ -398,3 +425,22 @@ CREATE TABLE IF NOT EXISTS tkbThoiKhoaBieu (
     Loai_tiet integer NOT NULL DEFAULT 0,
     Top_thu integer NOT NULL DEFAULT 0
 );
+CREATE INDEX IF NOT EXISTS tkbThoiKhoaBieu_tuan ON tkbThoiKhoaBieu (ID_kh_tuan, ID_lop);
+
+-- Merged classes: the plan rows with this ID_lop_gep are taught together.
+CREATE TABLE IF NOT EXISTS tkbLopGep (
+    ID_lop_gep serial PRIMARY KEY,
+    Ten_lop_gep varchar(200) NOT NULL,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
+    Hoc_ky integer NOT NULL,
+    Nam_hoc varchar(20) NOT NULL
+);
+
+-- Report definitions of the timetable's prints (the shown week; a class's term).
+INSERT INTO htReport (Ten_bao_cao, Noi_dung)
+    SELECT n, format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', n)
+    FROM unnest(ARRAY['ThoiKhoaBieuTuan', 'ThoiKhoaBieuLopHocKy']) AS n
+ON CONFLICT DO NOTHING;
+
+-- Periods a lecturer teaches in a normal week (the term grid marks cells above twice this).
+INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri) VALUES ('Tongso_tiet_tuan', '20') ON CONFLICT DO NOTHING;
