@@ -341,6 +341,17 @@ Partial Public Class frmThoiKhoaBieuMain
         cmdInTKB_lop_KH.PerformClick()
     End Sub
 
+    Private Sub mnuGiaoVienDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGiaoVienDay.Click
+        Dim frm As New frmMonGiaoVien
+        frm.ShowDialog(CInt(Hoc_ky), Nam_hoc)
+    End Sub
+
+    Private Sub mnuNgayNghi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNgayNghi.Click
+        Dim frm As New frmLichNgoaiKhoaGiaoVien
+        frm.MdiParent = Me.MdiParent
+        frm.Show()
+    End Sub
+
     Private Sub cmdExportExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExportExcel.Click
         Try
             Excel_Export()

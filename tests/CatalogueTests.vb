@@ -137,7 +137,7 @@ Public Class CatalogueTests
     End Sub
 
     <Fact>
-    Public Sub MonGiaoVien_SavesTheLecturerCountsOfTheTermAndShowsThemAgain()
+    Public Sub MonGiaoVien_FromTheTimetableSavesTheLecturerCountsOfTheTermAndShowsThemAgain()
         Dim nh As String = "NH" & Tag, kh As Integer = Id("INSERT INTO tkbKeHoachNam (Nam_hoc) VALUES (@p0) RETURNING ID_kh", nh)
         DataAccess.ExecuteNonQuery("INSERT INTO svKhoaHoc (Khoa_hoc) VALUES (2023) ON CONFLICT DO NOTHING")
         Dim lop As Integer = Id("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh) VALUES (@p0, @p1, @p2, 2023, @p3) RETURNING ID_lop", "L" & Tag,
@@ -151,12 +151,22 @@ Public Class CatalogueTests
                 DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc) VALUES (@p0, @p1, @p2, @p3, @p4)", lop, mon(i), kh, If(i = 2, 2, 1), nh)
             Next
         Next
+        ' Opened from the timetable's "Nhập số lượng giáo viên giảng dạy" for the term shown there.
+        Dim main As New frmMain
+        main.Show()
+        Assert.Empty(Messages(Sub() main.mnuThoiKhoaBieu.PerformClick()))
+        Dim tkb As frmThoiKhoaBieuMain = main.MdiChildren.OfType(Of frmThoiKhoaBieuMain).Single
+        Messages(Sub()
+                     tkb.cmbNam_hoc.SelectedValue = kh
+                     tkb.cmbHoc_ky.SelectedIndex = 0
+                 End Sub)
         Dim Open As Func(Of Action(Of frmMonGiaoVien), frmMonGiaoVien) = Function(act)
-                                                                           Dim frm As New frmMonGiaoVien
+                                                                           Dim frm As frmMonGiaoVien = Nothing
                                                                            WithDialog(Of frmMonGiaoVien)(Sub(f)
+                                                                                                             frm = f
                                                                                                              act(f)
                                                                                                              f.Close()
-                                                                                                         End Sub, Sub() frm.ShowDialog(1, nh))
+                                                                                                         End Sub, Sub() tkb.mnuGiaoVienDay.PerformClick())
                                                                            Return frm
                                                                        End Function
         Dim Grid As Func(Of frmMonGiaoVien, String()) = Function(f) f.grdLop.Rows.Cast(Of DataGridViewRow).Select(Function(r) $"{r.Cells("Ky_hieu").Value}={r.Cells("So_giao_vien").Value}").ToArray
@@ -175,6 +185,10 @@ Public Class CatalogueTests
         Open(Sub(f) again = Grid(f))
         Assert.Equal({"M0" & Tag & "=3", "M1" & Tag & "=1"}, again)
         Assert.Equal(2, Id("SELECT count(*) FROM tkbMonGiaoVien WHERE Nam_hoc = @p0 AND Hoc_ky = 1", nh))
+        ' The same menu's "Thêm ngày nghỉ…" opens the lecturers' calendar beside the timetable.
+        Assert.Empty(Messages(Sub() tkb.mnuNgayNghi.PerformClick()))
+        Assert.Single(main.MdiChildren.OfType(Of frmLichNgoaiKhoaGiaoVien))
+        main.Close()
     End Sub
 
     <Fact>
