@@ -63,4 +63,12 @@ Partial Public Class frmKeHoachMonChiTietList
         End Try
     End Sub
 
+    ' The quoted week symbols of "học văn hóa" weeks, for Ky_hieu IN (…) (LoadKeHoachMonToanTruong).
+    Private strMamonnghi As String = ""
+
+    ''' <summary>The term's plan rows of the chosen class with weekday and first period, as
+    ''' frmThoiKhoaBieuMain loads them for its prints.</summary>
+    Private Function LoadKeHoachMonToanTruong_TKB(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String) As DataView
+        Return New KeHoachMon_BLL().LoadKeHoachMonToanTruong_TKB(Hoc_ky, Nam_hoc, gobjUser.ID_Bomon, gobjUser.ID_khoa, HeKhoaKhoaLop1.cmbID_lop.SelectedValue).DefaultView
+    End Function
 End Class

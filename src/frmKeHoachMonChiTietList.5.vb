@@ -13,7 +13,7 @@ Partial Public Class frmKeHoachMonChiTietList
         ' loaded before this runs, or the call throws NullReferenceException.
         Dim dt As New DataTable
         Dim dt_thugian As New DataTable
-        Dim dm_BLL As New ThienAn.BLL.Business.DanhMuc_BLL
+        Dim dm_BLL As New GarviLin.BLL.Business.DanhMuc_BLL
         ' The shift list is reloaded on every call. It must expose the columns Ca and Ten_ca,
         ' because both the class-shift and exam-shift combo columns bind to those names.
         dt = dm_BLL.DanhMuc_CaHoc_Load()

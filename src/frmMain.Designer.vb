@@ -21,6 +21,7 @@ Partial Class frmMain
         Me.mnuThoat = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuKeHoach = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuKeHoachMonChiTietList = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -54,7 +55,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPhanGiaoVien})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuKeHoachMonChiTietList, Me.mnuPhanGiaoVien})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -62,6 +63,11 @@ Partial Class frmMain
         '
         Me.mnuPhanGiaoVien.Name = "mnuPhanGiaoVien"
         Me.mnuPhanGiaoVien.Text = "Phân giáo viên giảng dạy"
+        '
+        'mnuKeHoachMonChiTietList
+        '
+        Me.mnuKeHoachMonChiTietList.Name = "mnuKeHoachMonChiTietList"
+        Me.mnuKeHoachMonChiTietList.Text = "Lập kế hoạch lớp - môn học trong kỳ"
         '
         'frmMain
         '
@@ -85,4 +91,5 @@ Partial Class frmMain
     Friend WithEvents mnuThoat As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuKeHoach As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKeHoachMonChiTietList As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -20,4 +20,10 @@ Public Class frmMain
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
         Me.Close()
     End Sub
+
+    Private Sub mnuKeHoachMonChiTietList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachMonChiTietList.Click
+        Dim frm As New frmKeHoachMonChiTietList
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
 End Class

@@ -91,4 +91,23 @@ Public Module mdlCommon
         Dim cmb As ComboBox = TryCast(frm.ActiveControl, ComboBox)
         If cmb IsNot Nothing Then cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
     End Sub
+    ''' <summary>The customer code (system parameter Don_vi_su_dung).</summary>
+    Public ReadOnly Property gDon_vi_su_dung() As String
+        Get
+            Return New GarviLin.BLL.Business.ThamSoHeThong_BLL().Doc_tham_so("Don_vi_su_dung")
+        End Get
+    End Property
+    ''' <summary>The terms 1 and 2: the value and the text are the term's number.</summary>
+    Public Sub Add_Hocky(ByVal cmb As ComboBox)
+        Dim dt As New DataTable
+        dt.Columns.Add("Hoc_ky", GetType(Integer))
+        dt.Columns.Add("Ten_hoc_ky", GetType(String))
+        dt.Rows.Add(1, "1")
+        dt.Rows.Add(2, "2")
+        FillCombo(cmb, dt, "Hoc_ky", "Ten_hoc_ky")
+    End Sub
+    ''' <summary>Writes what the signed-in user did to the log (htNhatKy).</summary>
+    Friend Sub SaveLog(ByVal Loai As LoaiSuKien, ByVal Noi_dung As String)
+        GarviLin.DAL.DataAccess.ExecuteNonQuery("INSERT INTO htNhatKy (UserName, Loai_su_kien, Noi_dung) VALUES (@p0, @p1, @p2)", gobjUser.UserName, CInt(Loai), Noi_dung)
+    End Sub
 End Module

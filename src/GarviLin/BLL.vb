@@ -41,6 +41,18 @@ Namespace GarviLin.BLL.Business
 
     ''' <summary>System parameters: name (ID_tham_so) → value (Gia_tri).</summary>
     Public Class ThamSoHeThong_BLL
+        Public Sub New()
+        End Sub
+
+        ''' <summary>The same reader; the mode (1) is what the list forms pass.</summary>
+        Public Sub New(ByVal mode As Integer)
+        End Sub
+
+        ''' <summary>Every parameter: ID_tham_so, Gia_tri.</summary>
+        Public Function Load_ThamSoHeThong() As DataTable
+            Return DataAccess.GetDataTable("SELECT ID_tham_so, Gia_tri FROM htThamSoHeThong ORDER BY ID_tham_so")
+        End Function
+
         Public Function Doc_tham_so(ByVal ID_tham_so As String) As String
             Dim v As Object = DataAccess.ExecuteScalar("SELECT Gia_tri FROM htThamSoHeThong WHERE ID_tham_so=@p0", ID_tham_so)
             Return If(v Is Nothing OrElse IsDBNull(v), "", v.ToString)

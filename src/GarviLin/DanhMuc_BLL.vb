@@ -7,5 +7,20 @@ Namespace GarviLin.BLL.Business
         Public Function DanhMuc_Load(ByVal Table As String, ByVal ID As String, ByVal Name As String) As DataTable
             Return DataAccess.GetDataTable("SELECT " & ID & ", " & Name & " FROM " & Table & " ORDER BY " & ID)
         End Function
+
+        ''' <summary>The rows of a catalogue SELECT (the callers' own statement).</summary>
+        Public Function DanhMuc_Load(ByVal sql As String) As DataTable
+            Return DataAccess.GetDataTable(sql)
+        End Function
+
+        ''' <summary>The rows of a catalogue SELECT (the callers' own statement).</summary>
+        Public Function LoadDanhMuc(ByVal sql As String) As DataTable
+            Return DataAccess.GetDataTable(sql)
+        End Function
+
+        ''' <summary>The shifts: Ca (-1 unset, 0 morning, 1 afternoon, 2 evening), Ten_ca.</summary>
+        Public Function DanhMuc_CaHoc_Load() As DataTable
+            Return DataAccess.GetDataTable("SELECT Ca, Ten_ca FROM tkbCaHoc ORDER BY Ca")
+        End Function
     End Class
 End Namespace

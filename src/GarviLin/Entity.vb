@@ -49,4 +49,35 @@ Namespace GarviLin.Entity.Entity
         Public Sua As Integer
         Public Xoa As Integer
     End Class
+
+    ''' <summary>A merged class (lớp ghép) of one subject in a term.</summary>
+    Public Class LopGep
+        Public ID_lop_gep As Integer
+        Public Hoc_ky As Integer
+        Public Nam_hoc As String = ""
+        Public ID_mon As Integer
+        Public Ten_lop_gep As String = ""
+        Public So_sv_lop_ghep As Integer
+    End Class
+
+    ''' <summary>A class of a merged class.</summary>
+    Public Class LopGepChiTiet
+        Public ID_lop_gep As Integer
+        Public ID_lop As Integer
+    End Class
+
+    ''' <summary>A logged user action (htNhatKy).</summary>
+    Public Class SuKienNguoiDung
+        Public UserName As String = ""
+        Public Loai_su_kien As Integer
+        Public Noi_dung As String = ""
+    End Class
+
+    ''' <summary>A week of a year plan.</summary>
+    Public Class KeHoachTuan
+        Public ID_kh_tuan As Integer
+        Public Tuan_thu As Integer
+        Public Tu_ngay As Date
+        Public Den_ngay As Date
+    End Class
 End Namespace

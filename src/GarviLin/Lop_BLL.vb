@@ -46,5 +46,22 @@ Namespace GarviLin.BLL.Business
         Public Function Khoa_hoc() As DataTable
             Return DataAccess.GetDataTable("SELECT Khoa_hoc, CAST(Khoa_hoc AS varchar) AS ""Ten_khoa_hoc"" FROM svKhoaHoc ORDER BY Khoa_hoc")
         End Function
+
+        Private Shared Function Num(ByVal v As Object) As Integer
+            If v Is Nothing OrElse IsDBNull(v) OrElse Not IsNumeric(v) Then Return 0
+            Return CInt(v)
+        End Function
+
+        ''' <summary>The classes of this list still studying in the hệ, khoa, khóa học and chuyên
+        ''' ngành given (0 or Nothing = all), in the Danh_sach_lop_dang_hoc columns.</summary>
+        Public Function Lop_hoc(ByVal ID_he As Object, ByVal ID_khoa As Object, ByVal Khoa_hoc As Object, ByVal ID_chuyen_nganh As Object) As DataTable
+            Dim dv As DataView = Danh_sach_lop_dang_hoc.DefaultView
+            dv.RowFilter = "1=1"
+            Dim cols() As String = {"ID_he", "ID_khoa", "Khoa_hoc", "ID_chuyen_nganh"}, vals() As Object = {ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh}
+            For i As Integer = 0 To 3
+                If Num(vals(i)) > 0 Then dv.RowFilter &= " AND " & cols(i) & " = " & Num(vals(i))
+            Next
+            Return dv.ToTable
+        End Function
     End Class
 End Namespace

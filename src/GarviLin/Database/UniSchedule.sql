@@ -213,3 +213,122 @@ CREATE TABLE IF NOT EXISTS tkbKeHoachMon (
     ModifyUserName varchar(50) NOT NULL DEFAULT '',
     ModifyDate timestamp
 );
+
+-- Term plan (frmKeHoachMonChiTietList). Buildings and rooms (Loai_phong 1 lecture room, 2 lab;
+-- room 0 = none); shifts (Ca -1 unset, 0/1/2 morning/afternoon/evening).
+CREATE TABLE IF NOT EXISTS tkbToaNha (
+    ID_nha serial PRIMARY KEY,
+    Ten_nha varchar(100) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbPhongHoc (
+    ID_phong serial PRIMARY KEY,
+    So_phong varchar(50) NOT NULL,
+    ID_nha integer NOT NULL DEFAULT 0,
+    Suc_chua integer NOT NULL DEFAULT 0,
+    Loai_phong integer NOT NULL DEFAULT 1
+);
+CREATE TABLE IF NOT EXISTS tkbCaHoc (
+    Ca integer PRIMARY KEY,
+    Ten_ca varchar(50) NOT NULL
+);
+INSERT INTO tkbCaHoc (Ca, Ten_ca) VALUES (-1, 'Chưa xác định'), (0, 'Sáng'), (1, 'Chiều'), (2, 'Tối') ON CONFLICT DO NOTHING;
+-- Curriculum detail: the subjects of programme ID_dt, Ky_thu its term (1-12), Kien_thuc its block.
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoKienThuc (
+    ID_kien_thuc serial PRIMARY KEY,
+    Ten_kien_thuc varchar(200) NOT NULL
+);
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (
+    ID_dt integer NOT NULL REFERENCES svChuongTrinhDaoTao ON DELETE CASCADE,
+    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
+    STT_mon integer NOT NULL DEFAULT 0,
+    So_hoc_trinh real NOT NULL DEFAULT 0,
+    Tong_so_tiet integer NOT NULL DEFAULT 0,
+    Ly_thuyet integer NOT NULL DEFAULT 0,
+    Thuc_hanh integer NOT NULL DEFAULT 0,
+    Bai_tap integer NOT NULL DEFAULT 0,
+    Bai_tap_lon integer NOT NULL DEFAULT 0,
+    Thuc_tap integer NOT NULL DEFAULT 0,
+    So_top integer NOT NULL DEFAULT 1,
+    Kien_thuc integer NOT NULL DEFAULT 0,
+    Ky_thu integer NOT NULL DEFAULT 1,
+    PRIMARY KEY (ID_dt, ID_mon)
+);
+-- The year's weeks; each class's symbol per week (Ky_hieu, see tkbKeHoachKyHieu: Hoc_van_hoa
+-- marks the weeks classes are taught); whole-school days off.
+CREATE TABLE IF NOT EXISTS tkbKeHoachTuan (
+    ID_kh_tuan serial PRIMARY KEY,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam ON DELETE CASCADE,
+    Tuan_thu integer NOT NULL,
+    Tu_ngay date NOT NULL,
+    Den_ngay date NOT NULL
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachKyHieu (
+    ID_ky_hieu serial PRIMARY KEY,
+    Ky_hieu varchar(20) NOT NULL,
+    Ten_ky_hieu varchar(100) NOT NULL DEFAULT '',
+    bgColorName varchar(50) NOT NULL DEFAULT '',
+    txtColorName varchar(50) NOT NULL DEFAULT '',
+    Hoc_van_hoa boolean NOT NULL DEFAULT false
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachLop (
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam ON DELETE CASCADE,
+    ID_lop integer NOT NULL REFERENCES svLop ON DELETE CASCADE,
+    Tuan_thu integer NOT NULL,
+    Ky_hieu varchar(20) NOT NULL,
+    PRIMARY KEY (ID_kh, ID_lop, Tuan_thu)
+);
+CREATE TABLE IF NOT EXISTS tkbSkKhacTruong (
+    ID_sk serial PRIMARY KEY,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam ON DELETE CASCADE,
+    Ngay_nghi date NOT NULL,
+    Tuan_thu integer NOT NULL DEFAULT 0,
+    Noi_dung varchar(250) NOT NULL DEFAULT ''
+);
+-- Timetable events of plan rows (Thu 0 = Monday, Loai_tiet 0 theory, 1 practice).
+CREATE TABLE IF NOT EXISTS tkbSuKien (
+    ID serial PRIMARY KEY,
+    ID_kh_tuan integer NOT NULL DEFAULT 0,
+    ID_kh_mon integer NOT NULL,
+    ID_lop integer NOT NULL DEFAULT 0,
+    ID_mon integer NOT NULL DEFAULT 0,
+    ID_cb integer NOT NULL DEFAULT 0,
+    ID_phong integer NOT NULL DEFAULT 0,
+    Thu integer NOT NULL DEFAULT 0,
+    Ca_hoc integer NOT NULL DEFAULT 0,
+    Tu_tiet integer NOT NULL DEFAULT 1,
+    So_tiet integer NOT NULL DEFAULT 0,
+    Loai_tiet integer NOT NULL DEFAULT 0,
+    ID_lop_gep integer NOT NULL DEFAULT 0
+);
+-- Merged classes (lớp ghép) and their classes; topic sessions and exam rooms of a plan row.
+CREATE TABLE IF NOT EXISTS tkbLopGep (
+    ID_lop_gep serial PRIMARY KEY,
+    Hoc_ky integer NOT NULL,
+    Nam_hoc varchar(20) NOT NULL,
+    ID_mon integer NOT NULL,
+    Ten_lop_gep varchar(250) NOT NULL,
+    So_sv_lop_ghep integer NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS tkbLopGepChiTiet (
+    ID_lop_gep integer NOT NULL REFERENCES tkbLopGep ON DELETE CASCADE,
+    ID_lop integer NOT NULL,
+    PRIMARY KEY (ID_lop_gep, ID_lop)
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachMonChuyenDe (
+    ID_chuyen_de serial PRIMARY KEY,
+    ID_kh_mon integer NOT NULL REFERENCES tkbKeHoachMon ON DELETE CASCADE,
+    Ten_chuyen_de varchar(250) NOT NULL,
+    So_tiet real NOT NULL DEFAULT 0,
+    ID_cb integer NOT NULL DEFAULT 0,
+    Ca_hoc integer NOT NULL DEFAULT 0,
+    Tu_ngay date,
+    Den_ngay date,
+    Ghi_chu_chuyen_de varchar(250) NOT NULL DEFAULT '',
+    Thu_hoc varchar(20) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachMonThiPhong (
+    ID_kh_mon integer NOT NULL REFERENCES tkbKeHoachMon ON DELETE CASCADE,
+    ID_phong integer NOT NULL,
+    Ghi_chu varchar(250) NOT NULL DEFAULT '',
+    PRIMARY KEY (ID_kh_mon, ID_phong)
+);

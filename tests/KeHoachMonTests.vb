@@ -1,0 +1,107 @@
+Imports GarviLin.DAL
+
+''' <summary>J20–J33: the term plan frmKeHoachMonChiTietList, opened from the main menu, on a year
+''' plan "2024-…" of 20 weeks, faculties K0 (classes L0, L1 of major CN0, programme DT0) and K1
+''' (L2, CN1, DT1), subjects M0–M2 of department BM taught by GV0 and GV1, rooms P0, P1.</summary>
+<Collection("db")>
+Public Class KeHoachMonTests
+    Private Tag As String = Guid.NewGuid.ToString("N").Substring(0, 6)
+    Private Nam_hoc As String = "2024-" & Tag
+    Private ID_kh, he, bm As Integer
+    Private khoa(1), cn(1), dt(1), lop(2), mon(2), gv(1), phong(1) As Integer
+
+    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+        Return CInt(DataAccess.ExecuteScalar(sql, values))
+    End Function
+
+    Public Sub New()
+        Using frm As New frmLogin
+            frm.Show()
+            Assert.Empty(SignIn(frm, "admin", "admin"))
+        End Using
+        DataAccess.ExecuteNonQuery("INSERT INTO svKhoaHoc (Khoa_hoc) VALUES (2023) ON CONFLICT DO NOTHING")
+        he = Id("INSERT INTO svHe (Ten_he) VALUES (@p0) RETURNING ID_he", "He" & Tag)
+        bm = Id("INSERT INTO tkbBoMon (Bo_mon) VALUES (@p0) RETURNING ID_bm", "BM" & Tag)
+        For i As Integer = 0 To 1
+            khoa(i) = Id("INSERT INTO svKhoa (Ten_khoa) VALUES (@p0) RETURNING ID_khoa", "K" & i & Tag)
+            cn(i) = Id("INSERT INTO svChuyenNganh (Ma_chuyen_nganh, Chuyen_nganh) VALUES (@p0, @p0) RETURNING ID_chuyen_nganh", "CN" & i & Tag)
+            dt(i) = Id("INSERT INTO svChuongTrinhDaoTao (ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh) VALUES (@p0, @p1, 2023, @p2) RETURNING ID_dt", he, khoa(i), cn(i))
+            gv(i) = Id("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES (@p0, @p1) RETURNING ID_cb", "GV" & i & Tag, "Giáo viên " & i & Tag)
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbBoMonGiangVien (ID_cb, ID_bm) VALUES (@p0, @p1)", gv(i), bm)
+            phong(i) = Id("INSERT INTO tkbPhongHoc (So_phong) VALUES (@p0) RETURNING ID_phong", "P" & i & Tag)
+        Next
+        For i As Integer = 0 To 2
+            lop(i) = Id("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, ID_dt, So_sv) VALUES (@p0, @p1, @p2, 2023, @p3, @p4, 30) RETURNING ID_lop",
+                "L" & i & Tag, he, khoa(i \ 2), cn(i \ 2), dt(i \ 2))
+            mon(i) = Id("INSERT INTO tkbMonHoc (Ky_hieu, Ten_mon, So_hoc_trinh, ID_bm) VALUES (@p0, @p1, 3, @p2) RETURNING ID_mon", "M" & i & Tag, "Môn " & i & Tag, bm)
+        Next
+        ID_kh = Id("INSERT INTO tkbKeHoachNam (Nam_hoc) VALUES (@p0) RETURNING ID_kh", Nam_hoc)
+        Dim hoc As String = "H" & Tag.Substring(0, 4), nghi As String = "T" & Tag.Substring(0, 4)
+        DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachKyHieu (Ky_hieu, Hoc_van_hoa) VALUES (@p0, true), (@p1, false)", hoc, nghi)
+        For t As Integer = 1 To 20
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachTuan (ID_kh, Tuan_thu, Tu_ngay, Den_ngay) VALUES (@p0, @p1, @p2, @p3)",
+                ID_kh, t, New Date(2024, 9, 2).AddDays(7 * (t - 1)), New Date(2024, 9, 8).AddDays(7 * (t - 1)))
+            For Each l As Integer In lop
+                DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachLop (ID_kh, ID_lop, Tuan_thu, Ky_hieu) VALUES (@p0, @p1, @p2, @p3)", ID_kh, l, t, If(t = 5, nghi, hoc))
+            Next
+        Next
+    End Sub
+
+    ''' <summary>A plan row of the year's term 1; returns its ID_kh_mon.</summary>
+    Private Function Plan(ByVal l As Integer, ByVal m As Integer, ByVal Loai_gio As Integer, ByVal So_tiet As Integer, ByVal So_tiet_tuan As Integer,
+            ByVal Tu_tuan As Integer, ByVal Den_tuan As Integer, Optional ByVal ID_cb As Integer = 0, Optional ByVal ID_phong As Integer = 0) As Integer
+        Return Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, Loai_gio, Tong_so_tiet, So_tiet_ctdt, So_tiet_tuan, Tu_tuan, Den_tuan, ID_cb, ID_phong, Ca_hoc)" &
+            " VALUES (@p0, @p1, @p2, 1, @p3, @p4, @p5, @p5, @p6, @p7, @p8, @p9, @p10, 0) RETURNING ID_kh_mon", lop(l), mon(m), ID_kh, Nam_hoc, Loai_gio, So_tiet, So_tiet_tuan, Tu_tuan, Den_tuan, ID_cb, ID_phong)
+    End Function
+
+    ''' <summary>Opens the form from the main menu and chooses the year (term 1).</summary>
+    Private Function Open(ByVal main As frmMain) As frmKeHoachMonChiTietList
+        main.Show()
+        Assert.Empty(Messages(Sub() main.mnuKeHoachMonChiTietList.PerformClick()))
+        Dim f As frmKeHoachMonChiTietList = main.MdiChildren.OfType(Of frmKeHoachMonChiTietList).Single
+        Assert.Empty(Messages(Sub()
+                                  f.cmbNam_hoc.SelectedValue = ID_kh
+                                  f.cmbHoc_ky.SelectedIndex = 1
+                                  f.cmbHoc_ky.SelectedIndex = 0
+                              End Sub))
+        Return f
+    End Function
+
+    Private Function View(ByVal f As frmKeHoachMonChiTietList) As DataView
+        Return CType(f.grdViewKHMon.DataSource, DataView)
+    End Function
+
+    Private Function Rows(ByVal f As frmKeHoachMonChiTietList, ByVal ParamArray cols() As String) As String()
+        Return View(f).Cast(Of DataRowView).Select(Function(r) String.Join("|", cols.Select(Function(c) r(c).ToString))).ToArray
+    End Function
+
+    <Fact>
+    Public Sub J20_OpensChoosesTheTermAndFiltersWithTotals()
+        Plan(0, 0, 1, 30, 3, 1, 10)
+        Plan(1, 1, 1, 45, 3, 1, 15)
+        Plan(2, 2, 2, 15, 2, 6, 13)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            ' Week 5 of every class is a break (its symbol is no "học văn hóa" one): one week's
+            ' periods move from So_tiet_kh to So_tiet_chua_xep for the rows running then.
+            Assert.Equal({"L0" & Tag & "|Môn 0" & Tag & "|27|3", "L1" & Tag & "|Môn 1" & Tag & "|42|3", "L2" & Tag & "|Môn 2" & Tag & "|16|-1"},
+                Rows(f, "Ten_lop", "Ten_mon", "So_tiet_kh", "So_tiet_chua_xep"))
+            Assert.Equal({"90", "90", "8"}, {f.lblTong_so_tiet_ctdt.Text, f.lblTong_so_tiet_kh.Text, f.lblTong_so_tiet_tuan.Text})
+            f.HeKhoaKhoaLop1.cmbID_khoa.SelectedValue = khoa(0)
+            Assert.Equal({"L0" & Tag, "L1" & Tag}, Rows(f, "Ten_lop"))
+            Assert.Equal({"75", "75", "6"}, {f.lblTong_so_tiet_ctdt.Text, f.lblTong_so_tiet_kh.Text, f.lblTong_so_tiet_tuan.Text})
+            f.txtHoc_phan.Text = "Môn 1"
+            Assert.Equal({"L1" & Tag}, Rows(f, "Ten_lop"))
+            Assert.Equal("45", f.lblTong_so_tiet_ctdt.Text)
+            f.txtHoc_phan.Text = ""
+            f.txtTu_tuan.Text = "12"
+            Assert.Equal({"L1" & Tag}, Rows(f, "Ten_lop"))
+            f.txtTu_tuan.Text = ""
+            f.HeKhoaKhoaLop1.cmbID_khoa.SelectedIndex = -1
+            f.HeKhoaKhoaLop1.cmbID_khoa.SelectedIndex = -1
+            f.cmbID_bm.SelectedValue = bm
+            Assert.Equal(3, View(f).Count)
+            Assert.Equal({0, gv(0), gv(1)}, CType(CType(f.grdViewKHMon.Columns("ID_cb"), DataGridViewComboBoxColumn).DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CInt(r("ID_cb"))).Where(Function(x) x = 0 OrElse gv.Contains(x)).ToArray)
+        End Using
+    End Sub
+End Class
