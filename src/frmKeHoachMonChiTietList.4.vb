@@ -197,7 +197,7 @@ Partial Public Class frmKeHoachMonChiTietList
                             ' ID_kh_mon) in the same session, with this row's start week inside
                             ' that row's week range. For example, a start week of 5 against weeks
                             ' 3 to 8 matches. Rows with a negative Ca_hoc never clash.
-                            If dv(i).Item("ID_cb") = dt.Rows(index_).Item("ID_cb") And _
+                            If dv(i).Item("ID_cb") > 0 And dv(i).Item("ID_cb") = dt.Rows(index_).Item("ID_cb") And _
                             dv(i).Item("ID_kh_mon") <> dt.Rows(index_).Item("ID_kh_mon") And _
                             dv(i).Item("Tu_tuan") >= dt.Rows(index_).Item("Tu_tuan") And _
                             dv(i).Item("Tu_tuan") <= dt.Rows(index_).Item("Den_tuan") And _
@@ -211,7 +211,7 @@ Partial Public Class frmKeHoachMonChiTietList
                         For index_ As Integer = 0 To dt.Rows.Count - 1
                             ' This uses the same week and session rule as the teacher check, keyed
                             ' on the room instead.
-                            If dv(i).Item("ID_phong") = dt.Rows(index_).Item("ID_phong") And _
+                            If dv(i).Item("ID_phong") > 0 And dv(i).Item("ID_phong") = dt.Rows(index_).Item("ID_phong") And _
                             dv(i).Item("ID_kh_mon") <> dt.Rows(index_).Item("ID_kh_mon") And _
                             dv(i).Item("Tu_tuan") >= dt.Rows(index_).Item("Tu_tuan") And _
                             dv(i).Item("Tu_tuan") <= dt.Rows(index_).Item("Den_tuan") And _

@@ -99,7 +99,7 @@ Partial Public Class frmKeHoachMonChiTietList
                 Tu_tuan = dtKeHoachMon.Item(row_index)("Tu_tuan")
                 Den_tuan = dtKeHoachMon.Item(row_index)("Den_tuan")
                 'Kiem tra giao vien hoặc phòng học có đưọc dạy 2 lớp cùng tiết cùng ca cùng thứ trong 1 kế hoạch
-                If grdViewKHMon.CurrentCell.ColumnIndex = 22 Or grdViewKHMon.CurrentCell.ColumnIndex = 18 Or grdViewKHMon.CurrentCell.ColumnIndex = 19 Then
+                If grdViewKHMon.CurrentCell.ColumnIndex = 23 Or grdViewKHMon.CurrentCell.ColumnIndex = 19 Or grdViewKHMon.CurrentCell.ColumnIndex = 20 Then
                     If ID_cb > 0 Then
                         Dim filter As String = ""
                         ' A clash needs the same Ca_hoc and teacher, a different ID_kh_mon, and a
@@ -117,7 +117,7 @@ Partial Public Class frmKeHoachMonChiTietList
                         End If
                     End If
                 End If
-                If grdViewKHMon.CurrentCell.ColumnIndex = 24 Or grdViewKHMon.CurrentCell.ColumnIndex = 18 Or grdViewKHMon.CurrentCell.ColumnIndex = 19 Then
+                If grdViewKHMon.CurrentCell.ColumnIndex = 25 Or grdViewKHMon.CurrentCell.ColumnIndex = 19 Or grdViewKHMon.CurrentCell.ColumnIndex = 20 Then
                     If ID_phong > 0 Then
                         Dim filter As String = ""
                         filter = "Ca_hoc = '" & Ca_hoc.ToString & "' And ID_phong = '" & ID_phong.ToString & "' And ((Tu_tuan <='" & Tu_tuan.ToString & "' And Den_tuan >='" & Tu_tuan.ToString & "') OR (Tu_tuan <='" & Den_tuan.ToString & "' And Den_tuan >='" & Den_tuan.ToString & "')) And ID_kh_mon <>'" & ID_kh_mon.ToString & "'"
@@ -144,7 +144,7 @@ Partial Public Class frmKeHoachMonChiTietList
     ''' </summary>
     Private Sub grdViewKHMon_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewKHMon.CurrentCellDirtyStateChanged
         If loader = False Then Exit Sub
-        If grdViewKHMon.CurrentCell.ColumnIndex = 22 Then 'Giao vien   
+        If grdViewKHMon.CurrentCell.ColumnIndex = 23 Then 'Giao vien   
             ' Once mEmpty_cb is True this handler returns early and never clears it. The same
             ' holds for mEmpty_ph below.
             If mEmpty_cb = True Then Exit Sub
@@ -155,7 +155,7 @@ Partial Public Class frmKeHoachMonChiTietList
                 mEmpty_cb = False
             End If
         End If
-        If grdViewKHMon.CurrentCell.ColumnIndex = 24 Then 'Phong hoc
+        If grdViewKHMon.CurrentCell.ColumnIndex = 25 Then 'Phong hoc
             If mEmpty_ph = True Then Exit Sub
             If grdViewKHMon.CurrentRow.Cells("ID_phong").EditedFormattedValue.ToString = "" Or grdViewKHMon.CurrentRow.Cells("ID_phong").EditedFormattedValue.ToString = "0" Then
                 mEmpty_ph = True
@@ -164,7 +164,7 @@ Partial Public Class frmKeHoachMonChiTietList
             End If
         End If
         If gDon_vi_su_dung = "FENDATEC" Then
-            If grdViewKHMon.CurrentCell.ColumnIndex = 25 Then 'Thứ
+            If grdViewKHMon.CurrentCell.ColumnIndex = 26 Then 'Thứ
                 If mEmpty_ph = True Then Exit Sub
                 ' "-1" in Thu_mac_dinh means no weekday.
                 If grdViewKHMon.CurrentRow.Cells("Thu_mac_dinh").EditedFormattedValue.ToString = "-1" Then

@@ -104,4 +104,116 @@ Public Class KeHoachMonTests
             Assert.Equal({0, gv(0), gv(1)}, CType(CType(f.grdViewKHMon.Columns("ID_cb"), DataGridViewComboBoxColumn).DataSource, DataView).Cast(Of DataRowView).Select(Function(r) CInt(r("ID_cb"))).Where(Function(x) x = 0 OrElse gv.Contains(x)).ToArray)
         End Using
     End Sub
+
+    Private Sub Curriculum(ByVal d As Integer, ByVal m As Integer, ByVal Ky_thu As Integer, ByVal Ly_thuyet As Integer, ByVal Thuc_hanh As Integer, ByVal So_top As Integer)
+        DataAccess.ExecuteNonQuery("INSERT INTO svChuongTrinhDaoTaoChiTiet (ID_dt, ID_mon, STT_mon, So_hoc_trinh, Tong_so_tiet, Ly_thuyet, Thuc_hanh, So_top, Ky_thu)" &
+            " VALUES (@p0, @p1, @p2, 3, @p3, @p4, @p5, @p6, @p7)", dt(d), mon(m), m + 1, Ly_thuyet + Thuc_hanh, Ly_thuyet, Thuc_hanh, So_top, Ky_thu)
+    End Sub
+
+    <Fact>
+    Public Sub J21_CreatesThePlanFromTheCurriculumAndAddsSubjects()
+        ' Term 1 of 2024-… is the third term of intake 2023.
+        Curriculum(0, 0, 3, 30, 15, 2)
+        Curriculum(0, 1, 4, 45, 0, 1)
+        Curriculum(1, 2, 3, 45, 0, 1)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Assert.Equal({"Bạn phải chọn hệ, khoa, học kỳ, năm học để tạo kế hoạch lớp - môn học !"}, Messages(Sub() f.cmdAdd.PerformClick(), DialogResult.Yes).Skip(1))
+            f.HeKhoaKhoaLop1.cmbID_he.SelectedValue = he
+            f.HeKhoaKhoaLop1.cmbID_khoa.SelectedValue = khoa(0)
+            Assert.Equal({"Bạn có chắc chắn muốn tạo kế hoạch môn hay không?", "Đã tạo xong kế hoạch lớp - môn học !"}, Messages(Sub() f.cmdAdd.PerformClick(), DialogResult.Yes))
+            Dim cols() As String = {"Ten_lop", "Ky_hieu", "Loai_gio", "Top_thu", "So_tiet_ctdt"}
+            Dim L0 As String = "L0" & Tag & "|M0" & Tag, L1 As String = "L1" & Tag & "|M0" & Tag
+            Assert.Equal({L0 & "|1|0|30", L0 & "|2|1|15", L0 & "|2|2|15", L1 & "|1|0|30", L1 & "|2|1|15", L1 & "|2|2|15"}, Rows(f, cols))
+            ' Made again, it adds nothing.
+            Messages(Sub() f.cmdAdd.PerformClick(), DialogResult.Yes)
+            Assert.Equal(6, View(f).Count)
+
+            ' Subjects added from the programme of the chosen major's classes.
+            f.HeKhoaKhoaLop1.cmbKhoa_hoc.SelectedValue = 2023
+            f.HeKhoaKhoaLop1.cmbID_chuyen_nganh.SelectedValue = cn(0)
+            Dim offered As String() = Nothing
+            Dim seen As List(Of String) = Nothing
+            WithDialog(Of frmKeHoachMonChiTietChonMon)(Sub(c)
+                                                           Dim dv As DataView = CType(c.grdViewCTDTChiTiet.DataSource, DataView)
+                                                           offered = dv.Cast(Of DataRowView).Select(Function(r) r("Ky_hieu").ToString).ToArray
+                                                           dv.Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(1))("Chon") = True
+                                                           c.cmdSave.PerformClick()
+                                                       End Sub, Sub() seen = Messages(Sub() f.cmdThemMonHoc.PerformClick()))
+            Assert.Equal({"M0" & Tag, "M1" & Tag}, offered)
+            Assert.Equal({"Đã thêm môn vào kế hoạch lớp - môn học !"}, seen)
+            Assert.Equal({L0 & "|1|0|30", L0 & "|2|1|15", L0 & "|2|2|15", "L0" & Tag & "|M1" & Tag & "|1|0|45",
+                L1 & "|1|0|30", L1 & "|2|1|15", L1 & "|2|2|15", "L1" & Tag & "|M1" & Tag & "|1|0|45"}, Rows(f, cols))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J22_SavesEditsWarnsOfClashesDeletesAndLocks()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10, gv(0)), b As Integer = Plan(1, 1, 1, 45, 3, 5, 12, gv(0)), c As Integer = Plan(2, 2, 1, 30, 3, 1, 10)
+        Dim Get_ As Func(Of String, Integer, Object) = Function(col, k) DataAccess.ExecuteScalar("SELECT " & col & " FROM tkbKeHoachMon WHERE ID_kh_mon = @p0", k)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Dim row As Func(Of Integer, DataRowView) = Function(k) View(f).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_kh_mon")) = k)
+            Assert.Equal({"Bạn phải chọn kế hoạch môn cần chỉnh sửa trước khi lưu!"}, Messages(Sub() f.cmdSave.PerformClick()))
+            row(a)("Chon") = True
+            row(a)("So_tiet_tuan") = 4
+            row(c)("So_tiet_tuan") = 5
+            Assert.Equal({"Lưu kế hoạch thành công"}, Messages(Sub() f.cmdSave.PerformClick()))
+            Assert.Equal({4, 3}, {CInt(Get_("So_tiet_tuan", a)), CInt(Get_("So_tiet_tuan", c))})
+
+            ' Editing a lecturer warns when the lecturer has the same shift in those weeks.
+            Dim cell As DataGridViewCell = f.grdViewKHMon.Rows(View(f).Cast(Of DataRowView).ToList.IndexOf(row(c))).Cells("ID_cb")
+            f.grdViewKHMon.CurrentCell = cell
+            Assert.Equal({"Giáo viện đã có được xếp kế hoạch ở lớp: L0" & Tag & "- Tên môn: Môn 0" & Tag}, Messages(Sub() cell.Value = gv(0)).Take(1))
+
+            ' Delete: a row in the timetable stays; its events are deleted on their own.
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbSuKien (ID_kh_mon, So_tiet) VALUES (@p0, 3)", b)
+            row(a)("Chon") = True
+            row(b)("Chon") = True
+            Assert.Equal({"Bạn có chắc chắn muốn xóa kế hoạch môn hay không?", "Các kế hoạch môn: L1" & Tag & " - Môn 1" & Tag & " đã xếp TKB nên không thể xóa, vui lòng xóa TKB trước khi xóa kế hoạch môn!"},
+                Messages(Sub() f.cmdDelete_KeHoach.PerformClick(), DialogResult.Yes))
+            Assert.Null(Get_("ID_kh_mon", a))
+            Assert.Equal(2, View(f).Count)
+            Assert.Equal(1, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM htNhatKy WHERE Noi_dung LIKE @p0", "%L0" & Tag & "%")))
+            Assert.Equal({"Bạn có chắc chắn muốn xóa TKB của môn hay không?", "Xóa TKB thành công!"}, Messages(Sub() f.cmdDelete_SK_KeHoach.PerformClick(), DialogResult.Yes))
+            Assert.Equal(0, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM tkbSuKien WHERE ID_kh_mon = @p0", b)))
+
+            ' A locked row is not saved; unlocked, it is.
+            row(b)("Chon") = True
+            Assert.Equal({"Khóa dữ liệu thành công!"}, Messages(Sub() f.cmdKhoaKeHoach.PerformClick()))
+            Assert.True(CBool(Get_("Locked_kh", b)))
+            row(b)("Chon") = True
+            row(b)("So_tiet_tuan") = 6
+            Messages(Sub() f.cmdSave.PerformClick())
+            Assert.Equal(3, CInt(Get_("So_tiet_tuan", b)))
+            Assert.True(f.cmdMoKhoaKeHoach.Enabled)
+            row(b)("Chon") = True
+            Assert.Equal({"Mở khóa dữ liệu thành công!"}, Messages(Sub() f.cmdMoKhoaKeHoach.PerformClick()))
+            Assert.False(CBool(Get_("Locked_kh", b)))
+        End Using
+
+        ' CDKTVDHT checks lecturer and room clashes before saving; No keeps the plan as it was.
+        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'CDKTVDHT' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Try
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Dim r As DataRowView = View(f).Cast(Of DataRowView).Single(Function(x) CInt(x("ID_kh_mon")) = c)
+                r("Chon") = True
+                r("ID_cb") = gv(0)
+                Assert.Equal({"Lưu kế hoạch thành công"}, Messages(Sub() f.cmdSave.PerformClick(), DialogResult.No))
+                Assert.Equal(gv(0), CInt(Get_("ID_cb", c)))
+                Plan(0, 0, 1, 30, 3, 1, 10, gv(0))
+                Messages(Sub() f.cmbHoc_ky.SelectedIndex = 1)
+                Messages(Sub() f.cmbHoc_ky.SelectedIndex = 0)
+                r = View(f).Cast(Of DataRowView).Single(Function(x) CInt(x("ID_kh_mon")) = c)
+                r("Chon") = True
+                r("So_tiet_tuan") = 7
+                Assert.Equal({"Trùng kế hoạch giáo viên: Giáo viên 0" & Tag & " - Tên môn:Môn 0" & Tag & " - Tên lớp: L0" & Tag & " trùng kế hoạch! bạn có muốn tiếp tục lưu hay không?"},
+                    Messages(Sub() f.cmdSave.PerformClick(), DialogResult.No))
+                Assert.Equal(3, CInt(Get_("So_tiet_tuan", c)))
+            End Using
+        Finally
+            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        End Try
+    End Sub
 End Class
