@@ -35,6 +35,7 @@ Partial Class frmMain
         Me.mnuKeHoachPhanGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThongKeGioGiang = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThoiKhoaBieu = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuKeHoachMonChiTietList = New System.Windows.Forms.ToolStripMenuItem
         Me.MenuStrip.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -68,7 +69,7 @@ Partial Class frmMain
         '
         'mnuKeHoach
         '
-        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuKeHoachPhanGiaoVien, Me.mnuPhanGiaoVien, Me.mnuPhanBoCaHoc, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien, Me.mnuThongKeGioGiang})
+        Me.mnuKeHoach.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuLapKeHoachNam, Me.mnuKeHoachMonChiTietList, Me.mnuKeHoachPhanGiaoVien, Me.mnuPhanGiaoVien, Me.mnuPhanBoCaHoc, Me.mnuChuongTrinhDaoTaoGanLop, Me.mnuChungChiAddMonHoc, Me.mnuLichNgoaiKhoaGiaoVien, Me.mnuThongKeGioGiang})
         Me.mnuKeHoach.Name = "mnuKeHoach"
         Me.mnuKeHoach.Text = "Kế hoạch"
         '
@@ -149,6 +150,10 @@ Partial Class frmMain
         '
         Me.mnuThoiKhoaBieu.Name = "mnuThoiKhoaBieu"
         Me.mnuThoiKhoaBieu.Text = "Thời khóa biểu toàn trường"
+        'mnuKeHoachMonChiTietList
+        '
+        Me.mnuKeHoachMonChiTietList.Name = "mnuKeHoachMonChiTietList"
+        Me.mnuKeHoachMonChiTietList.Text = "Lập kế hoạch lớp - môn học trong kỳ"
         '
         'frmMain
         '
@@ -186,4 +191,5 @@ Partial Class frmMain
     Friend WithEvents mnuKeHoachPhanGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThongKeGioGiang As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThoiKhoaBieu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKeHoachMonChiTietList As System.Windows.Forms.ToolStripMenuItem
 End Class

@@ -125,4 +125,10 @@ Public Class frmMain
         frm.MdiParent = Me
         frm.Show()
     End Sub
+
+    Private Sub mnuKeHoachMonChiTietList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachMonChiTietList.Click
+        Dim frm As New frmKeHoachMonChiTietList
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
 End Class

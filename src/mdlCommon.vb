@@ -135,4 +135,14 @@ Public Module mdlCommon
             cs.TextAlign = C1.Win.C1FlexGrid.TextAlignEnum.CenterCenter
         Next
     End Sub
+    ''' <summary>The customer code (system parameter Don_vi_su_dung).</summary>
+    Public ReadOnly Property gDon_vi_su_dung() As String
+        Get
+            Return New GarviLin.BLL.Business.ThamSoHeThong_BLL().Doc_tham_so("Don_vi_su_dung")
+        End Get
+    End Property
+    ''' <summary>Writes what the signed-in user did to the log (htNhatKy).</summary>
+    Friend Sub SaveLog(ByVal Loai As LoaiSuKien, ByVal Noi_dung As String)
+        GarviLin.DAL.DataAccess.ExecuteNonQuery("INSERT INTO htNhatKy (UserName, Loai_su_kien, Noi_dung) VALUES (@p0, @p1, @p2)", gobjUser.UserName, CInt(Loai), Noi_dung)
+    End Sub
 End Module

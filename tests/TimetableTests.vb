@@ -38,7 +38,7 @@ Public Class TimetableTests
         Next
         Dim nha As Integer = Id("INSERT INTO tkbToaNha (Ten_nha) VALUES (@p0) RETURNING ID_nha", "Nhà " & Tag)
         For i As Integer = 0 To 3
-            phong(i) = Id("INSERT INTO tkbPhongHoc (Ten_phong, ID_nha) VALUES (@p0, @p1) RETURNING ID_phong", "P" & i & Tag, nha)
+            phong(i) = Id("INSERT INTO tkbPhongHoc (So_phong, ID_nha) VALUES (@p0, @p1) RETURNING ID_phong", "P" & i & Tag, nha)
         Next
         Dim Nam_hoc As String = "NH" & Tag
         ID_kh = Id("INSERT INTO tkbKeHoachNam (Nam_hoc) VALUES (@p0) RETURNING ID_kh", Nam_hoc)

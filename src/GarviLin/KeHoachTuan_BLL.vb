@@ -9,12 +9,17 @@ Namespace GarviLin.BLL.Business
         Public Sub New()
         End Sub
 
-        ''' <summary>The weeks of year plan ID_kh, in order.</summary>
+        ''' <summary>Loads the year's weeks, in week order.</summary>
         Public Sub New(ByVal ID_kh As Integer)
-            For Each r As DataRow In DataAccess.GetDataTable("SELECT * FROM tkbKeHoachTuan WHERE ID_kh = @p0 ORDER BY Tuan_thu", ID_kh).Rows
+            For Each r As DataRow In Load_KeHoachTuan_List(ID_kh).Rows
                 mTuan.Add(New KeHoachTuan With {.ID_kh_tuan = r("ID_kh_tuan"), .Tuan_thu = r("Tuan_thu"), .Tu_ngay = r("Tu_ngay"), .Den_ngay = r("Den_ngay")})
             Next
         End Sub
+
+        ''' <summary>The weeks of year plan ID_kh by week: ID_kh_tuan, Tuan_thu, Tu_ngay, Den_ngay.</summary>
+        Public Function Load_KeHoachTuan_List(ByVal ID_kh As Integer) As DataTable
+            Return DataAccess.GetDataTable("SELECT ID_kh_tuan, ID_kh, Tuan_thu, Tu_ngay, Den_ngay FROM tkbKeHoachTuan WHERE ID_kh = @p0 ORDER BY Tuan_thu", ID_kh)
+        End Function
 
         Public ReadOnly Property Count() As Integer
             Get

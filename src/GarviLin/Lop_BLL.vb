@@ -61,12 +61,30 @@ Namespace GarviLin.BLL.Business
         Public Sub Update_Lop_CaHoc(ByVal ID_lop As Integer, ByVal Ca_hoc As Integer)
             DataAccess.ExecuteNonQuery("UPDATE svLop SET Ca_hoc = @p1 WHERE ID_lop = @p0", ID_lop, Ca_hoc)
         End Sub
+
         ''' <summary>The classes of hệ, khoa, khóa học and chuyên ngành (0 = any), graduated ones too, by
         ''' name: ID_dt (0 for none), Chon False, ID_lop, Ten_lop, Nien_khoa.</summary>
         Public Function Danh_sach_lop(ByVal ID_he As Integer, ByVal ID_khoa As Integer, ByVal Khoa_hoc As Integer, ByVal ID_chuyen_nganh As Integer) As DataTable
             Return DataAccess.GetDataTable("SELECT coalesce(l.ID_dt, 0) AS ID_dt, false AS ""Chon"", l.ID_lop, l.Ten_lop, l.Nien_khoa FROM svLop l" &
                 " WHERE (@p0 = 0 OR l.ID_he = @p0) AND (@p1 = 0 OR l.ID_khoa = @p1) AND (@p2 = 0 OR l.Khoa_hoc = @p2)" &
                 " AND (@p3 = 0 OR l.ID_chuyen_nganh = @p3)" & DkLop & " ORDER BY l.Ten_lop, l.ID_lop", ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh)
+        End Function
+
+        Private Shared Function Num(ByVal v As Object) As Integer
+            If v Is Nothing OrElse IsDBNull(v) OrElse Not IsNumeric(v) Then Return 0
+            Return CInt(v)
+        End Function
+
+        ''' <summary>The classes of this list still studying in the hệ, khoa, khóa học and chuyên
+        ''' ngành given (0 or Nothing = all), in the Danh_sach_lop_dang_hoc columns.</summary>
+        Public Function Lop_hoc(ByVal ID_he As Object, ByVal ID_khoa As Object, ByVal Khoa_hoc As Object, ByVal ID_chuyen_nganh As Object) As DataTable
+            Dim dv As DataView = Danh_sach_lop_dang_hoc.DefaultView
+            dv.RowFilter = "1=1"
+            Dim cols() As String = {"ID_he", "ID_khoa", "Khoa_hoc", "ID_chuyen_nganh"}, vals() As Object = {ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh}
+            For i As Integer = 0 To 3
+                If Num(vals(i)) > 0 Then dv.RowFilter &= " AND " & cols(i) & " = " & Num(vals(i))
+            Next
+            Return dv.ToTable
         End Function
     End Class
 End Namespace

@@ -34,7 +34,7 @@ Namespace GarviLin.BLL.Business
             Dim plan As DataTable = DataAccess.GetDataTable("SELECT k.ID_kh_mon, k.ID_lop, k.ID_lop_gep, k.ID_mon, k.ID_cb, k.ID_phong, k.So_tiet_tuan," &
                 " k.Chia_cap_tiet, k.Loai_gio, k.Top_thu, k.Locked_kh, CASE WHEN k.Ca_hoc >= 0 THEN k.Ca_hoc WHEN l.Ca_hoc >= 0 THEN l.Ca_hoc ELSE 0 END AS ""Ca""," &
                 " l.Ten_lop, l.ID_he, l.ID_khoa, l.Khoa_hoc, l.ID_chuyen_nganh, m.Ten_mon, m.Ky_hieu, coalesce(g.Ho_ten, '') AS ""Ten_giaovien""," &
-                " coalesce(p.Ten_phong, '') AS ""Ten_phong"", coalesce(p.ID_nha, 0) AS ""ID_nha"", coalesce((SELECT min(b.ID_bm) FROM tkbBoMonGiangVien b WHERE b.ID_cb = k.ID_cb), 0) AS ""ID_bm""" &
+                " coalesce(p.So_phong, '') AS ""Ten_phong"", coalesce(p.ID_nha, 0) AS ""ID_nha"", coalesce((SELECT min(b.ID_bm) FROM tkbBoMonGiangVien b WHERE b.ID_cb = k.ID_cb), 0) AS ""ID_bm""" &
                 " FROM tkbKeHoachMon k JOIN svLop l ON l.ID_lop = k.ID_lop JOIN tkbMonHoc m ON m.ID_mon = k.ID_mon" &
                 " LEFT JOIN tkbGiaoVien g ON g.ID_cb = k.ID_cb LEFT JOIN tkbPhongHoc p ON p.ID_phong = k.ID_phong" &
                 " WHERE k.Hoc_ky = @p0 AND k.Nam_hoc = @p1 AND @p2 BETWEEN k.Tu_tuan AND k.Den_tuan AND k.So_tiet_tuan > 0 AND (@p3 = 0 OR l.ID_khoa = @p3)" &

@@ -377,37 +377,46 @@ CREATE TABLE IF NOT EXISTS tkbLichNgoaiKhoa (
     PRIMARY KEY (ID_kh_tuan, ID_cb, Thu, Tiet)
 );
 
--- The timetable (thời khóa biểu), as the timetable engine keeps it: one row per placed session of
--- a plan row in a plan week and class. Thu 0 = Monday; Tu_tiet the first period of the day
--- (1-based); Loai_tiet 0 theory, 1 practice; Top_thu the practice group. The teaching-hours
--- statistics total its So_tiet.
--- Buildings and rooms.
+-- Term plan (frmKeHoachMonChiTietList). Buildings and rooms (Loai_phong 1 lecture room, 2 lab;
+-- room 0 = none); shifts (Ca -1 unset, 0/1/2 morning/afternoon/evening).
 CREATE TABLE IF NOT EXISTS tkbToaNha (
     ID_nha serial PRIMARY KEY,
     Ten_nha varchar(100) NOT NULL
 );
 CREATE TABLE IF NOT EXISTS tkbPhongHoc (
     ID_phong serial PRIMARY KEY,
-    Ten_phong varchar(100) NOT NULL,
-    ID_nha integer NOT NULL DEFAULT 0
+    So_phong varchar(50) NOT NULL,
+    ID_nha integer NOT NULL DEFAULT 0,
+    Suc_chua integer NOT NULL DEFAULT 0,
+    Loai_phong integer NOT NULL DEFAULT 1
 );
+CREATE TABLE IF NOT EXISTS tkbCaHoc (
+    Ca integer PRIMARY KEY,
+    Ten_ca varchar(50) NOT NULL
+);
+INSERT INTO tkbCaHoc (Ca, Ten_ca) VALUES (-1, 'Chưa xác định'), (0, 'Sáng'), (1, 'Chiều'), (2, 'Tối') ON CONFLICT DO NOTHING;
 
--- Each class's plan symbol per week and the whole-school days off: read by the term prints of
--- the timetable.
+-- Each class's symbol per week (Ky_hieu, see tkbKeHoachKyHieu: Hoc_van_hoa marks the weeks
+-- classes are taught) and the whole-school days off.
 CREATE TABLE IF NOT EXISTS tkbKeHoachLop (
-    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
-    ID_lop integer NOT NULL REFERENCES svLop,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam ON DELETE CASCADE,
+    ID_lop integer NOT NULL REFERENCES svLop ON DELETE CASCADE,
     Tuan_thu integer NOT NULL,
     Ky_hieu varchar(20) NOT NULL,
     PRIMARY KEY (ID_kh, ID_lop, Tuan_thu)
 );
-CREATE TABLE IF NOT EXISTS tkbNgayNghiToanTruong (
-    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam,
-    Tuan_thu integer NOT NULL,
+CREATE TABLE IF NOT EXISTS tkbSkKhacTruong (
+    ID_sk serial PRIMARY KEY,
+    ID_kh integer NOT NULL REFERENCES tkbKeHoachNam ON DELETE CASCADE,
     Ngay_nghi date NOT NULL,
-    PRIMARY KEY (ID_kh, Ngay_nghi)
+    Tuan_thu integer NOT NULL DEFAULT 0,
+    Noi_dung varchar(250) NOT NULL DEFAULT ''
 );
 
+-- The timetable (thời khóa biểu), as the timetable engine keeps it: one row per placed session of
+-- a plan row in a plan week and class. Thu 0 = Monday; Tu_tiet the first period of the day
+-- (1-based); Loai_tiet 0 theory, 1 practice; Top_thu the practice group. The teaching-hours
+-- statistics total its So_tiet.
 CREATE TABLE IF NOT EXISTS tkbThoiKhoaBieu (
     ID_tkb serial PRIMARY KEY,
     ID_kh_tuan integer NOT NULL REFERENCES tkbKeHoachTuan ON DELETE CASCADE,
@@ -427,13 +436,37 @@ CREATE TABLE IF NOT EXISTS tkbThoiKhoaBieu (
 );
 CREATE INDEX IF NOT EXISTS tkbThoiKhoaBieu_tuan ON tkbThoiKhoaBieu (ID_kh_tuan, ID_lop);
 
--- Merged classes: the plan rows with this ID_lop_gep are taught together.
+-- Merged classes (lớp ghép) and their classes; topic sessions and exam rooms of a plan row.
 CREATE TABLE IF NOT EXISTS tkbLopGep (
     ID_lop_gep serial PRIMARY KEY,
-    Ten_lop_gep varchar(200) NOT NULL,
-    ID_mon integer NOT NULL REFERENCES tkbMonHoc,
     Hoc_ky integer NOT NULL,
-    Nam_hoc varchar(20) NOT NULL
+    Nam_hoc varchar(20) NOT NULL,
+    ID_mon integer NOT NULL,
+    Ten_lop_gep varchar(250) NOT NULL,
+    So_sv_lop_ghep integer NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS tkbLopGepChiTiet (
+    ID_lop_gep integer NOT NULL REFERENCES tkbLopGep ON DELETE CASCADE,
+    ID_lop integer NOT NULL,
+    PRIMARY KEY (ID_lop_gep, ID_lop)
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachMonChuyenDe (
+    ID_chuyen_de serial PRIMARY KEY,
+    ID_kh_mon integer NOT NULL REFERENCES tkbKeHoachMon ON DELETE CASCADE,
+    Ten_chuyen_de varchar(250) NOT NULL,
+    So_tiet real NOT NULL DEFAULT 0,
+    ID_cb integer NOT NULL DEFAULT 0,
+    Ca_hoc integer NOT NULL DEFAULT 0,
+    Tu_ngay date,
+    Den_ngay date,
+    Ghi_chu_chuyen_de varchar(250) NOT NULL DEFAULT '',
+    Thu_hoc varchar(20) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS tkbKeHoachMonThiPhong (
+    ID_kh_mon integer NOT NULL REFERENCES tkbKeHoachMon ON DELETE CASCADE,
+    ID_phong integer NOT NULL,
+    Ghi_chu varchar(250) NOT NULL DEFAULT '',
+    PRIMARY KEY (ID_kh_mon, ID_phong)
 );
 
 -- Report definitions of the timetable's prints (the shown week; a class's term).
