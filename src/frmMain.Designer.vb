@@ -24,6 +24,7 @@ Partial Class frmMain
         Me.mnuPhanBoCaHoc = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuTKB = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuQuanLyDoiBuGio = New System.Windows.Forms.ToolStripMenuItem
+        Me.mnuTimKiem = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuDanhMuc = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuThemGiaoVien = New System.Windows.Forms.ToolStripMenuItem
         Me.mnuSuaGiaoVien = New System.Windows.Forms.ToolStripMenuItem
@@ -85,9 +86,15 @@ Partial Class frmMain
         '
         'mnuTKB
         '
-        Me.mnuTKB.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuThoiKhoaBieu, Me.mnuQuanLyDoiBuGio})
+        Me.mnuTKB.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuThoiKhoaBieu, Me.mnuTimKiem, Me.mnuQuanLyDoiBuGio})
         Me.mnuTKB.Name = "mnuTKB"
         Me.mnuTKB.Text = "Thời khóa biểu"
+        '
+        'mnuTimKiem
+        '
+        Me.mnuTimKiem.Image = My.Resources.Resources.Search
+        Me.mnuTimKiem.Name = "mnuTimKiem"
+        Me.mnuTimKiem.Text = "Tìm kiếm lịch rỗi, bận"
         '
         'mnuQuanLyDoiBuGio
         '
@@ -180,6 +187,7 @@ Partial Class frmMain
     Friend WithEvents mnuPhanBoCaHoc As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuTKB As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuQuanLyDoiBuGio As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTimKiem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuDanhMuc As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuThemGiaoVien As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSuaGiaoVien As System.Windows.Forms.ToolStripMenuItem

@@ -38,6 +38,12 @@ Public Class frmMain
         frm.Show()
     End Sub
 
+    Private Sub mnuTimKiem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTimKiem.Click
+        Dim frm As New frmTimKiem
+        frm.MdiParent = Me
+        frm.Show()
+    End Sub
+
     Private Sub mnuQuanLyDoiBuGio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuQuanLyDoiBuGio.Click
         Dim frm As New frmQuanLyDoiBuGio
         frm.MdiParent = Me

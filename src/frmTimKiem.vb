@@ -700,10 +700,10 @@ Public Class frmTimKiem
             Where &= " AND sk.Ca_hoc=" & cmbCa.SelectedIndex.ToString
         End If
         ' Periods are sent as combo indexes, not item text: picking "4" sends 3. A row passes if
-        ' it starts at or after that value, or if Tu_tiet + So_tiet reaches it. Example: Tu_tiet 2
-        ' with So_tiet 3 gives 5, which passes for 3.
+        ' it starts at or after that value, or if it still runs then (Tu_tiet + So_tiet passes
+        ' it). Example: Tu_tiet 2 with So_tiet 3 gives 5, which passes for 3 but not for 5.
         If Not cmbTu_tiet.SelectedIndex < 0 Then
-            Where &= " AND (Tu_tiet>=" & cmbTu_tiet.SelectedIndex.ToString & " OR (Tu_tiet + So_tiet) >= " & cmbTu_tiet.SelectedIndex.ToString & ")"
+            Where &= " AND (Tu_tiet>=" & cmbTu_tiet.SelectedIndex.ToString & " OR (Tu_tiet + So_tiet) > " & cmbTu_tiet.SelectedIndex.ToString & ")"
         End If
         ' This also uses the index, so picking "5" keeps rows with Tu_tiet up to 4.
         If Not cmbDen_tiet.SelectedIndex < 0 Then

@@ -161,4 +161,15 @@ Namespace GarviLin.Entity.Entity
     Public Class ChuongTrinhDaoTaoChiTiet
         Public Khong_tinh_TBCHT As Boolean
     End Class
+
+    ''' <summary>A timetable event (tkbThoiKhoaBieu) as the search hands it to frmTKB_ChuyenSukiens.</summary>
+    Public Class Su_kien
+        Public ID As Integer
+        Public ID_phong As Integer
+        Public ID_kh_mon As Integer
+        Public ID_mon As Integer
+        Public Loai_tiet As Integer
+        Public ID_cb As Integer
+        Public ID_lop As Integer
+    End Class
 End Namespace

@@ -378,7 +378,7 @@ CREATE TABLE IF NOT EXISTS tkbLichNgoaiKhoa (
 );
 
 -- Term plan (frmKeHoachMonChiTietList). Buildings and rooms (Loai_phong 1 lecture room, 2 lab;
--- room 0 = none); shifts (Ca -1 unset, 0/1/2 morning/afternoon/evening).
+-- ID_tang the floor; room 0 = none); shifts (Ca -1 unset, 0/1/2 morning/afternoon/evening).
 CREATE TABLE IF NOT EXISTS tkbToaNha (
     ID_nha serial PRIMARY KEY,
     Ten_nha varchar(100) NOT NULL
@@ -388,7 +388,9 @@ CREATE TABLE IF NOT EXISTS tkbPhongHoc (
     So_phong varchar(50) NOT NULL,
     ID_nha integer NOT NULL DEFAULT 0,
     Suc_chua integer NOT NULL DEFAULT 0,
-    Loai_phong integer NOT NULL DEFAULT 1
+    Loai_phong integer NOT NULL DEFAULT 1,
+    ID_tang integer NOT NULL DEFAULT 0,
+    Thiet_bi varchar(250) NOT NULL DEFAULT ''
 );
 CREATE TABLE IF NOT EXISTS tkbCaHoc (
     Ca integer PRIMARY KEY,
