@@ -287,7 +287,8 @@ Partial Public Class frmKeHoachMonChiTietList
             dv_Lop.Sort = "Ten_lop,Ten_mon, Loai_gio, Top_thu, giai_doan"
             Dim dv_Phong As DataView = bll_PH.DanhSachPhanPhongHocLyThuyet_GanKeHoach(dt_Lop).DefaultView
             Dim i As Integer
-            For i = 0 To dv_Lop.Count - 1
+            ' From the end, so a row that leaves the view once given a room (filter ID_phong = 0) skips none.
+            For i = dv_Lop.Count - 1 To 0 Step -1
                 ' Only rows with no room yet and Loai_gio 1 are filled. Chon is not checked here,
                 ' unlike in the lecturer assignment.
                 If CType(dv_Lop.Item(i).Item("ID_phong") <= 0 And dv_Lop.Item(i).Item("Loai_gio") = 1, Boolean) Then
@@ -301,7 +302,7 @@ Partial Public Class frmKeHoachMonChiTietList
                         ' same room.
                         dv_Lop.Item(i)("ID_phong") = dv_Phong.Item(k).Item("ID_phong")
                         If dv_Phong.Item(0).Item("So_mon_da_gan").ToString <> "" Then
-                            dv_Phong.Item(0).Item("So_mon_da_gan") += IIf(dv_Phong.Item(0).Item("So_mon_da_gan").ToString = "", 0, dv_Phong.Item(0).Item("So_mon_da_gan")) + 1
+                            dv_Phong.Item(0).Item("So_mon_da_gan") = IIf(dv_Phong.Item(0).Item("So_mon_da_gan").ToString = "", 0, dv_Phong.Item(0).Item("So_mon_da_gan")) + 1
                         Else
                             dv_Phong.Item(0).Item("So_mon_da_gan") = 1
                         End If
@@ -350,10 +351,10 @@ Partial Public Class frmKeHoachMonChiTietList
                         idx_GV = Tim_idx_Giao_vien_so_tiet_da_gan_min(dv_GV)
                         dv_mon.Item(k)("ID_cb") = dv_GV.Item(idx_GV).Item("ID_cb")
                         dv_GV.Item(idx_GV).Item("So_mon_da_gan") += 1
-                        ' The added load is So_tiet_tuan × (Den_tuan − Tu_tuan). For example, 3
-                        ' periods a week from week 1 to week 11 adds 3 × 10 = 30 to the lecturer's
+                        ' The added load is So_tiet_tuan × its weeks (Tu_tuan..Den_tuan). For example, 3
+                        ' periods a week from week 1 to week 11 adds 3 × 11 = 33 to the lecturer's
                         ' So_tiet_da_gan.
-                        dv_GV.Item(idx_GV).Item("So_tiet_da_gan") += dv_mon.Item(k)("So_tiet_tuan") * (dv_mon.Item(k)("Den_tuan") - dv_mon.Item(k)("Tu_tuan"))
+                        dv_GV.Item(idx_GV).Item("So_tiet_da_gan") += dv_mon.Item(k)("So_tiet_tuan") * (dv_mon.Item(k)("Den_tuan") - dv_mon.Item(k)("Tu_tuan") + 1)
                     End If
                     ' mCurrent changes only for rows processed here, so a skipped row does not
                     ' force a new lecturer fetch.

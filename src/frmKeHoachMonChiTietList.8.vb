@@ -486,7 +486,8 @@ Partial Public Class frmKeHoachMonChiTietList
       grdViewKHMon.EndEdit()
       cmdChiaCapTiet.Select()
       Dim ft As DataView = grdViewKHMon.DataSource
-      For i As Integer = 0 To ft.Count - 1
+      ' From the end, so a row that leaves the view (a shift filter) skips none.
+      For i As Integer = ft.Count - 1 To 0 Step -1
         ft(i)("Ca_hoc") = cmbCa_hoc_cap_nhat.SelectedIndex - 1
       Next
       grdViewKHMon.DataSource = ft
@@ -504,7 +505,7 @@ Partial Public Class frmKeHoachMonChiTietList
       grdViewKHMon.EndEdit()
       cmdChiaCapTiet.Select()
       Dim ft As DataView = grdViewKHMon.DataSource
-      For i As Integer = 0 To ft.Count - 1
+      For i As Integer = ft.Count - 1 To 0 Step -1
         ft(i)("Ca_thi") = cmbCa_hoc_cap_nhat.SelectedIndex - 1
       Next
       grdViewKHMon.DataSource = ft

@@ -216,4 +216,112 @@ Public Class KeHoachMonTests
             DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
         End Try
     End Sub
+
+    Private Function Row(ByVal f As frmKeHoachMonChiTietList, ByVal ID_kh_mon As Integer) As DataRowView
+        Return View(f).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_kh_mon")) = ID_kh_mon)
+    End Function
+
+    <Fact>
+    Public Sub J23_MergesClassesListsAndDeletesTheMerge()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(1, 0, 1, 30, 3, 1, 10), c As Integer = Plan(1, 1, 1, 30, 3, 1, 10)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Dim seen As List(Of String) = Nothing
+            Row(f, a)("Chon") = True
+            Row(f, b)("Chon") = True
+            WithDialog(Of frmTKB_GhepLop)(Sub(d) seen = Messages(Sub() d.cmdSave.PerformClick()), Sub() f.cmdGopLop.PerformClick())
+            Assert.Equal({"Đã tạo lớp ghép thành công !"}, seen)
+            Dim name As String = "L0" & Tag & ";L1" & Tag & "(M0" & Tag & ")"
+            Assert.Equal({name, name, ""}, {a, b, c}.Select(Function(k) Row(f, k)("Ten_lop_gep").ToString))
+
+            f.cmdGopLopList.PerformClick()
+            Using list As frmLopGepList = Application.OpenForms.OfType(Of frmLopGepList).Single
+                Dim dv As DataView = CType(list.grdViewLopGep.DataSource, DataView)
+                Dim mine As DataRowView = dv.Cast(Of DataRowView).Single(Function(r) r("Ten_lop_gep").ToString = name)
+                Assert.Equal({2, 60}, {CInt(mine("So_lop_ghep")), CInt(mine("So_sv"))})
+                mine("Chon") = True
+                Assert.Equal({"Chắc chắn bạn muốn xóa lớp gép này không, khi xóa sự kiện đã xếp TKB cũng bị xóa cùng?", "Đã xóa lớp gép thành công !"},
+                    Messages(Sub() list.cmdDelete.PerformClick(), DialogResult.Yes))
+                Assert.DoesNotContain(name, CType(list.grdViewLopGep.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ten_lop_gep").ToString))
+            End Using
+            Assert.Equal(0, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM tkbKeHoachMon WHERE ID_lop_gep > 0 AND ID_kh_mon IN (@p0, @p1)", a, b)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J24_AddsGroupsAndStagesSplitsSessionsAndSetsTheShift()
+        Dim a As Integer = Plan(0, 0, 2, 30, 8, 1, 10), b As Integer = Plan(1, 1, 1, 45, 7, 1, 15)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Row(f, a)("Chon") = True
+            Assert.Equal({"Tách nhóm thực hành thành công"}, Messages(Sub() f.cmdTachLopThucHanh.PerformClick()))
+            Row(f, b)("Chon") = True
+            Assert.Equal({"Tách giao đoạn thành công"}, Messages(Sub() f.cmdTachGiaiDoan.PerformClick()))
+            Assert.Equal({"L0" & Tag & "|2|0|0", "L0" & Tag & "|2|1|0", "L1" & Tag & "|1|0|1", "L1" & Tag & "|1|0|2"}, Rows(f, "Ten_lop", "Loai_gio", "Top_thu", "Giai_doan"))
+            Assert.Empty(Messages(Sub() f.cmdChiaCapTiet.PerformClick()))
+            Assert.Equal({"3-3-2", "3-3-2", "3-3-1", "3-3-1"}, Rows(f, "Chia_cap_tiet"))
+        End Using
+        ' CDCNQP sets the shift of every row shown, a shift filter on.
+        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'CDCNQP' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Try
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Assert.True(f.cmdCapNhatCaHoc.Available)
+                f.cmbCa_hoc.SelectedIndex = 1
+                Assert.Equal(4, View(f).Count)
+                f.cmbCa_hoc_cap_nhat.SelectedIndex = 2
+                Assert.Empty(Messages(Sub() f.cmdCapNhatCaHoc.PerformClick()))
+                f.cmbCa_hoc.SelectedIndex = 0
+                Assert.Equal({"1", "1", "1", "1"}, Rows(f, "Ca_hoc"))
+            End Using
+        Finally
+            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J25_AssignsLecturersAndRoomsAutomatically()
+        Dim k() As Integer = {Plan(0, 0, 1, 30, 3, 1, 10), Plan(1, 0, 1, 30, 3, 1, 10), Plan(2, 0, 1, 30, 3, 1, 10), Plan(2, 1, 2, 30, 3, 1, 10)}
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            For i As Integer = 0 To 2
+                Row(f, k(i))("Chon") = True
+            Next
+            Assert.Empty(Messages(Sub() f.cmdXepKeHoachGiaoVien.PerformClick()))
+            ' The least loaded lecturer takes each row (a tie goes to the last).
+            Assert.Equal({gv(1), gv(0), gv(1), 0}, k.Select(Function(x) CInt(Row(f, x)("ID_cb"))))
+            ' Theory rooms go to the theory rows without one, the least used first, also when
+            ' only the rows without a room are shown.
+            f.chkChua_phan_phong.Checked = True
+            Assert.Empty(Messages(Sub() f.cmdXepKeHoachPhongHoc.PerformClick()))
+            f.chkChua_phan_phong.Checked = False
+            Dim rooms() As Integer = k.Select(Function(x) CInt(Row(f, x)("ID_phong"))).ToArray
+            Assert.True(rooms.Take(3).All(Function(p) p > 0))
+            Assert.Equal(Math.Min(3, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM tkbPhongHoc WHERE Loai_phong = 1"))), rooms.Take(3).Distinct.Count)
+            Assert.Equal(0, rooms(3))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J26_CopiesAClassPlanToAnotherClass()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(0, 1, 2, 15, 2, 1, 8)
+        Plan(1, 0, 1, 30, 3, 1, 10)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            f.HeKhoaKhoaLop1.cmbID_he.SelectedValue = he
+            f.HeKhoaKhoaLop1.cmbID_khoa.SelectedValue = khoa(0)
+            f.HeKhoaKhoaLop1.cmbKhoa_hoc.SelectedValue = 2023
+            f.HeKhoaKhoaLop1.cmbID_chuyen_nganh.SelectedValue = cn(0)
+            f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(0).Cells("Ten_lop")
+            Dim seen As List(Of String) = Nothing
+            WithDialog(Of frmKeHoachMonChiTietCopy)(Sub(d)
+                                                        Assert.Equal(lop(0), CInt(d.cmbID_lop1.SelectedValue))
+                                                        CType(d.dg.DataSource, DataView).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_lop")) = lop(1))("Chon") = True
+                                                        d.cmdCopy.PerformClick()
+                                                    End Sub, Sub() seen = Messages(Sub() f.cmdSaoChepKeHoach.PerformClick(), DialogResult.Yes))
+            Assert.Equal({"Bạn có chắc chắn muốn sao chép kế hoạch lớp hay không?", "Đã sao chép xong kế hoạch giữa 2 lớp"}, seen)
+            Assert.Equal({"L0" & Tag & "|Môn 0" & Tag & "|1", "L0" & Tag & "|Môn 1" & Tag & "|2", "L1" & Tag & "|Môn 0" & Tag & "|1", "L1" & Tag & "|Môn 1" & Tag & "|2"},
+                Rows(f, "Ten_lop", "Ten_mon", "Loai_gio"))
+        End Using
+    End Sub
 End Class
