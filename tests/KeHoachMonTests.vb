@@ -26,7 +26,7 @@ Public Class KeHoachMonTests
             khoa(i) = Id("INSERT INTO svKhoa (Ten_khoa) VALUES (@p0) RETURNING ID_khoa", "K" & i & Tag)
             cn(i) = Id("INSERT INTO svChuyenNganh (Ma_chuyen_nganh, Chuyen_nganh) VALUES (@p0, @p0) RETURNING ID_chuyen_nganh", "CN" & i & Tag)
             dt(i) = Id("INSERT INTO svChuongTrinhDaoTao (ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh) VALUES (@p0, @p1, 2023, @p2) RETURNING ID_dt", he, khoa(i), cn(i))
-            gv(i) = Id("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES (@p0, @p1) RETURNING ID_cb", "GV" & i & Tag, "Giáo viên " & i & Tag)
+            gv(i) = Id("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten, ID_khoa) VALUES (@p0, @p1, @p2) RETURNING ID_cb", "GV" & i & Tag, "Giáo viên " & i & Tag, khoa(i))
             DataAccess.ExecuteNonQuery("INSERT INTO tkbBoMonGiangVien (ID_cb, ID_bm) VALUES (@p0, @p1)", gv(i), bm)
             phong(i) = Id("INSERT INTO tkbPhongHoc (So_phong) VALUES (@p0) RETURNING ID_phong", "P" & i & Tag)
         Next
@@ -322,6 +322,52 @@ Public Class KeHoachMonTests
             Assert.Equal({"Bạn có chắc chắn muốn sao chép kế hoạch lớp hay không?", "Đã sao chép xong kế hoạch giữa 2 lớp"}, seen)
             Assert.Equal({"L0" & Tag & "|Môn 0" & Tag & "|1", "L0" & Tag & "|Môn 1" & Tag & "|2", "L1" & Tag & "|Môn 0" & Tag & "|1", "L1" & Tag & "|Môn 1" & Tag & "|2"},
                 Rows(f, "Ten_lop", "Ten_mon", "Loai_gio"))
+        End Using
+    End Sub
+
+    ''' <summary>The overall plan's rows of this test: class, weeks 4, 5 and 9.</summary>
+    Private Function Weeks(ByVal fg As C1.Win.C1FlexGrid.C1FlexGrid) As String()
+        Return CType(fg.DataSource, DataView).Cast(Of DataRowView).Where(Function(r) r("Ten_lop").ToString.EndsWith(Tag)).
+            Select(Function(r) String.Join("|", {r("Ten_lop"), r("T.4"), r("T.5"), r("T.9")})).ToArray
+    End Function
+
+    <Fact>
+    Public Sub J28_J29_ShowTheWorkloadByClassLecturerRoomAndTheOverallPlanByClassAndRoom()
+        Plan(0, 0, 1, 30, 3, 1, 10, gv(0), phong(0))
+        Plan(1, 1, 1, 30, 2, 4, 8, gv(0), phong(0))
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Dim load As Func(Of frmKeHoachMonSucCang, String()) = Function(d) CType(d.grdView.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", {r(1), r("T.4"), r("T.9"), r("Tong")})).ToArray
+            Dim seen As String() = Nothing
+            WithDialog(Of frmKeHoachMonSucCangLop)(Sub(d)
+                                                       seen = load(d)
+                                                       d.Close()
+                                                   End Sub, Sub() f.mnuXemSucCangTheoLop.PerformClick())
+            Assert.Equal({"L0" & Tag & "|3|3|30", "L1" & Tag & "|2||10"}, seen)
+            WithDialog(Of frmKeHoachMonSucCangGiaoVien)(Sub(d)
+                                                            seen = load(d)
+                                                            d.Close()
+                                                        End Sub, Sub() f.mnuXemSucCangTheoGiaoVien.PerformClick())
+            Assert.Equal({"Giáo viên 0" & Tag & "|5|3|40"}, seen)
+            WithDialog(Of frmKeHoachMonSucCangPhongHoc)(Sub(d)
+                                                            seen = load(d)
+                                                            d.Close()
+                                                        End Sub, Sub() f.mnuXemSucCangTheoPhongHoc.PerformClick())
+            Assert.Equal({"P0" & Tag & "|5|3|40"}, seen)
+
+            ' The overall plans by class and by room: a row per class × subject (room), a column per week with
+            ' its periods, the class's break week (T…) shown by its symbol.
+            Dim expected() As String = {"L0" & Tag & "|3|T" & Tag.Substring(0, 4) & "|3", "L1" & Tag & "|2|T" & Tag.Substring(0, 4) & "|"}
+            WithDialog(Of frmKeHoachTongTheMonTheoLop)(Sub(d)
+                                                           seen = Weeks(d.fg)
+                                                           d.Close()
+                                                       End Sub, Sub() f.cmdKeHoachTongTheMonTheoLop.PerformClick())
+            Assert.Equal(expected, seen)
+            WithDialog(Of frmKeHoachTongTheMonTheoPhongHoc)(Sub(d)
+                                                                seen = Weeks(d.fg)
+                                                                d.Close()
+                                                            End Sub, Sub() f.cmdKeHoachTongTheMonPhongHoc.PerformClick())
+            Assert.Equal(expected, seen)
         End Using
     End Sub
 End Class
