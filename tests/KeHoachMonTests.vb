@@ -370,4 +370,60 @@ Public Class KeHoachMonTests
             Assert.Equal(expected, seen)
         End Using
     End Sub
+
+    ''' <summary>The data the report view is handed by the print button.</summary>
+    Private Function Printed(ByVal button As ToolStripItem) As DataView
+        Dim data As DataView = Nothing
+        WithDialog(Of frmReportView)(Sub(r)
+                                         data = r.mdtData
+                                         r.Close()
+                                     End Sub, Sub() button.PerformClick())
+        Return data
+    End Function
+
+    <Fact>
+    Public Sub J31_PrintsTheTermPlanFourWays()
+        Curriculum(0, 0, 3, 30, 15, 1)
+        Plan(0, 0, 1, 30, 3, 1, 10)
+        Plan(1, 0, 1, 30, 3, 1, 10)
+        Plan(0, 0, 2, 15, 3, 1, 5)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            ' 1: per subject and major, theory periods plus practice, classes, their product.
+            Dim cn0 As String = "CN0" & Tag
+            Dim m0 As DataRowView = Printed(f.cmdKeHoachMonTrongKy).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
+            Assert.Equal({75, 2, 150}, {CInt(m0(cn0 & "_So_tiet")), CInt(m0(cn0 & "_So_lop")), CInt(m0(cn0 & "_tong_So_tiet"))})
+            f.txtTen_lop.Text = "L1" & Tag
+            m0 = Printed(f.cmdKeHoachMonTrongKy).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
+            Assert.Equal({30, 1, 30}, {CInt(m0(cn0 & "_So_tiet")), CInt(m0(cn0 & "_So_lop")), CInt(m0(cn0 & "_tong_So_tiet"))})
+            f.txtTen_lop.Text = ""
+            ' 2: the rows on screen by department.
+            Assert.Equal(3, Printed(f.cmdPrintTheoBoMon).Count)
+            ' 3: the chosen class's plan; 4: its programme against its plan.
+            f.HeKhoaKhoaLop1.cmbID_lop.SelectedValue = lop(0)
+            Assert.Equal({"Môn 0" & Tag, "Môn 0" & Tag}, Printed(f.cmdPrintKH_giangday).Cast(Of DataRowView).Select(Function(r) r("Ten_mon").ToString))
+            Dim s As DataRowView = Printed(f.cmdThongKeMoLop).Cast(Of DataRowView).Single
+            Assert.Equal({"L0" & Tag, "45", "2"}, {s("Ten_lop").ToString, s("So_tiet_ke_hoach").ToString, s("So_lop_mo").ToString})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J32_ExportsThePlanToExcelAndImportsItBack()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10, gv(1), phong(1)), b As Integer = Plan(1, 1, 2, 15, 2, 2, 9)
+        Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Assert.Empty(Messages(Sub() SaveAs(xlsx, Sub() f.cmdExcel.PerformClick())))
+            DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachMon SET So_tiet_tuan = 9, Tu_tuan = 4, ID_cb = 0, ID_phong = 0 WHERE ID_kh_mon IN (@p0, @p1)", a, b)
+            Messages(Sub() f.cmbHoc_ky.SelectedIndex = 1)
+            Messages(Sub() f.cmbHoc_ky.SelectedIndex = 0)
+            Dim seen As List(Of String) = Nothing
+            WithDialog(Of frmImportKeHoachTu_Excel)(Sub(d)
+                                                        d.txtFile.Text = xlsx
+                                                        seen = Messages(Sub() d.cmdImport.PerformClick())
+                                                    End Sub, Sub() f.cmbImport.PerformClick())
+            Assert.Equal({"Đã nhập 2 kế hoạch môn học kỳ 1 năm học " & Nam_hoc & " từ Excel!"}, seen)
+            Assert.Equal({"3|1|" & gv(1) & "|" & phong(1), "2|2|0|0"}, Rows(f, "So_tiet_tuan", "Tu_tuan", "ID_cb", "ID_phong"))
+        End Using
+    End Sub
 End Class
