@@ -260,7 +260,17 @@ Partial Public Class frmKeHoachMonChiTietList
 #End Region
     Private Sub grdViewKHMon_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewKHMon.CurrentCellChanged
         Try
-
+            ' The chosen plan row's topic sessions and exam rooms, for the two save commands.
+            If grdViewKHMon.CurrentRow Is Nothing OrElse clsKHMon Is Nothing Then Exit Sub
+            Dim id As Integer = CInt(CType(grdViewKHMon.DataSource, DataView)(grdViewKHMon.CurrentRow.Index)("ID_kh_mon"))
+            If id = mID_kh_mon AndAlso grdViewKHMonChuyenDe.DataSource IsNot Nothing Then Exit Sub
+            mID_kh_mon = id
+            grdViewKHMonChuyenDe.DataSource = clsKHMon.LoadKeHoachMon_ChuyenDe(id).DefaultView
+            grdViewKHThiPhong.DataSource = clsKHMon.LoadKeHoachMon_Thi_Phong(id).DefaultView
+            grdViewKHMonChuyenDe.AllowUserToAddRows = True
+            grdViewKHThiPhong.AllowUserToAddRows = True
+            grdViewKHMonChuyenDe.Visible = True
+            grdViewKHThiPhong.Visible = True
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

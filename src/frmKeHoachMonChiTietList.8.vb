@@ -181,10 +181,10 @@ Partial Public Class frmKeHoachMonChiTietList
         Dim ca_hoc As Integer
         ca_hoc = IIf(dvChuyenDe(i)("Ca_hoc").ToString = "", 0, dvChuyenDe(i)("Ca_hoc"))
 
-        Dim tu_ngay As Date
+        Dim tu_ngay As Object
         tu_ngay = IIf(dvChuyenDe(i)("Tu_ngay").ToString = "", DBNull.Value, dvChuyenDe(i)("Tu_ngay"))
 
-        Dim den_ngay As Date
+        Dim den_ngay As Object
         den_ngay = IIf(dvChuyenDe(i)("Den_ngay").ToString = "", DBNull.Value, dvChuyenDe(i)("Den_ngay"))
 
         Dim ghi_chu As String = dvChuyenDe(i)("Ghi_chu_chuyen_de").ToString

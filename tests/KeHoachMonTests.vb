@@ -426,4 +426,38 @@ Public Class KeHoachMonTests
             Assert.Equal({"3|1|" & gv(1) & "|" & phong(1), "2|2|0|0"}, Rows(f, "So_tiet_tuan", "Tu_tuan", "ID_cb", "ID_phong"))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub J27_SavesTopicSessionsAndExamRoomsOfThePlanRow()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(1, 0, 1, 30, 3, 1, 10)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Dim choose As Action(Of Integer) = Sub(k) f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(View(f).Cast(Of DataRowView).ToList.IndexOf(Row(f, k))).Cells("Ten_lop")
+            choose(a)
+            Dim topics As DataView = CType(f.grdViewKHMonChuyenDe.DataSource, DataView)
+            Assert.True(f.grdViewKHMonChuyenDe.Visible)
+            Assert.Equal(0, topics.Count)
+            Dim t As DataRow = topics.Table.NewRow
+            t("ID_kh_mon") = a
+            t("Ten_chuyen_de") = "Chuyên đề 1"
+            t("So_tiet") = 5
+            t("Ca_hoc") = 1
+            t("Thu_hoc") = "Thứ 3"
+            topics.Table.Rows.Add(t)
+            Assert.Equal({"Bạn đã cập nhật chuyên đề thành công !"}, Messages(Sub() f.cmdLuuChuyenDe.PerformClick()))
+            CType(f.grdViewKHThiPhong.DataSource, DataView).Table.Rows.Add(a, phong(0), "Phòng thi 1")
+            Assert.Equal({"Bạn đã cập nhật phòng thi thành công !"}, Messages(Sub() f.cmdSaveKHThi.PerformClick()))
+
+            ' Shown again for the row; a second row's exam in the same room at the same time is
+            ' a clash once the room holds two.
+            choose(b)
+            Assert.Equal(0, CType(f.grdViewKHMonChuyenDe.DataSource, DataView).Count)
+            CType(f.grdViewKHThiPhong.DataSource, DataView).Table.Rows.Add(b, phong(0), "")
+            Messages(Sub() f.cmdSaveKHThi.PerformClick())
+            Assert.Equal({"Trùng phòng thi P0" & Tag}, Messages(Sub() f.cmdSaveKHThi.PerformClick()).Select(Function(m) m.Trim))
+            choose(a)
+            Assert.Equal({"Chuyên đề 1|5|1|Thứ 3"}, CType(f.grdViewKHMonChuyenDe.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) String.Join("|", {r("Ten_chuyen_de"), r("So_tiet"), r("Ca_hoc"), r("Thu_hoc")})))
+            Assert.Equal({"Phòng thi 1"}, CType(f.grdViewKHThiPhong.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ghi_chu").ToString))
+        End Using
+    End Sub
 End Class
