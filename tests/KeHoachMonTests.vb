@@ -460,4 +460,61 @@ Public Class KeHoachMonTests
             Assert.Equal({"Phòng thi 1"}, CType(f.grdViewKHThiPhong.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ghi_chu").ToString))
         End Using
     End Sub
+
+    Private Sub Param(ByVal name As String, ByVal value As String)
+        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = @p1 WHERE ID_tham_so = @p0", name, value)
+    End Sub
+
+    <Fact>
+    Public Sub J30_ShowsTheTermPlanPerRoom()
+        Plan(0, 0, 1, 30, 3, 1, 10, gv(0), phong(1))
+        Plan(1, 1, 1, 30, 3, 2, 8, 0, phong(0))
+        Plan(2, 2, 1, 30, 3, 1, 10)
+        Param("Don_vi_su_dung", "CDCNQP")
+        Try
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Dim seen As String() = Nothing
+                WithDialog(Of frmThoiKhoaBieuPhongHocHocKy)(Sub(d)
+                                                                seen = CType(d.grdView.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", {r(0), r(1), r(2), r(4)})).ToArray
+                                                                d.Close()
+                                                            End Sub, Sub() f.cmdXemKeHoachPhongHoc.PerformClick())
+                Assert.Equal({"P0" & Tag & "|2|8|L1" & Tag, "P1" & Tag & "|1|10|L0" & Tag}, seen)
+            End Using
+        Finally
+            Param("Don_vi_su_dung", "")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J33_GarlariaWorksOutTheEndDateAndWeeksFromTheStartDate()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 0, 0)
+        Param("Don_vi_su_dung", "GARLARIA")
+        Param("Tu_ngay_khong_sinh_tu_dong_theo_tuan", "1")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        ApplyShortDate()
+        Try
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Dim r As DataRowView = Row(f, a)
+                r("Chon") = True
+                r("Tu_ngay") = New Date(2024, 9, 2)
+                Dim i As Integer = View(f).Cast(Of DataRowView).ToList.IndexOf(r)
+                Assert.Equal("Tu_ngay", f.grdViewKHMon.Columns(21).Name)
+                ' A start date entered in a ticked row's Tu_ngay works out its end date and weeks.
+                f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(21)
+                f.grdViewKHMon.BeginEdit(True)
+                Assert.Empty(Messages(Sub() f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(2)))
+                ' 30 periods from Monday 2/9 at 5 a day: six days, the Saturday end moved back to
+                ' the week's last teaching day; both in week 1.
+                Dim cells As DataGridViewCellCollection = f.grdViewKHMon.Rows(i).Cells
+                Assert.Equal({"06/09/2024", "1", "1"}, {CDate(cells(22).Value).ToString("dd/MM/yyyy"), cells(19).Value.ToString, cells(20).Value.ToString})
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+            Param("Don_vi_su_dung", "")
+            Param("Tu_ngay_khong_sinh_tu_dong_theo_tuan", "0")
+        End Try
+    End Sub
 End Class
