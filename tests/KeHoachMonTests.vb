@@ -332,7 +332,7 @@ Public Class KeHoachMonTests
     End Function
 
     <Fact>
-    Public Sub J28_J29_ShowTheWorkloadByClassLecturerRoomAndTheOverallPlanByClassAndRoom()
+    Public Sub J28_J29_ShowTheWorkloadAndTheOverallPlanByClassLecturerAndRoom()
         Plan(0, 0, 1, 30, 3, 1, 10, gv(0), phong(0))
         Plan(1, 1, 1, 30, 2, 4, 8, gv(0), phong(0))
         Using main As New frmMain
@@ -355,13 +355,18 @@ Public Class KeHoachMonTests
                                                         End Sub, Sub() f.mnuXemSucCangTheoPhongHoc.PerformClick())
             Assert.Equal({"P0" & Tag & "|5|3|40"}, seen)
 
-            ' The overall plans by class and by room: a row per class × subject (room), a column per week with
+            ' The overall plans: a row per class × subject (lecturer, room), a column per week with
             ' its periods, the class's break week (T…) shown by its symbol.
             Dim expected() As String = {"L0" & Tag & "|3|T" & Tag.Substring(0, 4) & "|3", "L1" & Tag & "|2|T" & Tag.Substring(0, 4) & "|"}
             WithDialog(Of frmKeHoachTongTheMonTheoLop)(Sub(d)
                                                            seen = Weeks(d.fg)
                                                            d.Close()
                                                        End Sub, Sub() f.cmdKeHoachTongTheMonTheoLop.PerformClick())
+            Assert.Equal(expected, seen)
+            WithDialog(Of frmKeHoachTongTheMonTheoGiaoVien)(Sub(d)
+                                                                seen = Weeks(d.fg)
+                                                                d.Close()
+                                                            End Sub, Sub() f.cmdKeHoachTongTheMonTheoGV.PerformClick())
             Assert.Equal(expected, seen)
             WithDialog(Of frmKeHoachTongTheMonTheoPhongHoc)(Sub(d)
                                                                 seen = Weeks(d.fg)

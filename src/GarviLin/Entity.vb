@@ -52,7 +52,6 @@ Namespace GarviLin.Entity.Entity
 
     ''' <summary>A merged class (lớp ghép) of one subject in a term.</summary>
     Public Class LopGep
-        Public ID_lop_gep As Integer
         Public Hoc_ky As Integer
         Public Nam_hoc As String = ""
         Public ID_mon As Integer
@@ -66,16 +65,12 @@ Namespace GarviLin.Entity.Entity
         Public ID_lop As Integer
     End Class
 
-    ''' <summary>A logged user action (htNhatKy).</summary>
+    ''' <summary>A logged user action (htNhatKy; SaveLog writes it).</summary>
     Public Class SuKienNguoiDung
-        Public UserName As String = ""
-        Public Loai_su_kien As Integer
-        Public Noi_dung As String = ""
     End Class
 
     ''' <summary>A week of a year plan.</summary>
     Public Class KeHoachTuan
-        Public ID_kh_tuan As Integer
         Public Tuan_thu As Integer
         Public Tu_ngay As Date
         Public Den_ngay As Date

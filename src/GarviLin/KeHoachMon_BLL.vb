@@ -272,9 +272,10 @@ Namespace GarviLin.BLL.Business
         End Sub
 
         ''' <summary>The term's plan of the classes, one row per lecturer, room, class, subject,
-        ''' hour type and group (stages summed), for the overall views by lecturer, class and room.</summary>
-        Private Function TongThe(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_lop_list As String) As DataTable
-            Return DataAccess.GetDataTable("SELECT k.ID_cb, coalesce(min(gb.ID_bm), 0) AS ""ID_bm_gan_gv"", coalesce(g.ID_khoa, 0) AS ""ID_khoa_gv"", coalesce(g.Ma_cb, '') AS ""Ma_cb""," &
+        ''' hour type and group (stages summed), for the overall views by lecturer, class and room;
+        ''' led by the view's n display columns (text, Hien_thi_0…), which it fills from the others.</summary>
+        Private Function TongThe(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_lop_list As String, ByVal n As Integer) As DataTable
+            Dim dt As DataTable = DataAccess.GetDataTable("SELECT k.ID_cb, coalesce(min(gb.ID_bm), 0) AS ""ID_bm_gan_gv"", coalesce(g.ID_khoa, 0) AS ""ID_khoa_gv"", coalesce(g.Ma_cb, '') AS ""Ma_cb""," &
                 " coalesce(g.Ho_ten, '') AS ""Ho_ten"", l.ID_he, l.ID_khoa, l.Khoa_hoc, l.ID_chuyen_nganh, l.ID_lop, l.Ten_lop, l.So_sv, m.ID_mon, m.Ky_hieu, m.Ten_mon," &
                 " coalesce(b.Bo_mon, '') AS ""Bo_mon"", k.ID_phong, coalesce(p.So_phong, '') AS ""So_phong"", coalesce(p.ID_nha, 0) AS ""ID_nha"", coalesce(n.Ten_nha, '') AS ""Ten_nha""," &
                 " CAST(sum(k.So_tiet_ctdt) AS integer) AS ""So_tiet_ctdt"", CAST(coalesce(sum((SELECT sum(s.So_tiet) FROM tkbSuKien s WHERE s.ID_kh_mon = k.ID_kh_mon)), 0) AS integer) AS ""So_tiet_tkb""," &
@@ -285,18 +286,22 @@ Namespace GarviLin.BLL.Business
                 " LEFT JOIN tkbToaNha n ON n.ID_nha = p.ID_nha WHERE k.Hoc_ky = @p0 AND k.Nam_hoc = @p1 AND k.ID_lop = ANY(@p2)" &
                 " GROUP BY k.ID_cb, g.ID_khoa, g.Ma_cb, g.Ho_ten, l.ID_lop, m.ID_mon, b.Bo_mon, k.ID_phong, p.So_phong, p.ID_nha, n.Ten_nha, k.Hoc_ky, k.Nam_hoc, k.Loai_gio, k.Top_thu" &
                 " ORDER BY g.Ho_ten, l.Ten_lop, m.Ten_mon, k.Loai_gio, k.Top_thu", Hoc_ky, Nam_hoc, Ids(ID_lop_list))
+            For i As Integer = n - 1 To 0 Step -1
+                dt.Columns.Add("Hien_thi_" & i, GetType(String)).SetOrdinal(0)
+            Next
+            Return dt
         End Function
 
         Public Function LoadLopHocKeHoachMonTheoGiaoVien_List(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_lop_list As String) As DataTable
-            Return TongThe(Hoc_ky, Nam_hoc, ID_lop_list)
+            Return TongThe(Hoc_ky, Nam_hoc, ID_lop_list, 8)
         End Function
 
         Public Function LoadLopHocKeHoachMonTheoLop_List(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_lop_list As String) As DataTable
-            Return TongThe(Hoc_ky, Nam_hoc, ID_lop_list)
+            Return TongThe(Hoc_ky, Nam_hoc, ID_lop_list, 9)
         End Function
 
         Public Function LoadLopHocKeHoachMonTheoPhongHoc_List(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_lop_list As String) As DataTable
-            Return TongThe(Hoc_ky, Nam_hoc, ID_lop_list)
+            Return TongThe(Hoc_ky, Nam_hoc, ID_lop_list, 7)
         End Function
 
         ''' <summary>The term's plan rows (of class ID_lop when above 0) for the timetable prints, with
