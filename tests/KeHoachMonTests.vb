@@ -364,6 +364,7 @@ Public Class KeHoachMonTests
                                                        End Sub, Sub() f.cmdKeHoachTongTheMonTheoLop.PerformClick())
             Assert.Equal(expected, seen)
             WithDialog(Of frmKeHoachTongTheMonTheoGiaoVien)(Sub(d)
+                                                                d.cmbKhoa.SelectedValue = khoa(0)
                                                                 seen = Weeks(d.fg)
                                                                 d.Close()
                                                             End Sub, Sub() f.cmdKeHoachTongTheMonTheoGV.PerformClick())
