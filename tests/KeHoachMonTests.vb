@@ -228,6 +228,13 @@ Public Class KeHoachMonTests
             Dim f As frmKeHoachMonChiTietList = Open(main)
             Dim seen As List(Of String) = Nothing
             Row(f, a)("Chon") = True
+            Row(f, c)("Chon") = True
+            WithDialog(Of frmTKB_GhepLop)(Sub(d)
+                                              seen = Messages(Sub() d.cmdSave.PerformClick())
+                                              d.cmdClose.PerformClick()
+                                          End Sub, Sub() f.cmdGopLop.PerformClick())
+            Assert.Equal({"Bạn phải chọn cùng môn học để ghép lớp!"}, seen)
+            Row(f, a)("Chon") = True
             Row(f, b)("Chon") = True
             WithDialog(Of frmTKB_GhepLop)(Sub(d) seen = Messages(Sub() d.cmdSave.PerformClick()), Sub() f.cmdGopLop.PerformClick())
             Assert.Equal({"Đã tạo lớp ghép thành công !"}, seen)
