@@ -522,6 +522,8 @@ Public Class KeHoachMonTests
                 ' the week's last teaching day; both in week 1.
                 Dim cells As DataGridViewCellCollection = f.grdViewKHMon.Rows(i).Cells
                 Assert.Equal({"06/09/2024", "1", "1"}, {CDate(cells(22).Value).ToString("dd/MM/yyyy"), cells(19).Value.ToString, cells(20).Value.ToString})
+                f.grdViewKHMon.EndEdit()
+                Assert.Equal({"06/09/2024", "1", "1"}, {CDate(r("Den_ngay")).ToString("dd/MM/yyyy"), r("Tu_tuan").ToString, r("Den_tuan").ToString})
             End Using
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
