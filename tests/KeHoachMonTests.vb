@@ -26,7 +26,7 @@ Public Class KeHoachMonTests
             khoa(i) = Id("INSERT INTO svKhoa (Ten_khoa) VALUES (@p0) RETURNING ID_khoa", "K" & i & Tag)
             cn(i) = Id("INSERT INTO svChuyenNganh (Ma_chuyen_nganh, Chuyen_nganh) VALUES (@p0, @p0) RETURNING ID_chuyen_nganh", "CN" & i & Tag)
             dt(i) = Id("INSERT INTO svChuongTrinhDaoTao (ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh) VALUES (@p0, @p1, 2023, @p2) RETURNING ID_dt", he, khoa(i), cn(i))
-            gv(i) = Id("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES (@p0, @p1) RETURNING ID_cb", "GV" & i & Tag, "Giáo viên " & i & Tag)
+            gv(i) = Id("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten, ID_khoa) VALUES (@p0, @p1, @p2) RETURNING ID_cb", "GV" & i & Tag, "Giáo viên " & i & Tag, khoa(i))
             DataAccess.ExecuteNonQuery("INSERT INTO tkbBoMonGiangVien (ID_cb, ID_bm) VALUES (@p0, @p1)", gv(i), bm)
             phong(i) = Id("INSERT INTO tkbPhongHoc (So_phong) VALUES (@p0) RETURNING ID_phong", "P" & i & Tag)
         Next
@@ -215,6 +215,322 @@ Public Class KeHoachMonTests
             End Using
         Finally
             DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        End Try
+    End Sub
+
+    Private Function Row(ByVal f As frmKeHoachMonChiTietList, ByVal ID_kh_mon As Integer) As DataRowView
+        Return View(f).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_kh_mon")) = ID_kh_mon)
+    End Function
+
+    <Fact>
+    Public Sub J23_MergesClassesListsAndDeletesTheMerge()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(1, 0, 1, 30, 3, 1, 10), c As Integer = Plan(1, 1, 1, 30, 3, 1, 10)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Dim seen As List(Of String) = Nothing
+            Row(f, a)("Chon") = True
+            Row(f, c)("Chon") = True
+            WithDialog(Of frmTKB_GhepLop)(Sub(d)
+                                              seen = Messages(Sub() d.cmdSave.PerformClick())
+                                              d.cmdClose.PerformClick()
+                                          End Sub, Sub() f.cmdGopLop.PerformClick())
+            Assert.Equal({"Bạn phải chọn cùng môn học để ghép lớp!"}, seen)
+            Row(f, a)("Chon") = True
+            Row(f, b)("Chon") = True
+            WithDialog(Of frmTKB_GhepLop)(Sub(d) seen = Messages(Sub() d.cmdSave.PerformClick()), Sub() f.cmdGopLop.PerformClick())
+            Assert.Equal({"Đã tạo lớp ghép thành công !"}, seen)
+            Dim name As String = "L0" & Tag & ";L1" & Tag & "(M0" & Tag & ")"
+            Assert.Equal({name, name, ""}, {a, b, c}.Select(Function(k) Row(f, k)("Ten_lop_gep").ToString))
+
+            f.cmdGopLopList.PerformClick()
+            Using list As frmLopGepList = Application.OpenForms.OfType(Of frmLopGepList).Single
+                Dim dv As DataView = CType(list.grdViewLopGep.DataSource, DataView)
+                Dim mine As DataRowView = dv.Cast(Of DataRowView).Single(Function(r) r("Ten_lop_gep").ToString = name)
+                Assert.Equal({2, 60}, {CInt(mine("So_lop_ghep")), CInt(mine("So_sv"))})
+                mine("Chon") = True
+                Assert.Equal({"Chắc chắn bạn muốn xóa lớp gép này không, khi xóa sự kiện đã xếp TKB cũng bị xóa cùng?", "Đã xóa lớp gép thành công !"},
+                    Messages(Sub() list.cmdDelete.PerformClick(), DialogResult.Yes))
+                Assert.DoesNotContain(name, CType(list.grdViewLopGep.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ten_lop_gep").ToString))
+            End Using
+            Assert.Equal(0, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM tkbKeHoachMon WHERE ID_lop_gep > 0 AND ID_kh_mon IN (@p0, @p1)", a, b)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J24_AddsGroupsAndStagesSplitsSessionsAndSetsTheShift()
+        Dim a As Integer = Plan(0, 0, 2, 30, 8, 1, 10), b As Integer = Plan(1, 1, 1, 45, 7, 1, 15)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Row(f, a)("Chon") = True
+            Assert.Equal({"Tách nhóm thực hành thành công"}, Messages(Sub() f.cmdTachLopThucHanh.PerformClick()))
+            Row(f, b)("Chon") = True
+            Assert.Equal({"Tách giao đoạn thành công"}, Messages(Sub() f.cmdTachGiaiDoan.PerformClick()))
+            Assert.Equal({"L0" & Tag & "|2|0|0", "L0" & Tag & "|2|1|0", "L1" & Tag & "|1|0|1", "L1" & Tag & "|1|0|2"}, Rows(f, "Ten_lop", "Loai_gio", "Top_thu", "Giai_doan"))
+            Assert.Empty(Messages(Sub() f.cmdChiaCapTiet.PerformClick()))
+            Assert.Equal({"3-3-2", "3-3-2", "3-3-1", "3-3-1"}, Rows(f, "Chia_cap_tiet"))
+        End Using
+        ' CDCNQP sets the shift of every row shown, a shift filter on.
+        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'CDCNQP' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Try
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Assert.True(f.cmdCapNhatCaHoc.Available)
+                f.cmbCa_hoc.SelectedIndex = 1
+                Assert.Equal(4, View(f).Count)
+                f.cmbCa_hoc_cap_nhat.SelectedIndex = 2
+                Assert.Empty(Messages(Sub() f.cmdCapNhatCaHoc.PerformClick()))
+                f.cmbCa_hoc.SelectedIndex = 0
+                Assert.Equal({"1", "1", "1", "1"}, Rows(f, "Ca_hoc"))
+            End Using
+        Finally
+            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J25_AssignsLecturersAndRoomsAutomatically()
+        Dim k() As Integer = {Plan(0, 0, 1, 30, 3, 1, 10), Plan(1, 0, 1, 30, 3, 1, 10), Plan(2, 0, 1, 30, 3, 1, 10), Plan(2, 1, 2, 30, 3, 1, 10)}
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            For i As Integer = 0 To 2
+                Row(f, k(i))("Chon") = True
+            Next
+            Assert.Empty(Messages(Sub() f.cmdXepKeHoachGiaoVien.PerformClick()))
+            ' The least loaded lecturer takes each row (a tie goes to the last).
+            Assert.Equal({gv(1), gv(0), gv(1), 0}, k.Select(Function(x) CInt(Row(f, x)("ID_cb"))))
+            ' Theory rooms go to the theory rows without one, the least used first, also when
+            ' only the rows without a room are shown.
+            f.chkChua_phan_phong.Checked = True
+            Assert.Empty(Messages(Sub() f.cmdXepKeHoachPhongHoc.PerformClick()))
+            f.chkChua_phan_phong.Checked = False
+            Dim rooms() As Integer = k.Select(Function(x) CInt(Row(f, x)("ID_phong"))).ToArray
+            Assert.True(rooms.Take(3).All(Function(p) p > 0))
+            Assert.Equal(Math.Min(3, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM tkbPhongHoc WHERE Loai_phong = 1"))), rooms.Take(3).Distinct.Count)
+            Assert.Equal(0, rooms(3))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J26_CopiesAClassPlanToAnotherClass()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(0, 1, 2, 15, 2, 1, 8)
+        Plan(1, 0, 1, 30, 3, 1, 10)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            f.HeKhoaKhoaLop1.cmbID_he.SelectedValue = he
+            f.HeKhoaKhoaLop1.cmbID_khoa.SelectedValue = khoa(0)
+            f.HeKhoaKhoaLop1.cmbKhoa_hoc.SelectedValue = 2023
+            f.HeKhoaKhoaLop1.cmbID_chuyen_nganh.SelectedValue = cn(0)
+            f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(0).Cells("Ten_lop")
+            Dim seen As List(Of String) = Nothing
+            WithDialog(Of frmKeHoachMonChiTietCopy)(Sub(d)
+                                                        Assert.Equal(lop(0), CInt(d.cmbID_lop1.SelectedValue))
+                                                        CType(d.dg.DataSource, DataView).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_lop")) = lop(1))("Chon") = True
+                                                        d.cmdCopy.PerformClick()
+                                                    End Sub, Sub() seen = Messages(Sub() f.cmdSaoChepKeHoach.PerformClick(), DialogResult.Yes))
+            Assert.Equal({"Bạn có chắc chắn muốn sao chép kế hoạch lớp hay không?", "Đã sao chép xong kế hoạch giữa 2 lớp"}, seen)
+            Assert.Equal({"L0" & Tag & "|Môn 0" & Tag & "|1", "L0" & Tag & "|Môn 1" & Tag & "|2", "L1" & Tag & "|Môn 0" & Tag & "|1", "L1" & Tag & "|Môn 1" & Tag & "|2"},
+                Rows(f, "Ten_lop", "Ten_mon", "Loai_gio"))
+        End Using
+    End Sub
+
+    ''' <summary>The overall plan's rows of this test: class, weeks 4, 5 and 9.</summary>
+    Private Function Weeks(ByVal fg As C1.Win.C1FlexGrid.C1FlexGrid) As String()
+        Return CType(fg.DataSource, DataView).Cast(Of DataRowView).Where(Function(r) r("Ten_lop").ToString.EndsWith(Tag)).
+            Select(Function(r) String.Join("|", {r("Ten_lop"), r("T.4"), r("T.5"), r("T.9")})).ToArray
+    End Function
+
+    <Fact>
+    Public Sub J28_J29_ShowTheWorkloadAndTheOverallPlanByClassLecturerAndRoom()
+        Plan(0, 0, 1, 30, 3, 1, 10, gv(0), phong(0))
+        Plan(1, 1, 1, 30, 2, 4, 8, gv(0), phong(0))
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Dim load As Func(Of frmKeHoachMonSucCang, String()) = Function(d) CType(d.grdView.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", {r(1), r("T.4"), r("T.9"), r("Tong")})).ToArray
+            Dim seen As String() = Nothing
+            WithDialog(Of frmKeHoachMonSucCangLop)(Sub(d)
+                                                       seen = load(d)
+                                                       d.Close()
+                                                   End Sub, Sub() f.mnuXemSucCangTheoLop.PerformClick())
+            Assert.Equal({"L0" & Tag & "|3|3|30", "L1" & Tag & "|2||10"}, seen)
+            WithDialog(Of frmKeHoachMonSucCangGiaoVien)(Sub(d)
+                                                            seen = load(d)
+                                                            d.Close()
+                                                        End Sub, Sub() f.mnuXemSucCangTheoGiaoVien.PerformClick())
+            Assert.Equal({"Giáo viên 0" & Tag & "|5|3|40"}, seen)
+            WithDialog(Of frmKeHoachMonSucCangPhongHoc)(Sub(d)
+                                                            seen = load(d)
+                                                            d.Close()
+                                                        End Sub, Sub() f.mnuXemSucCangTheoPhongHoc.PerformClick())
+            Assert.Equal({"P0" & Tag & "|5|3|40"}, seen)
+
+            ' The overall plans: a row per class × subject (lecturer, room), a column per week with
+            ' its periods, the class's break week (T…) shown by its symbol.
+            Dim expected() As String = {"L0" & Tag & "|3|T" & Tag.Substring(0, 4) & "|3", "L1" & Tag & "|2|T" & Tag.Substring(0, 4) & "|"}
+            WithDialog(Of frmKeHoachTongTheMonTheoLop)(Sub(d)
+                                                           seen = Weeks(d.fg)
+                                                           d.Close()
+                                                       End Sub, Sub() f.cmdKeHoachTongTheMonTheoLop.PerformClick())
+            Assert.Equal(expected, seen)
+            WithDialog(Of frmKeHoachTongTheMonTheoGiaoVien)(Sub(d)
+                                                                d.cmbKhoa.SelectedValue = khoa(0)
+                                                                seen = Weeks(d.fg)
+                                                                d.Close()
+                                                            End Sub, Sub() f.cmdKeHoachTongTheMonTheoGV.PerformClick())
+            Assert.Equal(expected, seen)
+            WithDialog(Of frmKeHoachTongTheMonTheoPhongHoc)(Sub(d)
+                                                                seen = Weeks(d.fg)
+                                                                d.Close()
+                                                            End Sub, Sub() f.cmdKeHoachTongTheMonPhongHoc.PerformClick())
+            Assert.Equal(expected, seen)
+        End Using
+    End Sub
+
+    ''' <summary>The data the report view is handed by the print button.</summary>
+    Private Function Printed(ByVal button As ToolStripItem) As DataView
+        Dim data As DataView = Nothing
+        WithDialog(Of frmReportView)(Sub(r)
+                                         data = r.mdtData
+                                         r.Close()
+                                     End Sub, Sub() button.PerformClick())
+        Return data
+    End Function
+
+    <Fact>
+    Public Sub J31_PrintsTheTermPlanFourWays()
+        Curriculum(0, 0, 3, 30, 15, 1)
+        Plan(0, 0, 1, 30, 3, 1, 10)
+        Plan(1, 0, 1, 30, 3, 1, 10)
+        Plan(0, 0, 2, 15, 3, 1, 5)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            ' 1: per subject and major, theory periods plus practice, classes, their product.
+            Dim cn0 As String = "CN0" & Tag
+            Dim m0 As DataRowView = Printed(f.cmdKeHoachMonTrongKy).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
+            Assert.Equal({75, 2, 150}, {CInt(m0(cn0 & "_So_tiet")), CInt(m0(cn0 & "_So_lop")), CInt(m0(cn0 & "_tong_So_tiet"))})
+            f.txtTen_lop.Text = "L1" & Tag
+            m0 = Printed(f.cmdKeHoachMonTrongKy).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
+            Assert.Equal({30, 1, 30}, {CInt(m0(cn0 & "_So_tiet")), CInt(m0(cn0 & "_So_lop")), CInt(m0(cn0 & "_tong_So_tiet"))})
+            f.txtTen_lop.Text = ""
+            ' 2: the rows on screen by department.
+            Assert.Equal(3, Printed(f.cmdPrintTheoBoMon).Count)
+            ' 3: the chosen class's plan; 4: its programme against its plan.
+            f.HeKhoaKhoaLop1.cmbID_lop.SelectedValue = lop(0)
+            Assert.Equal({"Môn 0" & Tag, "Môn 0" & Tag}, Printed(f.cmdPrintKH_giangday).Cast(Of DataRowView).Select(Function(r) r("Ten_mon").ToString))
+            Dim s As DataRowView = Printed(f.cmdThongKeMoLop).Cast(Of DataRowView).Single
+            Assert.Equal({"L0" & Tag, "45", "2"}, {s("Ten_lop").ToString, s("So_tiet_ke_hoach").ToString, s("So_lop_mo").ToString})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J32_ExportsThePlanToExcelAndImportsItBack()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10, gv(1), phong(1)), b As Integer = Plan(1, 1, 2, 15, 2, 2, 9)
+        Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Assert.Empty(Messages(Sub() SaveAs(xlsx, Sub() f.cmdExcel.PerformClick())))
+            DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachMon SET So_tiet_tuan = 9, Tu_tuan = 4, ID_cb = 0, ID_phong = 0 WHERE ID_kh_mon IN (@p0, @p1)", a, b)
+            Messages(Sub() f.cmbHoc_ky.SelectedIndex = 1)
+            Messages(Sub() f.cmbHoc_ky.SelectedIndex = 0)
+            Dim seen As List(Of String) = Nothing
+            WithDialog(Of frmImportKeHoachTu_Excel)(Sub(d)
+                                                        d.txtFile.Text = xlsx
+                                                        seen = Messages(Sub() d.cmdImport.PerformClick())
+                                                    End Sub, Sub() f.cmbImport.PerformClick())
+            Assert.Equal({"Đã nhập 2 kế hoạch môn học kỳ 1 năm học " & Nam_hoc & " từ Excel!"}, seen)
+            Assert.Equal({"3|1|" & gv(1) & "|" & phong(1), "2|2|0|0"}, Rows(f, "So_tiet_tuan", "Tu_tuan", "ID_cb", "ID_phong"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J27_SavesTopicSessionsAndExamRoomsOfThePlanRow()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(1, 0, 1, 30, 3, 1, 10)
+        Using main As New frmMain
+            Dim f As frmKeHoachMonChiTietList = Open(main)
+            Dim choose As Action(Of Integer) = Sub(k) f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(View(f).Cast(Of DataRowView).ToList.IndexOf(Row(f, k))).Cells("Ten_lop")
+            choose(a)
+            Dim topics As DataView = CType(f.grdViewKHMonChuyenDe.DataSource, DataView)
+            Assert.True(f.grdViewKHMonChuyenDe.Visible)
+            Assert.Equal(0, topics.Count)
+            Dim t As DataRow = topics.Table.NewRow
+            t("ID_kh_mon") = a
+            t("Ten_chuyen_de") = "Chuyên đề 1"
+            t("So_tiet") = 5
+            t("Ca_hoc") = 1
+            t("Thu_hoc") = "Thứ 3"
+            topics.Table.Rows.Add(t)
+            Assert.Equal({"Bạn đã cập nhật chuyên đề thành công !"}, Messages(Sub() f.cmdLuuChuyenDe.PerformClick()))
+            CType(f.grdViewKHThiPhong.DataSource, DataView).Table.Rows.Add(a, phong(0), "Phòng thi 1")
+            Assert.Equal({"Bạn đã cập nhật phòng thi thành công !"}, Messages(Sub() f.cmdSaveKHThi.PerformClick()))
+
+            ' Shown again for the row; a second row's exam in the same room at the same time is
+            ' a clash once the room holds two.
+            choose(b)
+            Assert.Equal(0, CType(f.grdViewKHMonChuyenDe.DataSource, DataView).Count)
+            CType(f.grdViewKHThiPhong.DataSource, DataView).Table.Rows.Add(b, phong(0), "")
+            Messages(Sub() f.cmdSaveKHThi.PerformClick())
+            Assert.Equal({"Trùng phòng thi P0" & Tag}, Messages(Sub() f.cmdSaveKHThi.PerformClick()).Select(Function(m) m.Trim))
+            choose(a)
+            Assert.Equal({"Chuyên đề 1|5|1|Thứ 3"}, CType(f.grdViewKHMonChuyenDe.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) String.Join("|", {r("Ten_chuyen_de"), r("So_tiet"), r("Ca_hoc"), r("Thu_hoc")})))
+            Assert.Equal({"Phòng thi 1"}, CType(f.grdViewKHThiPhong.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ghi_chu").ToString))
+        End Using
+    End Sub
+
+    Private Sub Param(ByVal name As String, ByVal value As String)
+        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = @p1 WHERE ID_tham_so = @p0", name, value)
+    End Sub
+
+    <Fact>
+    Public Sub J30_ShowsTheTermPlanPerRoom()
+        Plan(0, 0, 1, 30, 3, 1, 10, gv(0), phong(1))
+        Plan(1, 1, 1, 30, 3, 2, 8, 0, phong(0))
+        Plan(2, 2, 1, 30, 3, 1, 10)
+        Param("Don_vi_su_dung", "CDCNQP")
+        Try
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Dim seen As String() = Nothing
+                WithDialog(Of frmThoiKhoaBieuPhongHocHocKy)(Sub(d)
+                                                                seen = CType(d.grdView.DataSource, DataTable).Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", {r(0), r(1), r(2), r(4)})).ToArray
+                                                                d.Close()
+                                                            End Sub, Sub() f.cmdXemKeHoachPhongHoc.PerformClick())
+                Assert.Equal({"P0" & Tag & "|2|8|L1" & Tag, "P1" & Tag & "|1|10|L0" & Tag}, seen)
+            End Using
+        Finally
+            Param("Don_vi_su_dung", "")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub J33_GarlariaWorksOutTheEndDateAndWeeksFromTheStartDate()
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 0, 0)
+        Param("Don_vi_su_dung", "GARLARIA")
+        Param("Tu_ngay_khong_sinh_tu_dong_theo_tuan", "1")
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        ApplyShortDate()
+        Try
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Dim r As DataRowView = Row(f, a)
+                r("Chon") = True
+                r("Tu_ngay") = New Date(2024, 9, 2)
+                Dim i As Integer = View(f).Cast(Of DataRowView).ToList.IndexOf(r)
+                Assert.Equal("Tu_ngay", f.grdViewKHMon.Columns(21).Name)
+                ' A start date entered in a ticked row's Tu_ngay works out its end date and weeks.
+                f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(21)
+                f.grdViewKHMon.BeginEdit(True)
+                Assert.Empty(Messages(Sub() f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(2)))
+                ' 30 periods from Monday 2/9 at 5 a day: six days, the Saturday end moved back to
+                ' the week's last teaching day; both in week 1.
+                Dim cells As DataGridViewCellCollection = f.grdViewKHMon.Rows(i).Cells
+                Assert.Equal({"06/09/2024", "1", "1"}, {CDate(cells(22).Value).ToString("dd/MM/yyyy"), cells(19).Value.ToString, cells(20).Value.ToString})
+                f.grdViewKHMon.EndEdit()
+                Assert.Equal({"06/09/2024", "1", "1"}, {CDate(r("Den_ngay")).ToString("dd/MM/yyyy"), r("Tu_tuan").ToString, r("Den_tuan").ToString})
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+            Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
+            Param("Don_vi_su_dung", "")
+            Param("Tu_ngay_khong_sinh_tu_dong_theo_tuan", "0")
         End Try
     End Sub
 End Class
