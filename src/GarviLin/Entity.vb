@@ -120,6 +120,7 @@ Namespace GarviLin.Entity.Entity
 
     ''' <summary>A week of a year plan.</summary>
     Public Class KeHoachTuan
+        Public ID_kh_tuan As Integer
         Public Tuan_thu As Integer
         Public Tu_ngay As Date
         Public Den_ngay As Date

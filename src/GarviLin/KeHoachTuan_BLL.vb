@@ -12,7 +12,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>Loads the year's weeks, in week order.</summary>
         Public Sub New(ByVal ID_kh As Integer)
             For Each r As DataRow In Load_KeHoachTuan_List(ID_kh).Rows
-                mTuan.Add(New KeHoachTuan With {.Tuan_thu = r("Tuan_thu"), .Tu_ngay = r("Tu_ngay"), .Den_ngay = r("Den_ngay")})
+                mTuan.Add(New KeHoachTuan With {.ID_kh_tuan = r("ID_kh_tuan"), .Tuan_thu = r("Tuan_thu"), .Tu_ngay = r("Tu_ngay"), .Den_ngay = r("Den_ngay")})
             Next
         End Sub
 
