@@ -373,6 +373,9 @@ Public Class KeHoachMonTests
             Assert.Equal(expected, seen)
             WithDialog(Of frmKeHoachTongTheMonTheoGiaoVien)(Sub(d)
                                                                 d.cmbKhoa.SelectedValue = khoa(0)
+                                                                ' Delete on the lecturer combo shows all of the faculty's lecturers.
+                                                                d.ActiveControl = d.cmbID_cb
+                                                                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {New KeyEventArgs(Keys.Delete)})
                                                                 seen = Weeks(d.fg)
                                                                 d.Close()
                                                             End Sub, Sub() f.cmdKeHoachTongTheMonTheoGV.PerformClick())

@@ -25,13 +25,17 @@ Public Class PhanGiaoVienTests
             {GetType(IntPtr), msg, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing, {c.Handle, [Enum].ToObject(msg, &H202), IntPtr.Zero, IntPtr.Zero})
     End Sub
 
-    ''' <summary>A client point of the grid's cell (row, column named col), by the grid's hit test.</summary>
+    ''' <summary>A client point of the grid's cell (row, column named col), by the grid's hit test;
+    ''' the mouse wheel scrolls down to it when it is below the rows shown.</summary>
     Private Function CellPoint(ByVal fg As C1FlexGrid, ByVal row As Integer, ByVal col As String) As Point
         Dim c As Integer = Enumerable.Range(0, fg.Cols.Count).First(Function(i) fg.Cols(i).Name = col)
-        For y As Integer = 0 To fg.ClientSize.Height - 1 Step 2
-            For x As Integer = 0 To fg.ClientSize.Width - 1 Step 4
-                If fg.HitTest(x, y).Row = row AndAlso fg.HitTest(x, y).Column = c Then Return New Point(x, y)
+        For k As Integer = 0 To fg.Rows.Count
+            For y As Integer = 0 To fg.ClientSize.Height - 1 Step 2
+                For x As Integer = 0 To fg.ClientSize.Width - 1 Step 4
+                    If fg.HitTest(x, y).Row = row AndAlso fg.HitTest(x, y).Column = c Then Return New Point(x, y)
+                Next
             Next
+            Raise(fg, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
         Next
         Throw New Exception("cell not shown")
     End Function
