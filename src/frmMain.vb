@@ -6,15 +6,11 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuReportDesigner_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuReportDesigner.Click
-        Dim frm As New frmReportDesigner
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmReportDesigner)
     End Sub
 
     Private Sub mnuPhanGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhanGiaoVien.Click
-        Dim frm As New frmPhanGiaoVien
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmPhanGiaoVien)
     End Sub
 
     Private Sub mnuThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoat.Click
@@ -22,9 +18,7 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuPhanBoCaHoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPhanBoCaHoc.Click
-        Dim frm As New frmPhanBoCaHoc
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmPhanBoCaHoc)
     End Sub
 
     Private Sub mnuLapKeHoachNam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLapKeHoachNam.Click
@@ -33,27 +27,19 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuLichNgoaiKhoaGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLichNgoaiKhoaGiaoVien.Click
-        Dim frm As New frmLichNgoaiKhoaGiaoVien
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmLichNgoaiKhoaGiaoVien)
     End Sub
 
     Private Sub mnuTimKiem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTimKiem.Click
-        Dim frm As New frmTimKiem
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmTimKiem)
     End Sub
 
     Private Sub mnuQuanLyDoiBuGio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuQuanLyDoiBuGio.Click
-        Dim frm As New frmQuanLyDoiBuGio
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmQuanLyDoiBuGio)
     End Sub
 
     Private Sub mnuKeHoachKyHieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachKyHieu.Click
-        Dim frm As New frmKeHoachKyHieu
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmKeHoachKyHieu)
     End Sub
 
     Private Sub mnuThemGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThemGiaoVien.Click
@@ -115,25 +101,23 @@ Public Class frmMain
     End Sub
 
     Private Sub mnuKeHoachPhanGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachPhanGiaoVien.Click
-        Dim frm As New frmKeHoachPhanGiaoVien
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmKeHoachPhanGiaoVien)
     End Sub
 
     Private Sub mnuThongKeGioGiang_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThongKeGioGiang.Click
-        Dim frm As New frmThongKeGioGiang
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmThongKeGioGiang)
     End Sub
 
     Private Sub mnuThoiKhoaBieu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThoiKhoaBieu.Click
-        Dim frm As New frmThoiKhoaBieuMain
-        frm.MdiParent = Me
-        frm.Show()
+        Mo(New frmThoiKhoaBieuMain)
     End Sub
 
     Private Sub mnuKeHoachMonChiTietList_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuKeHoachMonChiTietList.Click
-        Dim frm As New frmKeHoachMonChiTietList
+        Mo(New frmKeHoachMonChiTietList)
+    End Sub
+
+    ''' <summary>Shows the screen inside the main window.</summary>
+    Private Sub Mo(ByVal frm As Form)
         frm.MdiParent = Me
         frm.Show()
     End Sub

@@ -23,9 +23,9 @@ Namespace GarviLin.BLL.Business
             DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachNam SET Nam_hoc = @p1, Tu_ngay = @p2, Den_ngay = @p3 WHERE ID_kh = @p0", ID_kh, Nam_hoc, Tu_ngay.Date, Den_ngay.Date)
         End Sub
 
-        ''' <summary>The weeks of the year plan: Tuan_thu, ID_kh, ID_kh_tuan, by week.</summary>
+        ''' <summary>The weeks of the year plan, by week (KeHoachTuan_BLL's list).</summary>
         Public Function Load_KeHoachTuan_List(ByVal ID_kh As Integer) As DataTable
-            Return DataAccess.GetDataTable("SELECT Tuan_thu, ID_kh, ID_kh_tuan FROM tkbKeHoachTuan WHERE ID_kh = @p0 ORDER BY Tuan_thu", ID_kh)
+            Return New KeHoachTuan_BLL().Load_KeHoachTuan_List(ID_kh)
         End Function
 
         Public Sub Insert_KeHoachTuan(ByVal ID_kh As Integer, ByVal Tuan_thu As Integer, ByVal Tu_ngay As Date, ByVal Den_ngay As Date)
@@ -58,9 +58,9 @@ Namespace GarviLin.BLL.Business
             Return DataAccess.GetDataTable("SELECT Ngay_nghi, Tuan_thu, Noi_dung FROM tkbSkKhacTruong WHERE ID_kh = @p0 ORDER BY Ngay_nghi", ID_kh)
         End Function
 
-        ''' <summary>The weeks of year plan ID_kh: Tuan_thu, Tu_ngay, Den_ngay (dates).</summary>
+        ''' <summary>The weeks of year plan ID_kh with their dates (KeHoachTuan_BLL's list).</summary>
         Public Function Load_KeHoachTuan_NamHoc_List(ByVal ID_kh As Integer) As DataTable
-            Return DataAccess.GetDataTable("SELECT ID_kh_tuan, Tuan_thu, Tu_ngay, Den_ngay FROM tkbKeHoachTuan WHERE ID_kh = @p0 ORDER BY Tuan_thu", ID_kh)
+            Return New KeHoachTuan_BLL().Load_KeHoachTuan_List(ID_kh)
         End Function
     End Class
 End Namespace
