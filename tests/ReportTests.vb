@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.Drawing.Printing
 Imports System.IO
 Imports GarviLin.BLL.Business
@@ -22,6 +23,26 @@ Public Class ReportTests
                                            f.Close()
                                        End Sub, Sub() designer.cmdImport.PerformClick())
         Return seen
+    End Function
+
+    ''' <summary>The text of the PDF that the PDF printer (cups-pdf, into ~/PDF) makes of what act prints.</summary>
+    Private Shared Function PrintedText(ByVal act As Action) As String
+        Dim dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim pdfs As Func(Of String()) = Function() If(Directory.Exists(dir), Directory.GetFiles(dir, "*.pdf"), New String() {})
+        Dim before As String() = pdfs()
+        act()
+        For i As Integer = 1 To 150
+            Dim pdf As String = pdfs().Except(before).FirstOrDefault
+            If pdf IsNot Nothing Then
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+                    Dim text As String = p.StandardOutput.ReadToEnd
+                    p.WaitForExit()
+                    If p.ExitCode = 0 Then Return text
+                End Using
+            End If
+            Threading.Thread.Sleep(200)
+        Next
+        Return Nothing
     End Function
 
     <Fact>
@@ -49,7 +70,7 @@ Public Class ReportTests
         Dim xlsx As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
         Dim pages As Integer = 0, printed As Integer = 0
         Dim shownRows As Integer = 0
-        WithDialog(Of frmReportView)(Sub(f)
+        Dim text As String = PrintedText(Sub() WithDialog(Of frmReportView)(Sub(f)
                                          f.ppvReport.Refresh()
                                          Dim preview As New PreviewPrintController
                                          f.ppvReport.Document.PrintController = preview
@@ -64,7 +85,9 @@ Public Class ReportTests
                                                                                   x.Close()
                                                                               End Sub, Sub() f.cmdXemTruong.PerformClick())
                                          f.Close()
-                                     End Sub, Sub() Call New frmReportView().ShowDialog("rpThoiKhoaBieuTimKiemLop", dt.DefaultView, "LỊCH HỌC", "Tuần 1", "", "", Nothing, "", Nothing, "", Nothing, Nothing))
+                                     End Sub, Sub() Call New frmReportView().ShowDialog("rpThoiKhoaBieuTimKiemLop", dt.DefaultView, "LỊCH HỌC", "Tuần 1", "", "", Nothing, "", Nothing, "", Nothing, Nothing)))
+        Assert.Contains("LỊCH HỌC", text)
+        Assert.Contains("Trần Thị B", text)
         Assert.Equal(1, pages)
         Assert.Equal(1, printed)
         Assert.Equal(2, shownRows)

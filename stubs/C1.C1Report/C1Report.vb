@@ -110,8 +110,7 @@ Namespace C1.C1Report
         End Function
 
         Private Class Col
-            Public Index As Integer, Caption, Format As String, Width As Single
-            Public Align As New StringFormat With {.LineAlignment = StringAlignment.Center, .Trimming = StringTrimming.Word}
+            Public Index As Integer, Caption, Format As String, Width As Single, Align As StringAlignment
         End Class
 
         ' Collects the columns and rows to print and resets the page counter (a preview and a print each run once).
@@ -138,18 +137,19 @@ Namespace C1.C1Report
                 Next
             End If
             Dim fn As String = If(Attr("FontName") = "", "Arial", Attr("FontName"))
-            mFont = New Font(fn, Num(Attr("FontSize"), 9))
+            mFont = New Font(fn, Num(Attr("FontSize"), 9), FontStyle.Regular, If(Printing(), GraphicsUnit.World, GraphicsUnit.Point))
             mBold = New Font(mFont, FontStyle.Bold)
+            mDoc.DefaultPageSettings.Landscape = Attr("Landscape").ToLower() = "true" ' Mono's printer takes the page's orientation from here
         End Sub
 
         Private Sub AddCol(index As Integer, caption As String, width As Single, align As String, format As String, type As Type)
             Dim c As New Col With {.Index = index, .Caption = caption, .Width = width, .Format = format}
             Dim code As Integer = Type.GetTypeCode(type)
             Select Case align.ToLower()
-                Case "center" : c.Align.Alignment = StringAlignment.Center
-                Case "right" : c.Align.Alignment = StringAlignment.Far
-                Case "left" : c.Align.Alignment = StringAlignment.Near
-                Case Else : If code >= TypeCode.SByte AndAlso code <= TypeCode.Decimal Then c.Align.Alignment = StringAlignment.Far
+                Case "center" : c.Align = StringAlignment.Center
+                Case "right" : c.Align = StringAlignment.Far
+                Case "left" : c.Align = StringAlignment.Near
+                Case Else : If code >= TypeCode.SByte AndAlso code <= TypeCode.Decimal Then c.Align = StringAlignment.Far
             End Select
             mCols.Add(c)
         End Sub
@@ -158,8 +158,15 @@ Namespace C1.C1Report
             mFont?.Dispose() : mBold?.Dispose()
         End Sub
 
+        ' Mono's preview draws each page on a bitmap of the paper's size, whatever the orientation, so a
+        ' landscape preview gets the paper turned instead.
         Private Sub mDoc_QueryPageSettings(sender As Object, e As QueryPageSettingsEventArgs) Handles mDoc.QueryPageSettings
             e.PageSettings.Landscape = Attr("Landscape").ToLower() = "true"
+            If e.PageSettings.Landscape AndAlso Not Printing() Then
+                Dim p As PaperSize = e.PageSettings.PaperSize
+                e.PageSettings.Landscape = False
+                e.PageSettings.PaperSize = New PaperSize(p.PaperName, p.Height, p.Width)
+            End If
         End Sub
 
         Private Function CellText(r As DataRowView, c As Col) As String
@@ -173,62 +180,109 @@ Namespace C1.C1Report
 
         ' Page 1 starts with the title fields; every page has the header row, then as many rows as fit.
         Private Sub mDoc_PrintPage(sender As Object, e As PrintPageEventArgs) Handles mDoc.PrintPage
-            Dim g As Graphics = e.Graphics, b As Rectangle = e.MarginBounds, y As Single = b.Top
+            ' A printer's Graphics under Mono places, measures and draws text in points whatever the page unit, takes
+            ' a font's size in points as pixels, and draws no text laid out in a rectangle. So a print is laid out in
+            ' points with fonts in world units (points too), a preview's bitmap in hundredths of an inch.
+            Dim g As Graphics = e.Graphics, k As Single = 1
+            If Printing() Then g.PageUnit = GraphicsUnit.Point : k = 0.72F
+            Dim m As Rectangle = e.MarginBounds, b As New RectangleF(m.X * k, m.Y * k, m.Width * k, m.Height * k), y As Single = b.Top
             mPage += 1
-            Using centre As New StringFormat With {.Alignment = StringAlignment.Center}
-                If mPage = 1 Then
-                    For Each f As Field In Fields
-                        If Not String.IsNullOrEmpty(f.Text) Then
-                            Using fnt As New Font(mFont.FontFamily, f.FontSize, If(f.Bold, FontStyle.Bold, FontStyle.Regular))
-                                Dim h As Single = g.MeasureString(f.Text, fnt, b.Width, centre).Height
-                                g.DrawString(f.Text, fnt, Brushes.Black, New RectangleF(b.Left, y, b.Width, h), centre)
-                                y += h
-                            End Using
-                        End If
-                    Next
-                    y += mFont.Height
-                End If
-                If mCols.Count > 0 Then
-                    ' Widths: fixed ones as given, the others share the rest, then all scaled to the page width.
-                    Dim fixedW As Single = 0, n As Integer = 0
+            If mPage = 1 Then
+                For Each f As Field In Fields
+                    If Not String.IsNullOrEmpty(f.Text) Then
+                        Using fnt As New Font(mFont.FontFamily, f.FontSize, If(f.Bold, FontStyle.Bold, FontStyle.Regular), mFont.Unit)
+                            y += DrawText(g, f.Text, fnt, b.Left, y, b.Width, 0, StringAlignment.Center)
+                        End Using
+                    End If
+                Next
+                y += LineHeight(g, mFont)
+            End If
+            If mCols.Count > 0 Then
+                ' Widths: fixed ones as given, the others share the rest, then all scaled to the page width.
+                Dim fixedW As Single = 0, n As Integer = 0
+                For Each c As Col In mCols
+                    If c.Width > 0 Then fixedW += c.Width Else n += 1
+                Next
+                Dim w(mCols.Count - 1) As Single, total As Single = 0
+                For i As Integer = 0 To mCols.Count - 1
+                    w(i) = k * If(mCols(i).Width > 0, mCols(i).Width, Math.Max((m.Width - fixedW) / Math.Max(n, 1), 50))
+                    total += w(i)
+                Next
+                For i As Integer = 0 To w.Length - 1
+                    If total > b.Width Then w(i) *= b.Width / total
+                Next
+                Dim heads As New List(Of String)
+                For Each c As Col In mCols
+                    heads.Add(c.Caption)
+                Next
+                y += DrawRow(g, heads, w, b.Left, y, mBold, True)
+                Dim onPage As Integer = 0
+                Do While mRow < mRows.Count
+                    Dim texts As New List(Of String)
                     For Each c As Col In mCols
-                        If c.Width > 0 Then fixedW += c.Width Else n += 1
+                        texts.Add(CellText(mRows(mRow), c))
                     Next
-                    Dim w(mCols.Count - 1) As Single, total As Single = 0
-                    For i As Integer = 0 To mCols.Count - 1
-                        w(i) = If(mCols(i).Width > 0, mCols(i).Width, Math.Max((b.Width - fixedW) / Math.Max(n, 1), 50))
-                        total += w(i)
-                    Next
-                    For i As Integer = 0 To w.Length - 1
-                        If total > b.Width Then w(i) *= b.Width / total
-                    Next
-                    Dim heads As New List(Of String)
-                    For Each c As Col In mCols
-                        heads.Add(c.Caption)
-                    Next
-                    y += DrawRow(g, heads, w, b.Left, y, mBold, True)
-                    Dim onPage As Integer = 0
-                    Do While mRow < mRows.Count
-                        Dim texts As New List(Of String)
-                        For Each c As Col In mCols
-                            texts.Add(CellText(mRows(mRow), c))
-                        Next
-                        If onPage > 0 AndAlso y + RowHeight(g, texts, w, mFont) > b.Bottom Then Exit Do
-                        y += DrawRow(g, texts, w, b.Left, y, mFont, False)
-                        mRow += 1 : onPage += 1
-                    Loop
-                End If
-                g.DrawString(mPage.ToString(), mFont, Brushes.Black, New RectangleF(b.Left, b.Bottom + 4, b.Width, mFont.Height + 2), centre)
-            End Using
+                    If onPage > 0 AndAlso y + RowHeight(g, texts, w, mFont) > b.Bottom Then Exit Do
+                    y += DrawRow(g, texts, w, b.Left, y, mFont, False)
+                    mRow += 1 : onPage += 1
+                Loop
+            End If
+            DrawText(g, mPage.ToString(), mFont, b.Left, b.Bottom + 4, b.Width, 0, StringAlignment.Center)
             e.HasMorePages = mRow < mRows.Count
         End Sub
 
         Private Function RowHeight(g As Graphics, texts As List(Of String), w() As Single, fnt As Font) As Single
-            Dim h As Single = fnt.Height
+            Dim n As Integer = 1
             For i As Integer = 0 To texts.Count - 1
-                h = Math.Max(h, g.MeasureString(texts(i), fnt, CInt(Math.Max(w(i) - 4, 1)), mCols(i).Align).Height)
+                n = Math.Max(n, Wrap(g, texts(i), fnt, w(i) - 4).Count)
             Next
-            Return h + 4
+            Return n * LineHeight(g, fnt) + 4
+        End Function
+
+        Private Function Printing() As Boolean
+            Return mDoc.PrintController Is Nothing OrElse Not mDoc.PrintController.IsPreview
+        End Function
+
+        ' Measured, as Mono gives a font's height in a size it does not print.
+        Private Shared Function LineHeight(g As Graphics, fnt As Font) As Single
+            Return g.MeasureString("Ág", fnt).Height
+        End Function
+
+        ' The text broken into lines that fit the width: at spaces where it can, else between letters.
+        Private Shared Function Wrap(g As Graphics, text As String, fnt As Font, width As Single) As List(Of String)
+            Dim lines As New List(Of String)
+            For Each para As String In text.Replace(vbCr, "").Split(CChar(vbLf))
+                Dim line As String = ""
+                For Each word As String In para.Split(" "c)
+                    Dim tryLine As String = If(line = "", word, line & " " & word)
+                    If line <> "" AndAlso g.MeasureString(tryLine, fnt).Width > width Then
+                        lines.Add(line) : tryLine = word
+                    End If
+                    Do While tryLine.Length > 1 AndAlso g.MeasureString(tryLine, fnt).Width > width
+                        Dim k As Integer = tryLine.Length - 1
+                        Do While k > 1 AndAlso g.MeasureString(tryLine.Substring(0, k), fnt).Width > width
+                            k -= 1
+                        Loop
+                        lines.Add(tryLine.Substring(0, k)) : tryLine = tryLine.Substring(k)
+                    Loop
+                    line = tryLine
+                Next
+                lines.Add(line)
+            Next
+            Return lines
+        End Function
+
+        ' Draws the text wrapped to the width, line by line at points, centred vertically in height when that is
+        ' given; returns the height used.
+        Private Shared Function DrawText(g As Graphics, text As String, fnt As Font, x As Single, y As Single, width As Single, height As Single, align As StringAlignment) As Single
+            Dim lines As List(Of String) = Wrap(g, text, fnt, width), lh As Single = LineHeight(g, fnt)
+            If height > 0 Then y += (height - lines.Count * lh) / 2
+            For Each line As String In lines
+                Dim lw As Single = g.MeasureString(line, fnt).Width
+                g.DrawString(line, fnt, Brushes.Black, If(align = StringAlignment.Near, x, If(align = StringAlignment.Center, x + (width - lw) / 2, x + width - lw)), y)
+                y += lh
+            Next
+            Return lines.Count * lh
         End Function
 
         Private Function DrawRow(g As Graphics, texts As List(Of String), w() As Single, x As Single, y As Single, fnt As Font, header As Boolean) As Single
@@ -236,9 +290,7 @@ Namespace C1.C1Report
             For i As Integer = 0 To texts.Count - 1
                 If header Then g.FillRectangle(Brushes.Gainsboro, x, y, w(i), h)
                 g.DrawRectangle(Pens.Black, x, y, w(i), h)
-                Dim fmt As StringFormat = mCols(i).Align
-                If header Then fmt = New StringFormat(fmt) With {.Alignment = StringAlignment.Center}
-                g.DrawString(texts(i), fnt, Brushes.Black, New RectangleF(x + 2, y + 2, w(i) - 4, h - 4), fmt)
+                DrawText(g, texts(i), fnt, x + 2, y + 2, w(i) - 4, h - 4, If(header, StringAlignment.Center, mCols(i).Align))
                 x += w(i)
             Next
             Return h

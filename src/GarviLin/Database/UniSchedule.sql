@@ -74,14 +74,91 @@ CREATE TABLE IF NOT EXISTS htReport (
     Ten_bao_cao varchar(100) PRIMARY KEY,
     Noi_dung text NOT NULL
 );
--- One plain definition for every report the program prints: titles TieuDe1-4, every data column.
+-- One definition for every report the program prints: the title lines TieuDe1-4 (the callers set
+-- them) and the columns a reader needs, each a column of the data its caller binds, with widths in
+-- hundredths of an inch that fit the page (portrait about 620, landscape 900). ThoiKhoaBieuTuan
+-- names none: its caller makes the columns from the shown grid's headers, so all of them print.
+-- A database made before gets these where it still holds the first plain definition (titles
+-- only, every data column); a definition imported since is kept.
 INSERT INTO htReport (Ten_bao_cao, Noi_dung)
-    SELECT n, format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', n)
-    FROM unnest(ARRAY['RpKeHoachHocTapMonTrongKy', 'KeHoachChiTietMon_Mon', 'KeHoachGiangDayHocTapLop',
-        'ThongKeSoLieuMoLopTheoChuongTrinhKhung', 'KeHoachChiTietPhongHocHocKy', 'KeHoachChiTietMon_Lop', 'LichChuyenDe',
-        'KeHoachLopHocKyTheoTuan', 'rpThoiKhoaBieuTimKiemLop', 'rpThoiKhoaBieuTimKiemPhong', 'rpThoiKhoaBieuTimKiemGiaoVien',
-        'RpKeHoachGiangVienTrongKy', 'rpDanhSachDoiBuGio']) AS n
-ON CONFLICT DO NOTHING;
+    SELECT n, format('<Reports><Report Name="%s" Landscape="%s"%s><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/>%s</Report></Reports>', n, l, a, c)
+    FROM (VALUES
+        ('RpKeHoachHocTapMonTrongKy', 'false', '', '<Column Field="Bo_mon" Caption="Bộ môn" Width="170"/><Column Field="Ky_hieu" Caption="Ký hiệu" Width="80"/>'
+            || '<Column Field="Ten_mon" Caption="Tên môn" Width="250"/><Column Field="Tong_so_tiet" Caption="Tổng số tiết" Width="80" Align="Right"/>'),
+        ('KeHoachChiTietMon_Mon', 'true', '', '<Column Field="Bo_mon" Caption="Bộ môn" Width="100"/><Column Field="Ten_lop" Caption="Tên lớp" Width="70"/>'
+            || '<Column Field="So_sv" Caption="Số SV" Width="35" Align="Center"/><Column Field="Ky_hieu" Caption="Ký hiệu" Width="55"/><Column Field="Ten_mon" Caption="Tên môn" Width="135"/>'
+            || '<Column Field="So_hoc_trinh" Caption="Số tín chỉ" Width="40" Align="Center"/><Column Field="Ten_loai_gio" Caption="Loại giờ" Width="55"/>'
+            || '<Column Field="Top_thu" Caption="Tốp thứ" Width="35" Align="Center"/><Column Field="So_tiet_ctdt" Caption="S.tiết X.Lịch" Width="45" Align="Center"/>'
+            || '<Column Field="So_tiet_tuan" Caption="S.tiết/ tuần" Width="45" Align="Center"/><Column Field="Tu_tuan" Caption="Từ tuần" Width="38" Align="Center"/>'
+            || '<Column Field="Den_tuan" Caption="Đến tuần" Width="38" Align="Center"/><Column Field="Ten_ca_hoc" Caption="Ca học" Width="45"/>'
+            || '<Column Field="Ho_ten" Caption="Giáo viên" Width="105"/><Column Field="Ten_phong" Caption="Phòng học" Width="55"/>'),
+        ('KeHoachGiangDayHocTapLop', 'true', '', '<Column Field="Hoc_ky" Caption="Học kỳ" Width="40" Align="Center"/><Column Field="Nam_hoc" Caption="Năm học" Width="75"/>'
+            || '<Column Field="Ky_hieu" Caption="Ký hiệu" Width="65"/><Column Field="Ten_mon" Caption="Tên môn" Width="200"/>'
+            || '<Column Field="So_hoc_trinh" Caption="Số tín chỉ" Width="45" Align="Center"/><Column Field="Tong_so_tiet" Caption="Tổng số tiết" Width="50" Align="Center"/>'
+            || '<Column Field="So_tiet_ctdt" Caption="S.tiết X.Lịch" Width="50" Align="Center"/><Column Field="Tu_tuan" Caption="Từ tuần" Width="40" Align="Center"/>'
+            || '<Column Field="Den_tuan" Caption="Đến tuần" Width="40" Align="Center"/><Column Field="Tu_ngay" Caption="Từ ngày" Width="75" Align="Center"/>'
+            || '<Column Field="Den_ngay" Caption="Đến ngày" Width="75" Align="Center"/><Column Field="Ghi_chu_kh_lop" Caption="Ghi chú" Width="130"/>'),
+        ('ThongKeSoLieuMoLopTheoChuongTrinhKhung', 'false', '', '<Column Field="Ten_lop" Caption="Tên lớp" Width="85"/><Column Field="Ky_thu" Caption="Kỳ thứ" Width="40" Align="Center"/>'
+            || '<Column Field="Ky_hieu" Caption="Ký hiệu" Width="65"/><Column Field="Ten_mon" Caption="Tên môn" Width="200"/>'
+            || '<Column Field="So_hoc_trinh" Caption="Số tín chỉ" Width="45" Align="Center"/><Column Field="Tong_so_tiet" Caption="Tổng số tiết" Width="55" Align="Center"/>'
+            || '<Column Field="So_tiet_ke_hoach" Caption="Số tiết kế hoạch" Width="65" Align="Center"/><Column Field="So_lop_mo" Caption="Số lớp mở" Width="55" Align="Center"/>'),
+        ('KeHoachChiTietPhongHocHocKy', 'true', '', '<Column Field="Ten_phong" Caption="Phòng học" Width="60"/><Column Field="Ten_lop" Caption="Tên lớp" Width="70"/>'
+            || '<Column Field="Ten_mon" Caption="Môn học" Width="150"/><Column Field="Ho_ten" Caption="Giáo viên" Width="115"/>'
+            || '<Column Field="Giai_doan" Caption="Giai đoạn" Width="40" Align="Center"/><Column Field="Tu_tuan" Caption="Từ tuần" Width="38" Align="Center"/>'
+            || '<Column Field="Den_tuan" Caption="Đến tuần" Width="38" Align="Center"/><Column Field="So_tiet_ctdt" Caption="S.tiết X.Lịch" Width="45" Align="Center"/>'
+            || '<Column Field="So_tiet_tuan" Caption="S.tiết/ tuần" Width="45" Align="Center"/><Column Field="Thu" Caption="Thứ" Width="32" Align="Center"/>'
+            || '<Column Field="Tu_tiet" Caption="Từ tiết" Width="38" Align="Center"/><Column Field="Tuan_hoc" Caption="Tuần học" Width="160"/>'),
+        ('KeHoachChiTietMon_Lop', 'true', '', '<Column Field="Ten_lop" Caption="Tên lớp" Width="70"/><Column Field="Ten_mon" Caption="Môn học" Width="150"/>'
+            || '<Column Field="Ho_ten" Caption="Giáo viên" Width="115"/><Column Field="Ten_phong" Caption="Phòng học" Width="60"/>'
+            || '<Column Field="Giai_doan" Caption="Giai đoạn" Width="40" Align="Center"/><Column Field="Tu_tuan" Caption="Từ tuần" Width="38" Align="Center"/>'
+            || '<Column Field="Den_tuan" Caption="Đến tuần" Width="38" Align="Center"/><Column Field="So_tiet_ctdt" Caption="S.tiết X.Lịch" Width="45" Align="Center"/>'
+            || '<Column Field="So_tiet_tuan" Caption="S.tiết/ tuần" Width="45" Align="Center"/><Column Field="Thu" Caption="Thứ" Width="32" Align="Center"/>'
+            || '<Column Field="Tu_tiet" Caption="Từ tiết" Width="38" Align="Center"/><Column Field="Tuan_hoc" Caption="Tuần học" Width="160"/>'),
+        ('LichChuyenDe', 'false', '', '<Column Field="Ten_chuyen_de" Caption="Tên chuyên đề" Width="220"/><Column Field="So_tiet" Caption="Số tiết" Width="45" Align="Center"/>'
+            || '<Column Field="Thu_hoc" Caption="Thứ" Width="50" Align="Center"/><Column Field="Tu_ngay" Caption="Từ ngày" Width="75" Align="Center"/>'
+            || '<Column Field="Den_ngay" Caption="Đến ngày" Width="75" Align="Center"/><Column Field="Ghi_chu_chuyen_de" Caption="Ghi chú" Width="150"/>'),
+        ('KeHoachLopHocKyTheoTuan', 'true', ' FontSize="7"', '<Column Field="Ten_lop" Caption="Tên lớp" Width="65"/><Column Field="Ten_mon" Caption="Tên môn" Width="125"/>'
+            || '<Column Field="Ho_ten" Caption="Giáo viên" Width="100"/><Column Field="So_phong" Caption="Số phòng" Width="45"/>'
+            || '<Column Field="Loai_gio" Caption="Loại giờ" Width="45"/><Column Field="Top_thu" Caption="Nhóm" Width="30" Align="Center"/>'
+            || (SELECT string_agg(format('<Column Field="T.%s" Caption="%s" Width="18" Align="Center"/>', w, w), '' ORDER BY w) FROM generate_series(1, 26) AS w)),
+        ('rpThoiKhoaBieuTimKiemLop', 'true', '', '<Column Field="Ten_lop" Caption="Tên lớp" Width="90"/><Column Field="Ten_mon" Caption="Tên môn" Width="190"/>'
+            || '<Column Field="Ho_ten" Caption="Giáo viên" Width="140"/><Column Field="So_phong" Caption="Phòng học" Width="60"/>'
+            || '<Column Field="Ngay_hoc" Caption="Ngày học" Width="75" Align="Center"/><Column Field="Ten_ca_hoc" Caption="Ca học" Width="45" Align="Center"/>'
+            || '<Column Field="Tuan_thu" Caption="Tuần thứ" Width="40" Align="Center"/><Column Field="Thu" Caption="Thứ" Width="35" Align="Center"/>'
+            || '<Column Field="Tiet" Caption="Cặp tiết" Width="40" Align="Center"/><Column Field="Tu_tiet" Caption="Từ tiết" Width="40" Align="Center"/>'
+            || '<Column Field="Den_tiet" Caption="Đến tiết" Width="40" Align="Center"/><Column Field="So_tiet" Caption="Số tiết" Width="40" Align="Center"/>'),
+        ('rpThoiKhoaBieuTimKiemPhong', 'true', '', '<Column Field="So_phong" Caption="Số phòng" Width="60"/><Column Field="ID_tang" Caption="Tầng" Width="35" Align="Center"/>'
+            || '<Column Field="Ten_nha" Caption="Toà nhà" Width="90"/><Column Field="Ten_lop" Caption="Tên lớp" Width="85"/>'
+            || '<Column Field="Ten_mon" Caption="Môn học" Width="170"/><Column Field="Ho_ten" Caption="Giáo viên" Width="140"/>'
+            || '<Column Field="Ten_ca_hoc" Caption="Ca học" Width="45" Align="Center"/><Column Field="Thu" Caption="Thứ" Width="35" Align="Center"/>'
+            || '<Column Field="Tiet" Caption="Cặp tiết" Width="40" Align="Center"/><Column Field="Tu_tiet" Caption="Từ tiết" Width="40" Align="Center"/>'
+            || '<Column Field="Den_tiet" Caption="Đến tiết" Width="40" Align="Center"/><Column Field="So_tiet" Caption="Số tiết" Width="40" Align="Center"/>'),
+        ('rpThoiKhoaBieuTimKiemGiaoVien', 'true', '', '<Column Field="Ma_cb" Caption="Mã CB" Width="60"/><Column Field="Ho_ten" Caption="Họ tên" Width="140"/>'
+            || '<Column Field="Ten_mon" Caption="Môn học" Width="180"/><Column Field="Ten_lop" Caption="Tên lớp" Width="85"/>'
+            || '<Column Field="So_phong" Caption="Tên phòng" Width="60"/><Column Field="Ten_ca_hoc" Caption="Ca học" Width="45" Align="Center"/>'
+            || '<Column Field="Thu" Caption="Thứ" Width="35" Align="Center"/><Column Field="Tiet" Caption="Cặp tiết" Width="40" Align="Center"/>'
+            || '<Column Field="Tu_tiet" Caption="Từ tiết" Width="40" Align="Center"/><Column Field="Den_tiet" Caption="Đến tiết" Width="40" Align="Center"/>'
+            || '<Column Field="Tuan_thu" Caption="Tuần thứ" Width="40" Align="Center"/><Column Field="So_tiet" Caption="Số tiết" Width="40" Align="Center"/>'),
+        ('RpKeHoachGiangVienTrongKy', 'true', '', '<Column Field="Ho_ten" Caption="Giáo viên" Width="115"/><Column Field="Ten_lop" Caption="Tên lớp" Width="70"/>'
+            || '<Column Field="Ten_mon" Caption="Môn học" Width="150"/><Column Field="Ten_phong" Caption="Phòng học" Width="60"/>'
+            || '<Column Field="Giai_doan" Caption="Giai đoạn" Width="40" Align="Center"/><Column Field="Tu_tuan" Caption="Từ tuần" Width="38" Align="Center"/>'
+            || '<Column Field="Den_tuan" Caption="Đến tuần" Width="38" Align="Center"/><Column Field="So_tiet_ctdt" Caption="S.tiết X.Lịch" Width="45" Align="Center"/>'
+            || '<Column Field="So_tiet_tuan" Caption="S.tiết/ tuần" Width="45" Align="Center"/><Column Field="Thu" Caption="Thứ" Width="32" Align="Center"/>'
+            || '<Column Field="Tu_tiet" Caption="Từ tiết" Width="38" Align="Center"/><Column Field="Tuan_hoc" Caption="Tuần học" Width="160"/>'),
+        ('rpDanhSachDoiBuGio', 'true', '', '<Column Field="Ten_lop" Caption="Tên lớp" Width="70"/><Column Field="Ten_mon" Caption="Tên môn" Width="135"/>'
+            || '<Column Field="Ho_ten" Caption="Giáo viên" Width="115"/><Column Field="Tu_ngay" Caption="Ngày nghỉ" Width="65" Align="Center"/>'
+            || '<Column Field="Tu_tiet" Caption="Tiết nghỉ" Width="40" Align="Center"/><Column Field="Den_ngay" Caption="Ngày dạy" Width="65" Align="Center"/>'
+            || '<Column Field="Den_tiet" Caption="Tiết dạy" Width="40" Align="Center"/><Column Field="Ly_do" Caption="Lý do" Width="120"/>'
+            || '<Column Field="Ghi_chu" Caption="Ghi chú" Width="90"/><Column Field="Trang_thai_dang_ky" Caption="Trạng thái đăng ký" Width="80"/>'
+            || '<Column Field="Trang_thai_duyet" Caption="Trạng thái duyệt" Width="65"/>'),
+        ('ThoiKhoaBieuTuan', 'true', ' FontSize="7"', ''),
+        ('ThoiKhoaBieuLopHocKy', 'false', '', '<Column Field="Thu" Caption="Thứ" Width="35" Align="Center"/><Column Field="Tu_tiet" Caption="Từ tiết" Width="40" Align="Center"/>'
+            || '<Column Field="Ten_mon" Caption="Môn học" Width="180"/><Column Field="Ho_ten" Caption="Giáo viên" Width="130"/>'
+            || '<Column Field="Ten_phong" Caption="Phòng học" Width="65"/><Column Field="Tu_tuan" Caption="Từ tuần" Width="40" Align="Center"/>'
+            || '<Column Field="Den_tuan" Caption="Đến tuần" Width="40" Align="Center"/><Column Field="So_tiet_tuan" Caption="S.tiết/ tuần" Width="45" Align="Center"/>')
+    ) AS r (n, l, a, c)
+ON CONFLICT (Ten_bao_cao) DO UPDATE SET Noi_dung = EXCLUDED.Noi_dung
+    WHERE htReport.Noi_dung = format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', EXCLUDED.Ten_bao_cao);
 
 -- Class catalogue: training systems (hệ), faculties (khoa), intakes (khóa học), majors (chuyên
 -- ngành), training programmes (chương trình đào tạo, ID_dt) and the classes (lớp).
@@ -470,12 +547,6 @@ CREATE TABLE IF NOT EXISTS tkbKeHoachMonThiPhong (
     Ghi_chu varchar(250) NOT NULL DEFAULT '',
     PRIMARY KEY (ID_kh_mon, ID_phong)
 );
-
--- Report definitions of the timetable's prints (the shown week; a class's term).
-INSERT INTO htReport (Ten_bao_cao, Noi_dung)
-    SELECT n, format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', n)
-    FROM unnest(ARRAY['ThoiKhoaBieuTuan', 'ThoiKhoaBieuLopHocKy']) AS n
-ON CONFLICT DO NOTHING;
 
 -- Periods a lecturer teaches in a normal week (the term grid marks cells above twice this).
 INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri) VALUES ('Tongso_tiet_tuan', '20') ON CONFLICT DO NOTHING;
