@@ -32,6 +32,7 @@ Public Class frmKeHoachKyHieu
             grdKyHieu.DataSource = table.DefaultView
             SetQuyenTruyCap(Nothing, cmdAdd, cmdEdit, cmdDelete)
             Loader = True
+            CheckSelectedGridView()
         Catch ex As Exception
         End Try
     End Sub

@@ -28,6 +28,7 @@ Partial Public Class frmKeHoachMonChiTietList
             ' The year combo uses ID_kh as its value and Nam_hoc as its text. Later code reads
             ' both.
             FillCombo(cmbNam_hoc, mdtKeHoachNam, "ID_kh", "Nam_hoc")
+            If cmbNam_hoc.Items.Count > 0 Then cmbNam_hoc.SelectedIndex = 0
 
             ' Setting index 0 raises SelectedIndexChanged, which runs the filter once during load.
             cmbLoai_gio.SelectedIndex = 0

@@ -271,6 +271,8 @@ Partial Public Class frmKeHoachMonChiTietList
             grdViewKHThiPhong.AllowUserToAddRows = True
             grdViewKHMonChuyenDe.Visible = True
             grdViewKHThiPhong.Visible = True
+            grdViewKHMonChuyenDe.BringToFront()
+            grdViewKHThiPhong.BringToFront()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

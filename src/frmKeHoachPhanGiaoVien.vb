@@ -71,8 +71,8 @@ Public Class frmKeHoachPhanGiaoVien
             dtKeHoachNamHoc = clsKeHoachLop.Load_KeHoachNam_List()
             FillCombo(Me.cmbNam_hoc, dtKeHoachNamHoc, "ID_kh", "Nam_hoc")
             ' The current school year is built from the server year Y as "Y-(Y+1)", for example
-            ' 2024 gives "2024-2025". It is preselected only when a plan year with exactly that
-            ' text exists.
+            ' 2024 gives "2024-2025". It is preselected when a plan year with exactly that text
+            ' exists, else the first year is.
             Dim Namhoctucthoi As String = Year(clsDanhMuc.GetDateServer()).ToString + "-" + (Year(clsDanhMuc.GetDateServer()) + 1).ToString
             ' The filter is applied to a copy so the combo's own table keeps its default view
             ' unfiltered.
@@ -80,6 +80,8 @@ Public Class frmKeHoachPhanGiaoVien
             dtKeHoachNamHoc1.DefaultView.RowFilter = "Nam_hoc='" & Namhoctucthoi & "'"
             If dtKeHoachNamHoc1.DefaultView.Count > 0 Then
                 cmbNam_hoc.SelectedValue = dtKeHoachNamHoc1.DefaultView(0)("ID_kh")
+            ElseIf cmbNam_hoc.Items.Count > 0 Then
+                cmbNam_hoc.SelectedIndex = 0
             End If
 
         Catch ex As Exception
@@ -369,6 +371,13 @@ Public Class frmKeHoachPhanGiaoVien
         Try
             ' Moving focus off the grid and ending the edit commits a cell still being typed into
             ' the DataView before it is saved.
+            ' Under Mono a combo cell's edit never commits (its shown text is parsed as the ID), so the
+            ' chosen item's value is written to the cell and the edit left.
+            Dim cbo As ComboBox = TryCast(grdViewKHGiaoVien.EditingControl, ComboBox)
+            If cbo IsNot Nothing Then
+                grdViewKHGiaoVien.CurrentCell.Value = cbo.SelectedValue
+                grdViewKHGiaoVien.CancelEdit()
+            End If
             cmbHoc_ky.Focus()
             grdViewKHGiaoVien.EndEdit()
 

@@ -226,7 +226,7 @@ Public Class frmKeHoachTongTheMonTheoPhongHoc
             Dim obj As ExportToExcel = New ExportToExcel
             Dim arr As ArrayList = New ArrayList
             ' The title is merged across columns A to BE, which is 57 columns.
-            arr.Add(New Xls_title("A1", "BE1", "KẾ HOẠCH HỌC TẬP TỔNG THỂ THEO GIÁO VIÊN" & mNam_hoc.ToString, New Font("Arial", 16, FontStyle.Bold), Color.Black))
+            arr.Add(New Xls_title("A1", "BE1", "KẾ HOẠCH HỌC TẬP TỔNG THỂ THEO PHÒNG HỌC" & mNam_hoc.ToString, New Font("Arial", 16, FontStyle.Bold), Color.Black))
             obj.OfficeXP = False
             obj.ExportFromC1flexgridToExcel(fg, arr, 3, 1, False, "Times New Roman", 12, "", "")
         Catch ex As Exception

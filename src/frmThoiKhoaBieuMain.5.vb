@@ -53,7 +53,7 @@ Partial Public Class frmThoiKhoaBieuMain
         Next
         us4 = Nothing
         FillCombo(cmbTuan, tuan.Load_KeHoachTuanChiTiet_List(mID_KH, CInt(Hoc_ky)), "Tuan_thu", "Ten_tuan")
-        If cmbTuan.Items.Count = 0 Then lblNo.Text = "0/0"
+        If cmbTuan.Items.Count = 0 Then lblNo.Text = "0/0" Else cmbTuan.SelectedIndex = 0
     End Sub
 
     Private Sub cmbNam_hoc_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbNam_hoc.SelectedIndexChanged, cmbHoc_ky.SelectedIndexChanged

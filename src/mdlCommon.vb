@@ -68,13 +68,15 @@ Public Module mdlCommon
         dgv.ColumnHeadersDefaultCellStyle.Font = New Font(dgv.Font, FontStyle.Bold)
     End Sub
     ''' <summary>Binds the combo to a DataTable or DataView; value and text are the first two
-    ''' columns unless named.</summary>
+    ''' columns unless named. Nothing is chosen (a filter reads that as "all"; set twice as in
+    ''' HandleCombo_Delkey).</summary>
     Public Sub FillCombo(ByVal cmb As ComboBox, ByVal src As Object, Optional ByVal ValueMember As String = Nothing, Optional ByVal DisplayMember As String = Nothing)
         Dim dt As DataTable = If(TypeOf src Is DataView, src.Table, src)
         cmb.DataSource = Nothing
         cmb.ValueMember = If(ValueMember, dt.Columns(0).ColumnName)
         cmb.DisplayMember = If(DisplayMember, dt.Columns(1).ColumnName)
         cmb.DataSource = src
+        cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
     End Sub
     ''' <summary>Enables the buttons (save, add, edit, delete; Nothing skips one) that the user's
     ''' rights allow: Sua, Them, Sua, Xoa of any of gobjUser.Quyen.</summary>
@@ -91,7 +93,7 @@ Public Module mdlCommon
         Dim cmb As ComboBox = TryCast(frm.ActiveControl, ComboBox)
         If cmb IsNot Nothing Then cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
     End Sub
-    ''' <summary>The terms (học kỳ) 1 and 2: value and text are the number.</summary>
+    ''' <summary>The terms (học kỳ) 1 and 2: value and text are the number; term 1 is chosen.</summary>
     Public Sub Add_Hocky(ByVal cmb As ComboBox)
         Dim dt As New DataTable
         dt.Columns.Add("Hoc_ky", GetType(Integer))
@@ -99,6 +101,7 @@ Public Module mdlCommon
         dt.Rows.Add(1, "1")
         dt.Rows.Add(2, "2")
         FillCombo(cmb, dt)
+        cmb.SelectedIndex = 0
     End Sub
     ''' <summary>The school years of the year plans: value ID_kh, text Nam_hoc.</summary>
     Public Sub Add_Namhoc(ByVal cmb As ComboBox)

@@ -133,6 +133,16 @@ Public Class CatalogueTests
             Assert.Equal({"Chắc chắn bạn muốn xóa không?"}, Messages(Sub() f.cmdDelete.PerformClick(), DialogResult.Yes))
             Assert.Equal({"H" & Tag & "|Học " & Tag & "|Red"}, Rows())
             Assert.Equal(1, Id("SELECT count(*) FROM tkbKeHoachKyHieu WHERE Ky_hieu LIKE @p0 AND Hoc_van_hoa", "%" & Tag))
+
+            ' Opened again: Sửa straight away edits the highlighted symbol, and Lưu updates it.
+            f.Close()
+            main.mnuKeHoachKyHieu.PerformClick()
+            f = main.MdiChildren.OfType(Of frmKeHoachKyHieu).Single
+            Dim n As Integer = Id("SELECT count(*) FROM tkbKeHoachKyHieu")
+            f.cmdEdit.PerformClick()
+            Assert.Equal(f.grdKyHieu.CurrentRow.Cells("Ky_hieu").Value, f.txtKy_hieu.Text)
+            Assert.Empty(Messages(Sub() f.cmdSave.PerformClick()))
+            Assert.Equal(n, Id("SELECT count(*) FROM tkbKeHoachKyHieu"))
         End Using
     End Sub
 

@@ -44,9 +44,11 @@ Public Class DoiBuGioTests
             Assert.Empty(Messages(Sub()
                                       f.cmbNam_hoc.SelectedValue = kh
                                       f.cmbHoc_ky.SelectedIndex = 0
-                                      f.cmbID_cb.SelectedValue = gvA
                                   End Sub))
-            ' The dates default to today: A's registration of today only.
+            ' The dates default to today and no lecturer is chosen: today's registrations of both.
+            Assert.Equal({"A " & Tag & "|Toán" & Tag & "|Đăng ký đổi, bù giờ|Chưa duyệt", "B " & Tag & "|Văn" & Tag & "|Đăng ký đổi, bù giờ|Chưa duyệt"}, Shown())
+            Assert.Empty(Messages(Sub() f.cmbID_cb.SelectedValue = gvA))
+            ' A's registration of today only.
             Assert.Equal({"A " & Tag & "|Toán" & Tag & "|Đăng ký đổi, bù giờ|Chưa duyệt"}, Shown())
             f.dtpTu_ngay.Value = Date.Today.AddDays(-30)
             f.cmdTim_kiem.PerformClick()

@@ -371,20 +371,28 @@ Public Class KeHoachMonTests
                                                            d.Close()
                                                        End Sub, Sub() f.cmdKeHoachTongTheMonTheoLop.PerformClick())
             Assert.Equal(expected, seen)
+            ' By lecturer: it opens with no faculty or lecturer chosen, so every lecturer's rows.
+            Dim chosen() As Integer = Nothing
             WithDialog(Of frmKeHoachTongTheMonTheoGiaoVien)(Sub(d)
-                                                                d.cmbKhoa.SelectedValue = khoa(0)
-                                                                ' Delete on the lecturer combo shows all of the faculty's lecturers.
-                                                                d.ActiveControl = d.cmbID_cb
-                                                                GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(d, {New KeyEventArgs(Keys.Delete)})
+                                                                chosen = {d.cmbKhoa.SelectedIndex, d.cmbID_cb.SelectedIndex}
                                                                 seen = Weeks(d.fg)
                                                                 d.Close()
                                                             End Sub, Sub() f.cmdKeHoachTongTheMonTheoGV.PerformClick())
+            Assert.Equal({-1, -1}, chosen)
             Assert.Equal(expected, seen)
+            ' Its export: the room view's title, then the shown header rows (not the hidden row of field names).
+            Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
             WithDialog(Of frmKeHoachTongTheMonTheoPhongHoc)(Sub(d)
                                                                 seen = Weeks(d.fg)
+                                                                SaveAs(xlsx, Sub() d.cmdExcel.PerformClick())
                                                                 d.Close()
                                                             End Sub, Sub() f.cmdKeHoachTongTheMonPhongHoc.PerformClick())
             Assert.Equal(expected, seen)
+            Using fs As New IO.FileStream(xlsx, IO.FileMode.Open)
+                Dim sheet As NPOI.SS.UserModel.ISheet = NPOI.SS.UserModel.WorkbookFactory.Create(fs).GetSheetAt(0)
+                Assert.StartsWith("KẾ HOẠCH HỌC TẬP TỔNG THỂ THEO PHÒNG HỌC", sheet.GetRow(0).GetCell(0).StringCellValue)
+                Assert.DoesNotContain("T.1", sheet.GetRow(2).Cells.Select(Function(c) c.ToString))
+            End Using
         End Using
     End Sub
 
@@ -452,7 +460,9 @@ Public Class KeHoachMonTests
             Dim choose As Action(Of Integer) = Sub(k) f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(View(f).Cast(Of DataRowView).ToList.IndexOf(Row(f, k))).Cells("Ten_lop")
             choose(a)
             Dim topics As DataView = CType(f.grdViewKHMonChuyenDe.DataSource, DataView)
-            Assert.True(f.grdViewKHMonChuyenDe.Visible)
+            For Each grid As DataGridView In {f.grdViewKHMonChuyenDe, f.grdViewKHThiPhong}
+                Assert.Same(grid, f.GetChildAtPoint(New Drawing.Point(grid.Left + 5, grid.Top + 5)))
+            Next
             Assert.Equal(0, topics.Count)
             Dim t As DataRow = topics.Table.NewRow
             t("ID_kh_mon") = a

@@ -27,8 +27,6 @@ Public Class KeHoachPhanGiaoVienTests
                                       f.HeKhoaKhoaLop1.cmbID_khoa.SelectedValue = s.Khoa
                                       f.HeKhoaKhoaLop1.cmbKhoa_hoc.SelectedValue = s.Year
                                       f.HeKhoaKhoaLop1.cmbID_chuyen_nganh.SelectedValue = s.Cn(0)
-                                      ' Binding left the department on its first row: emptied as Delete does.
-                                      f.cmbID_bm.SelectedIndex = -1 : f.cmbID_bm.SelectedIndex = -1
                                   End Sub))
             ' Classes 0 and 1 get curriculum 0's first-term subjects; class 2 has no curriculum.
             Assert.Equal({"Bạn có chắc chắn muốn tạo kế hoạch môn hay không?", "Đã tạo xong kế hoạch lớp - môn học !"}, Messages(Sub() f.cmdAdd.PerformClick(), DialogResult.Yes))
@@ -60,9 +58,13 @@ Public Class KeHoachPhanGiaoVienTests
             ' Hours and lecturer of L0×M1 edited and saved.
             Dim row As DataRowView = CType(f.grdViewKHGiaoVien.DataSource, DataView)(1)
             row("So_tiet_ke_hoach") = 40
-            row("ID_cb") = s.Gv(1)
+            ' The lecturer chosen in the row's lecturer cell, as a user does.
+            f.grdViewKHGiaoVien.CurrentCell = f.grdViewKHGiaoVien.Rows(1).Cells("ID_cb")
+            f.grdViewKHGiaoVien.BeginEdit(False)
+            CType(f.grdViewKHGiaoVien.EditingControl, ComboBox).SelectedValue = s.Gv(1)
             Assert.Equal({"Lưu kế hoạch thành công"}, Messages(Sub() f.cmdSave.PerformClick()))
             Assert.Equal("L0,M0,30,0;L0,M1,40," & s.Gv(1) & ";L0,M2,60,0;L1,M0,30,0;L1,M1,45,0;L1,M2,60,0;L2,M2,60,0", plan())
+            Assert.Equal(s.Gv(1), f.grdViewKHGiaoVien.Rows(1).Cells("ID_cb").Value)
 
             ' Tick all, untick all but L2×M2, delete it.
             f.chkAll1.Checked = True

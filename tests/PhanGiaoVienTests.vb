@@ -86,7 +86,7 @@ Public Class PhanGiaoVienTests
             Assert.Equal(1, fg.Rows.Fixed)
             Assert.Equal("Giáo viên", fg(0, 11))
 
-            ' Delete empties the department combo (FillCombo left it on its first row).
+            ' Delete empties the department combo.
             f.cmbID_bm.SelectedIndex = 1
             f.ActiveControl = f.cmbID_bm
             Raise(f, "OnKeyDown", New KeyEventArgs(Keys.Delete))

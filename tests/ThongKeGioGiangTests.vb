@@ -33,7 +33,6 @@ Public Class ThongKeGioGiangTests
             f.cmbID_he.SelectedValue = s.He
             f.cmbID_khoa.SelectedValue = s.Khoa
             f.cmbKhoa_hoc.SelectedValue = s.Year
-            f.cmbID_bm.SelectedIndex = -1 : f.cmbID_bm.SelectedIndex = -1
             f.cmbHoc_ky.SelectedIndex = 0
             ' Timetable, term 1 (weeks up to 26), from week 1 to the end of week 2.
             Dim start As Date = CDate(DataAccess.ExecuteScalar("SELECT Tu_ngay FROM tkbKeHoachTuan WHERE ID_kh_tuan = @p0", s.Tuan(0)))

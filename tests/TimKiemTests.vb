@@ -137,6 +137,13 @@ Public Class TimKiemTests
                 ' FENDATEC sorts the busy classes by day, shift and room.
                 Assert.Equal({"L2" & s.Tag, "L0" & s.Tag}, Tim(f, f.optLop_ban, "Ten_lop"))
                 Assert.Equal("P3" & s.Tag, CType(f.grdViewKetQua.DataSource, DataView)(1)("So_phong"))
+                ' The free rooms print, less those of building 12.
+                Dim free As Integer = Tim(f, f.optPhong_hoc_roi, "So_phong").Length, printed As Integer = -1
+                Assert.Empty(Messages(Sub() WithDialog(Of frmReportView)(Sub(r)
+                                                                             printed = r.mdtData.Count
+                                                                             r.Close()
+                                                                         End Sub, Sub() f.cmdLich_phong.PerformClick())))
+                Assert.Equal(If(Nha = 12, 0, free), printed)
             End Using
         Finally
             DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")

@@ -53,7 +53,7 @@ Namespace GarviLin.UniLibrary
             Dim rows As New List(Of Object())
             Dim cols As List(Of Integer) = Enumerable.Range(0, grid.Cols.Count).Where(Function(c) grid.Cols(c).Visible AndAlso grid.Cols(c).Width <> 0).ToList
             For r As Integer = 0 To grid.Rows.Count - 1
-                If grid.Rows(r).Visible Then rows.Add(cols.Select(Function(c) grid(r, c)).ToArray)
+                If grid.Rows(r).Visible AndAlso grid.Rows(r).Height <> 0 Then rows.Add(cols.Select(Function(c) grid(r, c)).ToArray)
             Next
             Save(rows, titles, startRow, startCol, fontName, fontSize)
         End Sub

@@ -77,9 +77,9 @@ Namespace GarviLin.BLL.Business
         End Function
 
         ''' <summary>The rooms (of dk_Phong over p) with no event in the time where describes: So_phong,
-        ''' So_sv (capacity), ID_tang, Ten_nha, Ten_loai_phong, Thiet_bi.</summary>
+        ''' So_sv (capacity), ID_tang, ID_nha, Ten_nha, Ten_loai_phong, Thiet_bi.</summary>
         Public Function TimKiemPhongRoi(ByVal where As String, ByVal dk_Phong As String) As DataTable
-            Return DataAccess.GetDataTable("SELECT p.ID_phong, p.So_phong, p.Suc_chua AS ""So_sv"", p.ID_tang, coalesce(n.Ten_nha, '') AS ""Ten_nha""," &
+            Return DataAccess.GetDataTable("SELECT p.ID_phong, p.So_phong, p.Suc_chua AS ""So_sv"", p.ID_tang, p.ID_nha, coalesce(n.Ten_nha, '') AS ""Ten_nha""," &
                 " (ARRAY['Phòng lý thuyết', 'Phòng thực hành'])[p.Loai_phong] AS ""Ten_loai_phong"", p.Thiet_bi FROM tkbPhongHoc p LEFT JOIN tkbToaNha n ON n.ID_nha = p.ID_nha" &
                 " WHERE " & dk_Phong & " AND NOT EXISTS (SELECT 1 FROM " & SuKien & " WHERE sk.ID_phong = p.ID_phong AND " & where & ") ORDER BY n.Ten_nha, p.So_phong")
         End Function
