@@ -369,8 +369,6 @@ Public Class frmKeHoachPhanGiaoVien
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
-            ' Moving focus off the grid and ending the edit commits a cell still being typed into
-            ' the DataView before it is saved.
             ' Under Mono a combo cell's edit never commits (its shown text is parsed as the ID), so the
             ' chosen item's value is written to the cell and the edit left.
             Dim cbo As ComboBox = TryCast(grdViewKHGiaoVien.EditingControl, ComboBox)
@@ -378,6 +376,8 @@ Public Class frmKeHoachPhanGiaoVien
                 grdViewKHGiaoVien.CurrentCell.Value = cbo.SelectedValue
                 grdViewKHGiaoVien.CancelEdit()
             End If
+            ' Moving focus off the grid and ending the edit commits a cell still being typed into
+            ' the DataView before it is saved.
             cmbHoc_ky.Focus()
             grdViewKHGiaoVien.EndEdit()
 
