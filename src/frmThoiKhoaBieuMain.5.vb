@@ -26,9 +26,7 @@ Partial Public Class frmThoiKhoaBieuMain
             Next
             Dim dm As New DanhMuc_BLL
             FillCombo(cmbID_bm, dm.DanhMuc_Load("tkbBoMon", "ID_bm", "Bo_mon"), "ID_bm", "Bo_mon")
-            cmbID_bm.SelectedIndex = -1
             FillCombo(cmbID_toa_nha, dm.DanhMuc_Load("tkbToaNha", "ID_nha", "Ten_nha"), "ID_nha", "Ten_nha")
-            cmbID_toa_nha.SelectedIndex = -1
             FillCombo(cmbNam_hoc, New KeHoachLop_BLL().Load_KeHoachNam_List(), "ID_kh", "Nam_hoc")
             If cmbNam_hoc.Items.Count > 0 Then cmbNam_hoc.SelectedIndex = cmbNam_hoc.Items.Count - 1
             cmbHoc_ky.SelectedIndex = 0
@@ -106,7 +104,6 @@ Partial Public Class frmThoiKhoaBieuMain
         loader = False
         Try
             If dt Is Nothing Then cmb.DataSource = Nothing Else FillCombo(cmb, dt, "STT", name)
-            cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
         Finally
             loader = True
         End Try
