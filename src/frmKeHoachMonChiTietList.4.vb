@@ -105,6 +105,7 @@ Partial Public Class frmKeHoachMonChiTietList
         FormatGridview_KeHoach_Thi_Phong(grdViewKHThiPhong, False)
 
         SetUpDataGridView(grdExport_Excel)
+        SetUpComboBoxColumns(grdViewKHMon, grdViewKHMonChuyenDe, grdViewKHThiPhong, grdExport_Excel)
         ' This is set last so the class selector only starts filtering after the grids and combos
         ' are set up.
         loader = True

@@ -44,6 +44,7 @@ Public Class frmKeHoachPhanGiaoVien
             dtGiaoVien = clsGiangVien.DanhSachGiaoVien_GanKeHoachMon()
             LoadComboBox()
             SetUpDataGridView(Me.grdViewKHGiaoVien)
+            SetUpComboBoxColumns(Me.grdViewKHGiaoVien)
             FormatGridview_KeHoach(Me.grdViewKHGiaoVien)
             SetQuyenTruyCap(cmdAdd, cmdSave, cmdDelete, Nothing)
             ' Set last so that selection and text events raised during loading do not filter a
@@ -369,13 +370,6 @@ Public Class frmKeHoachPhanGiaoVien
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
-            ' Under Mono a combo cell's edit never commits (its shown text is parsed as the ID), so the
-            ' chosen item's value is written to the cell and the edit left.
-            Dim cbo As ComboBox = TryCast(grdViewKHGiaoVien.EditingControl, ComboBox)
-            If cbo IsNot Nothing Then
-                grdViewKHGiaoVien.CurrentCell.Value = cbo.SelectedValue
-                grdViewKHGiaoVien.CancelEdit()
-            End If
             ' Moving focus off the grid and ending the edit commits a cell still being typed into
             ' the DataView before it is saved.
             cmbHoc_ky.Focus()

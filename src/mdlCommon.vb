@@ -78,6 +78,54 @@ Public Module mdlCommon
         cmb.DataSource = src
         cmb.SelectedIndex = -1 : cmb.SelectedIndex = -1
     End Sub
+    ''' <summary>The grids' drop-down columns bound to a list (DataSource, ValueMember,
+    ''' DisplayMember) show and take the item as on Windows. Under Mono such a cell shows its
+    ''' value, its editor opens on the first item, and a choice never commits: the chosen text is
+    ''' parsed as the value, DataError is raised and the cell stays in edit. Here the cell shows the
+    ''' item's text, the editor opens on the cell's item, an item chosen in it is committed at once,
+    ''' and that DataError writes the chosen item's value to the cell and leaves the edit (its row
+    ''' then ends Modified).</summary>
+    Public Sub SetUpComboBoxColumns(ByVal ParamArray grids() As DataGridView)
+        For Each dgv As DataGridView In grids
+            AddHandler dgv.CellFormatting, AddressOf ComboBoxCell_Formatting
+            AddHandler dgv.CellBeginEdit, Sub() mComboBoxShown = Nothing
+            AddHandler dgv.EditingControlShowing, AddressOf ComboBoxCell_EditingControlShowing
+            AddHandler dgv.DataError, AddressOf ComboBoxCell_DataError
+        Next
+    End Sub
+    ' The editing drop-down once it shows its cell's item, until an item is chosen in it.
+    Private mComboBoxShown As ComboBox
+    Private Sub ComboBoxCell_Formatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+        Dim col As DataGridViewComboBoxColumn = If(e.ColumnIndex < 0, Nothing, TryCast(CType(sender, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn))
+        If col Is Nothing OrElse col.DataSource Is Nothing Then Exit Sub
+        Dim text As Object = ExportToExcel.Shown(col, e.Value)
+        If Not Object.Equals(text, e.Value) Then e.Value = text : e.FormattingApplied = True
+    End Sub
+    Private Sub ComboBoxCell_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs)
+        Dim cb As ComboBox = TryCast(e.Control, ComboBox)
+        If cb Is Nothing OrElse cb.DataSource Is Nothing Then Exit Sub
+        Dim value As Object = CType(sender, DataGridView).CurrentCell.Value
+        If value Is Nothing OrElse IsDBNull(value) Then
+            cb.SelectedIndex = -1 : cb.SelectedIndex = -1
+        ElseIf Not Object.Equals(cb.SelectedValue, value) Then
+            cb.SelectedValue = value
+        End If
+        RemoveHandler cb.SelectedIndexChanged, AddressOf ComboBoxCell_Chosen
+        AddHandler cb.SelectedIndexChanged, AddressOf ComboBoxCell_Chosen
+        mComboBoxShown = cb
+    End Sub
+    Private Sub ComboBoxCell_Chosen(ByVal sender As Object, ByVal e As EventArgs)
+        If sender IsNot mComboBoxShown Then Exit Sub
+        mComboBoxShown = Nothing
+        CType(sender, IDataGridViewEditingControl).EditingControlDataGridView.EndEdit()
+    End Sub
+    Private Sub ComboBoxCell_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
+        Dim dgv As DataGridView = sender
+        Dim cb As ComboBox = TryCast(dgv.EditingControl, ComboBox)
+        If cb Is Nothing OrElse cb.DataSource Is Nothing Then Exit Sub
+        If cb.SelectedIndex >= 0 Then dgv.CurrentCell.Value = cb.SelectedValue
+        dgv.CancelEdit()
+    End Sub
     ''' <summary>Enables the buttons (save, add, edit, delete; Nothing skips one) that the user's
     ''' rights allow: Sua, Them, Sua, Xoa of any of gobjUser.Quyen.</summary>
     Public Sub SetQuyenTruyCap(ByVal b1 As Object, ByVal b2 As Object, ByVal b3 As Object, ByVal b4 As Object)

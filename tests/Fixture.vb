@@ -1,3 +1,4 @@
+Imports System.Diagnostics
 Imports System.IO
 Imports GarviLin.DAL
 
@@ -84,5 +85,32 @@ Public Module UI
                                 all.OfType(Of ComboBox).First(Function(c) c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = path
                                 all.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
                             End Sub, act, "DialogForm")
+    End Sub
+    ''' <summary>The text of the PDF that the PDF printer (cups-pdf, into ~/PDF) makes of what act prints.</summary>
+    Public Function PrintedText(ByVal act As Action) As String
+        Dim dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        Dim pdfs As Func(Of String()) = Function() If(Directory.Exists(dir), Directory.GetFiles(dir, "*.pdf"), New String() {})
+        Dim before As String() = pdfs()
+        act()
+        For i As Integer = 1 To 150
+            Dim pdf As String = pdfs().Except(before).FirstOrDefault
+            If pdf IsNot Nothing Then
+                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
+                    Dim text As String = p.StandardOutput.ReadToEnd
+                    p.WaitForExit()
+                    If p.ExitCode = 0 Then Return text
+                End Using
+            End If
+            Threading.Thread.Sleep(200)
+        Next
+        Return Nothing
+    End Function
+    ''' <summary>Chooses value in a drop-down cell as a click does: the cell made current, its
+    ''' row's edit begun and the cell put in edit, the item chosen in the editing combo.</summary>
+    Public Sub ChooseInCell(ByVal grid As DataGridView, ByVal row As Integer, ByVal column As String, ByVal value As Object)
+        grid.CurrentCell = grid.Rows(row).Cells(column)
+        CType(grid.Rows(row).DataBoundItem, DataRowView).BeginEdit()
+        Assert.True(grid.BeginEdit(False))
+        CType(grid.EditingControl, ComboBox).SelectedValue = value
     End Sub
 End Module

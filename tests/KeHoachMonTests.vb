@@ -161,6 +161,19 @@ Public Class KeHoachMonTests
             Assert.Equal({"Lưu kế hoạch thành công"}, Messages(Sub() f.cmdSave.PerformClick()))
             Assert.Equal({4, 3}, {CInt(Get_("So_tiet_tuan", a)), CInt(Get_("So_tiet_tuan", c))})
 
+            ' The drop-down columns show names; a shift, lecturer and room chosen in a ticked row
+            ' are saved and shown by name.
+            Dim at As Func(Of Integer, Integer) = Function(k) View(f).Cast(Of DataRowView).ToList.IndexOf(row(k))
+            Dim shown As Func(Of Integer, String()) = Function(k) {"Loai_gio", "Ca_hoc", "ID_cb", "ID_phong"}.Select(Function(col) f.grdViewKHMon.Rows(at(k)).Cells(col).FormattedValue.ToString).ToArray
+            Assert.Equal({"Lý thuyết", "Sáng", "Giáo viên 0" & Tag, "Chưa xác định"}, shown(b))
+            row(b)("Chon") = True
+            ChooseInCell(f.grdViewKHMon, at(b), "Ca_hoc", 2)
+            ChooseInCell(f.grdViewKHMon, at(b), "ID_cb", gv(1))
+            ChooseInCell(f.grdViewKHMon, at(b), "ID_phong", phong(1))
+            Assert.Equal({"Lưu kế hoạch thành công"}, Messages(Sub() f.cmdSave.PerformClick()))
+            Assert.Equal({2, gv(1), phong(1)}, {CInt(Get_("Ca_hoc", b)), CInt(Get_("ID_cb", b)), CInt(Get_("ID_phong", b))})
+            Assert.Equal({"Lý thuyết", "Tối", "Giáo viên 1" & Tag, "P1" & Tag}, shown(b))
+
             ' Editing a lecturer warns when the lecturer has the same shift in those weeks.
             Dim cell As DataGridViewCell = f.grdViewKHMon.Rows(View(f).Cast(Of DataRowView).ToList.IndexOf(row(c))).Cells("ID_cb")
             f.grdViewKHMon.CurrentCell = cell
@@ -485,6 +498,15 @@ Public Class KeHoachMonTests
             choose(a)
             Assert.Equal({"Chuyên đề 1|5|1|Thứ 3"}, CType(f.grdViewKHMonChuyenDe.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) String.Join("|", {r("Ten_chuyen_de"), r("So_tiet"), r("Ca_hoc"), r("Thu_hoc")})))
             Assert.Equal({"Phòng thi 1"}, CType(f.grdViewKHThiPhong.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ghi_chu").ToString))
+
+            ' A topic's shift and lecturer and an exam room chosen in their cells are saved.
+            ChooseInCell(f.grdViewKHMonChuyenDe, 0, "Ca_hoc", 2)
+            ChooseInCell(f.grdViewKHMonChuyenDe, 0, "ID_cb", gv(1))
+            Assert.Equal({"Bạn đã cập nhật chuyên đề thành công !"}, Messages(Sub() f.cmdLuuChuyenDe.PerformClick()))
+            ChooseInCell(f.grdViewKHThiPhong, 0, "ID_phong", phong(1))
+            Assert.Equal({"Bạn đã cập nhật phòng thi thành công !"}, Messages(Sub() f.cmdSaveKHThi.PerformClick()))
+            Assert.Equal("2|" & gv(1) & "|" & phong(1), String.Join("|", DataAccess.GetDataTable("SELECT c.Ca_hoc, c.ID_cb, t.ID_phong FROM tkbKeHoachMonChuyenDe c" &
+                " JOIN tkbKeHoachMonThiPhong t ON t.ID_kh_mon = c.ID_kh_mon WHERE c.ID_kh_mon = @p0", a).Rows(0).ItemArray))
         End Using
     End Sub
 

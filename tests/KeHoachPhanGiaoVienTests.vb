@@ -55,16 +55,12 @@ Public Class KeHoachPhanGiaoVienTests
             Dim gv As DataView = CType(f.grdViewKHGiaoVien.Columns("ID_cb"), DataGridViewComboBoxColumn).DataSource
             Assert.Equal({0, s.Gv(0), s.Gv(1), s.Gv(2)}, gv.Cast(Of DataRowView).Select(Function(r) CInt(r("ID_cb"))).OrderBy(Function(x) x))
 
-            ' Hours and lecturer of L0×M1 edited and saved.
-            Dim row As DataRowView = CType(f.grdViewKHGiaoVien.DataSource, DataView)(1)
-            row("So_tiet_ke_hoach") = 40
-            ' The lecturer chosen in the row's lecturer cell, as a user does.
-            f.grdViewKHGiaoVien.CurrentCell = f.grdViewKHGiaoVien.Rows(1).Cells("ID_cb")
-            f.grdViewKHGiaoVien.BeginEdit(False)
-            CType(f.grdViewKHGiaoVien.EditingControl, ComboBox).SelectedValue = s.Gv(1)
+            ' Hours of L0×M1 and the lecturer of L1×M0, chosen in its cell, saved; shown by name.
+            CType(f.grdViewKHGiaoVien.DataSource, DataView)(1)("So_tiet_ke_hoach") = 40
+            ChooseInCell(f.grdViewKHGiaoVien, 3, "ID_cb", s.Gv(1))
             Assert.Equal({"Lưu kế hoạch thành công"}, Messages(Sub() f.cmdSave.PerformClick()))
-            Assert.Equal("L0,M0,30,0;L0,M1,40," & s.Gv(1) & ";L0,M2,60,0;L1,M0,30,0;L1,M1,45,0;L1,M2,60,0;L2,M2,60,0", plan())
-            Assert.Equal(s.Gv(1), f.grdViewKHGiaoVien.Rows(1).Cells("ID_cb").Value)
+            Assert.Equal("L0,M0,30,0;L0,M1,40,0;L0,M2,60,0;L1,M0,30," & s.Gv(1) & ";L1,M1,45,0;L1,M2,60,0;L2,M2,60,0", plan())
+            Assert.Equal("Giáo viên 1" & s.Tag, f.grdViewKHGiaoVien.Rows(3).Cells("ID_cb").FormattedValue)
 
             ' Tick all, untick all but L2×M2, delete it.
             f.chkAll1.Checked = True
@@ -72,7 +68,7 @@ Public Class KeHoachPhanGiaoVienTests
             f.chkAll1.Checked = False
             CType(f.grdViewKHGiaoVien.DataSource, DataView)(6)("Chon") = 1
             Assert.Equal({"Bạn có chắc chắn muốn xóa kế hoạch môn hay không?", "Đã xóa thành công kế môn phân công giáo viên!"}, Messages(Sub() f.cmdDelete.PerformClick(), DialogResult.Yes))
-            Assert.Equal("L0,M0,30,0;L0,M1,40," & s.Gv(1) & ";L0,M2,60,0;L1,M0,30,0;L1,M1,45,0;L1,M2,60,0", plan())
+            Assert.Equal("L0,M0,30,0;L0,M1,40,0;L0,M2,60,0;L1,M0,30," & s.Gv(1) & ";L1,M1,45,0;L1,M2,60,0", plan())
 
             SaveAs(xlsx, Sub() f.cmdExcel.PerformClick())
             f.Close()
@@ -80,7 +76,7 @@ Public Class KeHoachPhanGiaoVienTests
         Using fs As New FileStream(xlsx, FileMode.Open)
             Dim sheet As ISheet = WorkbookFactory.Create(fs).GetSheetAt(0)
             Assert.Equal(6, sheet.LastRowNum)
-            Assert.Equal({"L0" & s.Tag, "M1" & s.Tag, "40", "Giáo viên 1" & s.Tag}, sheet.GetRow(2).Cells.Skip(1).Take(5).Where(Function(c, i) i <> 2).Select(Function(c) c.ToString))
+            Assert.Equal({"L1" & s.Tag, "M0" & s.Tag, "30", "Giáo viên 1" & s.Tag}, sheet.GetRow(4).Cells.Skip(1).Take(5).Where(Function(c, i) i <> 2).Select(Function(c) c.ToString))
         End Using
     End Sub
 End Class

@@ -38,7 +38,7 @@ Namespace GarviLin.UniLibrary
         End Sub
 
         ''' <summary>A drop-down column's text for the value (the value when its list lacks it).</summary>
-        Private Shared Function Shown(ByVal c As DataGridViewColumn, ByVal v As Object) As Object
+        Public Shared Function Shown(ByVal c As DataGridViewColumn, ByVal v As Object) As Object
             Dim cb As DataGridViewComboBoxColumn = TryCast(c, DataGridViewComboBoxColumn)
             If cb Is Nothing OrElse cb.DataSource Is Nothing Then Return v
             For Each item As Object In CType(ListBindingHelper.GetList(cb.DataSource), IEnumerable)
