@@ -33,9 +33,10 @@ Partial Public Class frmThoiKhoaBieuMain
                 Dim rowFilter As String = ""
 
                 ' Plan values are offset against the timetable: Thu 2 matches Thu 0 and Loai_gio 1
-                ' matches Loai_tiet 0. Values go in unquoted, so each must be numeric.
+                ' matches Loai_tiet 0. Values go in unquoted, so each must be numeric (a row with no
+                ' day reads as 0 and, being unplaced, matches nothing).
                 rowFilter = "ID_mon = " & dt.Rows(iMon)("ID_mon").ToString() & " And Thu = " & _
-                    (dt.Rows(iMon)("Thu") - 2).ToString() & " And Loai_tiet = " & (dt.Rows(iMon)("Loai_gio") - 1).ToString() & " And ID_cb = " & _
+                    (Val(dt.Rows(iMon)("Thu").ToString()) - 2).ToString() & " And Loai_tiet = " & (dt.Rows(iMon)("Loai_gio") - 1).ToString() & " And ID_cb = " & _
                     dt.Rows(iMon)("ID_cb").ToString() & " And Tu_tiet = " & dt.Rows(iMon)("Tu_tiet").ToString() & " And ID_phong = " & _
                     dt.Rows(iMon)("ID_phong").ToString()
                 dt_dv.RowFilter = rowFilter

@@ -372,7 +372,8 @@ Partial Public Class frmThoiKhoaBieuMain
                 For i As Integer = 0 To fg.Rows.Fixed - 1
                     head.Add(If(fg(i, j), "").ToString)
                 Next
-                dt.Columns.Add(String.Join(" ", head) & " (" & j & ")")
+                ' The grid column's number keeps the name unique; the print shows the caption.
+                dt.Columns.Add(String.Join(" ", head) & " (" & j & ")").Caption = String.Join(" ", head)
                 cols.Add(j)
             Next
             For i As Integer = fg.Rows.Fixed To fg.Rows.Count - 1

@@ -74,11 +74,16 @@ Public Class DoiBuGioTests
             ' The list prints through the report viewer and exports to Excel.
             f.cmbID_trang_thai_duyet.SelectedIndex = 2
             Dim printed As Integer = 0
-            WithDialog(Of frmReportView)(Sub(v)
+            Dim text As String = PrintedText(Sub() WithDialog(Of frmReportView)(Sub(v)
                                              printed = v.mdtData.Count
+                                             WithDialog(Of Form)(Sub(d) d.Controls.OfType(Of Button).First(Function(x) x.Text = "OK").PerformClick(),
+                                                                 Sub() v.cmdPrint.PerformClick(), "DialogForm")
                                              v.Close()
-                                         End Sub, Sub() f.cmdKeHoachMonTrongKy.PerformClick())
+                                         End Sub, Sub() f.cmdKeHoachMonTrongKy.PerformClick()))
             Assert.Equal(1, printed)
+            ' Its leave and teaching days each fit their column on one line.
+            Assert.Contains(Date.Today.ToString("dd/MM/yyyy"), text)
+            Assert.Contains(Date.Today.AddDays(1).ToString("dd/MM/yyyy"), text)
             Dim xlsx As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
             SaveAs(xlsx, Sub() f.cmdExcel.PerformClick())
             Using fs As New FileStream(xlsx, FileMode.Open)

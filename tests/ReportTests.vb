@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.Drawing.Printing
 Imports System.IO
 Imports GarviLin.BLL.Business
@@ -25,26 +24,6 @@ Public Class ReportTests
         Return seen
     End Function
 
-    ''' <summary>The text of the PDF that the PDF printer (cups-pdf, into ~/PDF) makes of what act prints.</summary>
-    Private Shared Function PrintedText(ByVal act As Action) As String
-        Dim dir As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
-        Dim pdfs As Func(Of String()) = Function() If(Directory.Exists(dir), Directory.GetFiles(dir, "*.pdf"), New String() {})
-        Dim before As String() = pdfs()
-        act()
-        For i As Integer = 1 To 150
-            Dim pdf As String = pdfs().Except(before).FirstOrDefault
-            If pdf IsNot Nothing Then
-                Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .StandardOutputEncoding = Text.Encoding.UTF8})
-                    Dim text As String = p.StandardOutput.ReadToEnd
-                    p.WaitForExit()
-                    If p.ExitCode = 0 Then Return text
-                End Using
-            End If
-            Threading.Thread.Sleep(200)
-        Next
-        Return Nothing
-    End Function
-
     <Fact>
     Public Sub ReportDesigner_ImportsADefinitionUnderTheChosenName()
         Using main As New frmMain
@@ -55,8 +34,11 @@ Public Class ReportTests
             Dim other As String = "<Reports><Report Name=""LichChuyenDe""/></Reports>"
             Assert.Equal({"ReportName trong báo cáo không trùng tên với báo cáo hoặc file báo cáo bị lỗi, bạn hãy kiểm tra lại nội dung file xml"}, Import(designer, other))
             Dim mine As String = "<Reports><Report Name=""rpDanhSachDoiBuGio""><Column Field=""Ho_ten""/></Report></Reports>"
+            Dim shipped As String = New ReportView_BLL().Load_ReportNote("rpDanhSachDoiBuGio")
             Assert.Equal({"Đã cập nhật báo cáo thành công !"}, Import(designer, mine))
             Assert.Equal(mine, New ReportView_BLL().Load_ReportNote("rpDanhSachDoiBuGio"))
+            ' The shipped definition back, for the swapped-hours print.
+            Import(designer, shipped)
         End Using
     End Sub
 

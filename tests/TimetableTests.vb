@@ -340,7 +340,10 @@ Public Class TimetableTests
         Using main As New frmMain
             Dim f As frmThoiKhoaBieuMain = Mo(main)
             XepTuDong(f)
-            Assert.Equal(6, In_bao_cao(Sub() f.cmdPrint.PerformClick()).Count)
+            Dim week As DataView = In_bao_cao(Sub() f.cmdPrint.PerformClick())
+            Assert.Equal(6, week.Count)
+            ' Each slot column is captioned by its header alone.
+            Assert.Equal("Thứ 2 Tiết 1-3", week.Table.Columns(1).Caption)
             Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
             SaveAs(xlsx, Sub() f.cmdExportExcel.PerformClick())
             Assert.Equal("THỜI KHOÁ BIỂU TOÀN TRƯỜNG", O_excel(xlsx, 0, 0))
@@ -356,6 +359,14 @@ Public Class TimetableTests
             f.TabControl1.SelectedTab = f.TabPhong
             f.cmbPhongHoc.SelectedIndex = 0
             Assert.Equal(4, In_bao_cao(Sub() f.cmdTKB_PhongHoc.PerformClick()).Count)
+
+            ' Unplaced rows print their default day, Thứ 3 as 3, and no day where none is set.
+            For Each d As Integer In {1, -1}
+                DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, Thu_mac_dinh) SELECT @p0, ID_mon, @p1, 1, @p2, @p3 FROM tkbMonHoc WHERE Ky_hieu = @p4",
+                    L0, ID_kh, "NH" & Tag, d, "M" & (3 - d) & Tag)
+            Next
+            f.TabControl1.SelectedTab = f.TabLop
+            Assert.Equal({"3", ""}, In_bao_cao(Sub() Messages(Sub() f.cmdTKB_Lop.PerformClick())).Cast(Of DataRowView).Where(Function(r) CInt(r("Tu_tiet")) = 0).Select(Function(r) r("Thu").ToString))
 
             ' A class's term timetable.
             Dim term As DataView = Nothing

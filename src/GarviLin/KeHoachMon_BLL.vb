@@ -65,11 +65,12 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The term's plan rows (of department ID_bm, faculty ID_khoa and class ID_lop when
         ''' given), one per day and first period where the plan row is placed in the timetable (Thu
-        ''' 2-based, Tu_tiet; else its default day and 0), with weeks and periods planned.</summary>
+        ''' 2-based, Tu_tiet; else its default day, 2-based too or none when unset, and 0), with weeks
+        ''' and periods planned.</summary>
         Public Function LoadKeHoachMonToanTruong_TKB(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_bm As Integer, ByVal ID_khoa As Integer, ByVal ID_lop As Object) As DataTable
             Return DataAccess.GetDataTable("SELECT k.ID_kh_mon, k.ID_lop, l.Ten_lop, k.ID_mon, m.Ten_mon, k.STT_mon, k.Giai_doan, k.Tu_tuan, k.Den_tuan, k.So_tiet_ctdt, k.So_tiet_tuan," &
                 " k.Den_tuan - k.Tu_tuan + 1 AS ""So_tuan"", (k.Den_tuan - k.Tu_tuan + 1) * k.So_tiet_tuan AS ""So_tiet_kh"", 0 AS ""So_tiet_chua_xep"", k.Loai_gio," &
-                " coalesce(t.Thu + 2, k.Thu_mac_dinh) AS ""Thu"", coalesce(t.Tu_tiet, 0) AS ""Tu_tiet"", k.ID_cb, coalesce(g.Ho_ten, '') AS ""Ho_ten"", k.ID_phong, coalesce(p.So_phong, '') AS ""Ten_phong""" &
+                " coalesce(t.Thu, nullif(k.Thu_mac_dinh, -1)) + 2 AS ""Thu"", coalesce(t.Tu_tiet, 0) AS ""Tu_tiet"", k.ID_cb, coalesce(g.Ho_ten, '') AS ""Ho_ten"", k.ID_phong, coalesce(p.So_phong, '') AS ""Ten_phong""" &
                 " FROM tkbKeHoachMon k JOIN svLop l ON l.ID_lop = k.ID_lop JOIN tkbMonHoc m ON m.ID_mon = k.ID_mon" &
                 " LEFT JOIN (SELECT DISTINCT ID_kh_mon, Thu, Tu_tiet FROM tkbThoiKhoaBieu) t ON t.ID_kh_mon = k.ID_kh_mon" &
                 " LEFT JOIN tkbGiaoVien g ON g.ID_cb = k.ID_cb LEFT JOIN tkbPhongHoc p ON p.ID_phong = k.ID_phong" &

@@ -146,9 +146,9 @@ INSERT INTO htReport (Ten_bao_cao, Noi_dung)
             || '<Column Field="So_tiet_tuan" Caption="S.tiết/ tuần" Width="45" Align="Center"/><Column Field="Thu" Caption="Thứ" Width="32" Align="Center"/>'
             || '<Column Field="Tu_tiet" Caption="Từ tiết" Width="38" Align="Center"/><Column Field="Tuan_hoc" Caption="Tuần học" Width="160"/>'),
         ('rpDanhSachDoiBuGio', 'true', '', '<Column Field="Ten_lop" Caption="Tên lớp" Width="70"/><Column Field="Ten_mon" Caption="Tên môn" Width="135"/>'
-            || '<Column Field="Ho_ten" Caption="Giáo viên" Width="115"/><Column Field="Tu_ngay" Caption="Ngày nghỉ" Width="65" Align="Center"/>'
-            || '<Column Field="Tu_tiet" Caption="Tiết nghỉ" Width="40" Align="Center"/><Column Field="Den_ngay" Caption="Ngày dạy" Width="65" Align="Center"/>'
-            || '<Column Field="Den_tiet" Caption="Tiết dạy" Width="40" Align="Center"/><Column Field="Ly_do" Caption="Lý do" Width="120"/>'
+            || '<Column Field="Ho_ten" Caption="Giáo viên" Width="115"/><Column Field="Tu_ngay" Caption="Ngày nghỉ" Width="75" Align="Center"/>'
+            || '<Column Field="Tu_tiet" Caption="Tiết nghỉ" Width="40" Align="Center"/><Column Field="Den_ngay" Caption="Ngày dạy" Width="75" Align="Center"/>'
+            || '<Column Field="Den_tiet" Caption="Tiết dạy" Width="40" Align="Center"/><Column Field="Ly_do" Caption="Lý do" Width="100"/>'
             || '<Column Field="Ghi_chu" Caption="Ghi chú" Width="90"/><Column Field="Trang_thai_dang_ky" Caption="Trạng thái đăng ký" Width="80"/>'
             || '<Column Field="Trang_thai_duyet" Caption="Trạng thái duyệt" Width="65"/>'),
         ('ThoiKhoaBieuTuan', 'true', ' FontSize="7"', ''),
@@ -158,7 +158,9 @@ INSERT INTO htReport (Ten_bao_cao, Noi_dung)
             || '<Column Field="Den_tuan" Caption="Đến tuần" Width="40" Align="Center"/><Column Field="So_tiet_tuan" Caption="S.tiết/ tuần" Width="45" Align="Center"/>')
     ) AS r (n, l, a, c)
 ON CONFLICT (Ten_bao_cao) DO UPDATE SET Noi_dung = EXCLUDED.Noi_dung
-    WHERE htReport.Noi_dung = format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', EXCLUDED.Ten_bao_cao);
+    WHERE htReport.Noi_dung = format('<Reports><Report Name="%s" Landscape="true"><Field Name="TieuDe1" FontSize="14" Bold="true"/><Field Name="TieuDe2" Bold="true"/><Field Name="TieuDe3"/><Field Name="TieuDe4"/></Report></Reports>', EXCLUDED.Ten_bao_cao)
+        -- or the swapped-hours list as this file gave it before (its dates too narrow to fit)
+        OR htReport.Noi_dung = replace(replace(replace(EXCLUDED.Noi_dung, 'nghỉ" Width="75"', 'nghỉ" Width="65"'), 'dạy" Width="75"', 'dạy" Width="65"'), 'do" Width="100"', 'do" Width="120"');
 
 -- Class catalogue: training systems (hệ), faculties (khoa), intakes (khóa học), majors (chuyên
 -- ngành), training programmes (chương trình đào tạo, ID_dt) and the classes (lớp).
