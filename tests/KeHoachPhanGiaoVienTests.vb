@@ -55,12 +55,17 @@ Public Class KeHoachPhanGiaoVienTests
             Dim gv As DataView = CType(f.grdViewKHGiaoVien.Columns("ID_cb"), DataGridViewComboBoxColumn).DataSource
             Assert.Equal({0, s.Gv(0), s.Gv(1), s.Gv(2)}, gv.Cast(Of DataRowView).Select(Function(r) CInt(r("ID_cb"))).OrderBy(Function(x) x))
 
-            ' Hours of L0×M1 and the lecturer of L1×M0, chosen in its cell, saved; shown by name.
-            CType(f.grdViewKHGiaoVien.DataSource, DataView)(1)("So_tiet_ke_hoach") = 40
+            ' The lecturer of L1×M0, chosen in its cell, and hours typed into the first row (its edit
+            ' begun, as Mono begins it), saved straight away; shown by name.
             ChooseInCell(f.grdViewKHGiaoVien, 3, "ID_cb", s.Gv(1))
+            f.grdViewKHGiaoVien.CurrentCell = f.grdViewKHGiaoVien.Rows(0).Cells("So_tiet_ke_hoach")
+            CType(f.grdViewKHGiaoVien.Rows(0).DataBoundItem, DataRowView).BeginEdit()
+            Assert.True(f.grdViewKHGiaoVien.BeginEdit(False))
+            f.grdViewKHGiaoVien.EditingControl.Text = "40"
             Assert.Equal({"Lưu kế hoạch thành công"}, Messages(Sub() f.cmdSave.PerformClick()))
-            Assert.Equal("L0,M0,30,0;L0,M1,40,0;L0,M2,60,0;L1,M0,30," & s.Gv(1) & ";L1,M1,45,0;L1,M2,60,0;L2,M2,60,0", plan())
+            Assert.Equal("L0,M0,40,0;L0,M1,45,0;L0,M2,60,0;L1,M0,30," & s.Gv(1) & ";L1,M1,45,0;L1,M2,60,0;L2,M2,60,0", plan())
             Assert.Equal("Giáo viên 1" & s.Tag, f.grdViewKHGiaoVien.Rows(3).Cells("ID_cb").FormattedValue)
+            Assert.Equal("40", f.grdViewKHGiaoVien.Rows(0).Cells("So_tiet_ke_hoach").FormattedValue)
 
             ' Tick all, untick all but L2×M2, delete it.
             f.chkAll1.Checked = True
@@ -68,7 +73,7 @@ Public Class KeHoachPhanGiaoVienTests
             f.chkAll1.Checked = False
             CType(f.grdViewKHGiaoVien.DataSource, DataView)(6)("Chon") = 1
             Assert.Equal({"Bạn có chắc chắn muốn xóa kế hoạch môn hay không?", "Đã xóa thành công kế môn phân công giáo viên!"}, Messages(Sub() f.cmdDelete.PerformClick(), DialogResult.Yes))
-            Assert.Equal("L0,M0,30,0;L0,M1,40,0;L0,M2,60,0;L1,M0,30," & s.Gv(1) & ";L1,M1,45,0;L1,M2,60,0", plan())
+            Assert.Equal("L0,M0,40,0;L0,M1,45,0;L0,M2,60,0;L1,M0,30," & s.Gv(1) & ";L1,M1,45,0;L1,M2,60,0", plan())
 
             SaveAs(xlsx, Sub() f.cmdExcel.PerformClick())
             f.Close()

@@ -43,9 +43,10 @@ Namespace GarviLin.BLL.Business
         End Sub
 
         ''' <summary>Saves the planned periods and lecturer of the view's changed rows of plan ID_kh,
-        ''' term Hoc_ky.</summary>
+        ''' term Hoc_ky; a row's pending edit (Mono begins one on a bound grid's first row) is ended first.</summary>
         Public Sub LuuKeHoachPhanGiangVien(ByVal dv As DataView, ByVal ID_kh As Integer, ByVal Hoc_ky As String)
             For Each r As DataRowView In dv
+                r.EndEdit()
                 If r.Row.RowState = DataRowState.Modified Then
                     DataAccess.ExecuteNonQuery("UPDATE tkbKeHoachPhanGiaoVien SET So_tiet_ke_hoach = @p1, ID_cb = @p2 WHERE ID_kh_giao_vien = @p0 AND ID_kh = @p3 AND Hoc_ky = @p4",
                         CInt(r("ID_kh_giao_vien")), CInt(Val(r("So_tiet_ke_hoach").ToString)), If(IsDBNull(r("ID_cb")), 0, CInt(r("ID_cb"))), ID_kh, CInt(Hoc_ky))
