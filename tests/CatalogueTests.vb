@@ -6,10 +6,6 @@ Imports GarviLin.DAL
 Public Class CatalogueTests
     Private Tag As String = Guid.NewGuid.ToString("N").Substring(0, 6)
 
-    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Return CInt(DataAccess.ExecuteScalar(sql, values))
-    End Function
-
     Public Sub New()
         Using frm As New frmLogin
             frm.Show()
@@ -69,7 +65,7 @@ Public Class CatalogueTests
 
     <Fact>
     Public Sub GiaoVien_DaiNamNeedsDepartmentAndVisitingLecturersBankDetails()
-        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'DHDAINAM' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Param("Don_vi_su_dung", "DHDAINAM")
         Try
             Using main As New frmMain
                 main.Show()
@@ -90,7 +86,7 @@ Public Class CatalogueTests
                 Assert.Equal(0, Id("SELECT count(*) FROM tkbGiaoVien WHERE Ma_cb = @p0", "DN" & Tag))
             End Using
         Finally
-            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+            Param("Don_vi_su_dung", "")
         End Try
     End Sub
 

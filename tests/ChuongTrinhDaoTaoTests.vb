@@ -18,8 +18,8 @@ Public Class ChuongTrinhDaoTaoTests
         ' Students of classes 0 and 2 (curriculum 0's major) and 3 (curriculum 1), with a grade row each.
         Dim diem As New Dictionary(Of Integer, Integer)
         For Each l As Integer In {0, 2, 3}
-            Dim sv As Integer = SchoolData.Id("INSERT INTO svSinhVien (Ma_sv, Ho_ten, ID_lop) VALUES (@p0, @p0, @p1) RETURNING ID_sv", "SV" & l & s.Tag, s.Lop(l))
-            diem(l) = SchoolData.Id("INSERT INTO svDiem (ID_sv, ID_mon, Diem) VALUES (@p0, @p1, 8) RETURNING ID_diem", sv, s.Mon(0))
+            Dim sv As Integer = Id("INSERT INTO svSinhVien (Ma_sv, Ho_ten, ID_lop) VALUES (@p0, @p0, @p1) RETURNING ID_sv", "SV" & l & s.Tag, s.Lop(l))
+            diem(l) = Id("INSERT INTO svDiem (ID_sv, ID_mon, Diem) VALUES (@p0, @p1, 8) RETURNING ID_diem", sv, s.Mon(0))
         Next
         Using main As New frmMain
             main.Show()
@@ -38,9 +38,9 @@ Public Class ChuongTrinhDaoTaoTests
                                                       End Sub, Sub() Item(main, main.mnuChuongTrinhDaoTaoGanLop, s).PerformClick())
             main.mnuKeHoach.HideDropDown()
         End Using
-        Assert.Equal(s.Dt(0), SchoolData.Id("SELECT ID_dt FROM svLop WHERE ID_lop = @p0", s.Lop(2)))
-        Assert.Equal(s.Dt(0), SchoolData.Id("SELECT ID_dt FROM svDiem WHERE ID_diem = @p0", diem(0)))
-        Assert.Equal(s.Dt(0), SchoolData.Id("SELECT ID_dt FROM svDiem WHERE ID_diem = @p0", diem(2)))
+        Assert.Equal(s.Dt(0), Id("SELECT ID_dt FROM svLop WHERE ID_lop = @p0", s.Lop(2)))
+        Assert.Equal(s.Dt(0), Id("SELECT ID_dt FROM svDiem WHERE ID_diem = @p0", diem(0)))
+        Assert.Equal(s.Dt(0), Id("SELECT ID_dt FROM svDiem WHERE ID_diem = @p0", diem(2)))
         Assert.Equal(DBNull.Value, DataAccess.ExecuteScalar("SELECT ID_dt FROM svDiem WHERE ID_diem = @p0", diem(3)))
     End Sub
 

@@ -8,10 +8,6 @@ Public Class ClassPickerTests
     Private He(1), Khoa(1), Dt(1), Lop(4) As Integer
     Private Tag As String = Guid.NewGuid.ToString("N").Substring(0, 6)
 
-    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Return CInt(DataAccess.ExecuteScalar(sql, values))
-    End Function
-
     ''' <summary>Classes: 0, 1 (hệ 0, khoa 0, 2022, major 0, programme 0); 2 (hệ 0, khoa 1, 2023,
     ''' major 1, programme 1); 3 (hệ 1, khoa 0, 2023, major 0, no programme); 4 graduated.</summary>
     Private Sub MakeClasses()

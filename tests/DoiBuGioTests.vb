@@ -8,10 +8,6 @@ Imports NPOI.SS.UserModel
 Public Class DoiBuGioTests
     Private Tag As String = Guid.NewGuid.ToString("N").Substring(0, 6)
 
-    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Return CInt(DataAccess.ExecuteScalar(sql, values))
-    End Function
-
     <Fact>
     Public Sub QuanLyDoiBuGio_FiltersApprovesWithdrawsPrintsAndExports()
         Using frm As New frmLogin
@@ -87,8 +83,7 @@ Public Class DoiBuGioTests
             Dim xlsx As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
             SaveAs(xlsx, Sub() f.cmdExcel.PerformClick())
             Using fs As New FileStream(xlsx, FileMode.Open)
-                Dim sheet As ISheet = WorkbookFactory.Create(fs).GetSheetAt(0)
-                Assert.Equal("Hủy duyệt", Enumerable.Range(0, sheet.GetRow(1).LastCellNum).Select(Function(c) sheet.GetRow(1).GetCell(c)?.ToString).First(Function(v) v = "Hủy duyệt"))
+                Assert.Contains("Hủy duyệt", WorkbookFactory.Create(fs).GetSheetAt(0).GetRow(1).Cells.Select(Function(c) c.ToString))
             End Using
         End Using
     End Sub

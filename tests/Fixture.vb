@@ -113,4 +113,29 @@ Public Module UI
         Assert.True(grid.BeginEdit(False))
         CType(grid.EditingControl, ComboBox).SelectedValue = value
     End Sub
+
+    Public Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
+        Return CInt(DataAccess.ExecuteScalar(sql, values))
+    End Function
+
+    Public Sub Param(ByVal name As String, ByVal value As String)
+        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = @p1 WHERE ID_tham_so = @p0", name, value)
+    End Sub
+
+    ''' <summary>The rows frmReportView is handed while act runs (it is closed at once).</summary>
+    Public Function In_bao_cao(ByVal act As Action) As DataView
+        Dim dv As DataView = Nothing
+        WithDialog(Of frmReportView)(Sub(d)
+                                         dv = d.mdtData
+                                         d.Close()
+                                     End Sub, act)
+        Return dv
+    End Function
+
+    ''' <summary>Cell (row, col) of the first sheet of an exported workbook, as text.</summary>
+    Public Function O_excel(ByVal file As String, ByVal row As Integer, ByVal col As Integer) As String
+        Using fs As New IO.FileStream(file, IO.FileMode.Open)
+            Return NPOI.SS.UserModel.WorkbookFactory.Create(fs).GetSheetAt(0).GetRow(row).GetCell(col).ToString
+        End Using
+    End Function
 End Module

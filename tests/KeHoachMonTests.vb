@@ -10,10 +10,6 @@ Public Class KeHoachMonTests
     Private ID_kh, he, bm As Integer
     Private khoa(1), cn(1), dt(1), lop(2), mon(2), gv(1), phong(1) As Integer
 
-    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Return CInt(DataAccess.ExecuteScalar(sql, values))
-    End Function
-
     Public Sub New()
         Using frm As New frmLogin
             frm.Show()
@@ -207,7 +203,7 @@ Public Class KeHoachMonTests
         End Using
 
         ' CDKTVDHT checks lecturer and room clashes before saving; No keeps the plan as it was.
-        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'CDKTVDHT' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Param("Don_vi_su_dung", "CDKTVDHT")
         Try
             Using main As New frmMain
                 Dim f As frmKeHoachMonChiTietList = Open(main)
@@ -227,7 +223,7 @@ Public Class KeHoachMonTests
                 Assert.Equal(3, CInt(Get_("So_tiet_tuan", c)))
             End Using
         Finally
-            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+            Param("Don_vi_su_dung", "")
         End Try
     End Sub
 
@@ -283,7 +279,7 @@ Public Class KeHoachMonTests
             Assert.Equal({"3-3-2", "3-3-2", "3-3-1", "3-3-1"}, Rows(f, "Chia_cap_tiet"))
         End Using
         ' CDCNQP sets the shift of every row shown, a shift filter on.
-        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'CDCNQP' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Param("Don_vi_su_dung", "CDCNQP")
         Try
             Using main As New frmMain
                 Dim f As frmKeHoachMonChiTietList = Open(main)
@@ -296,7 +292,7 @@ Public Class KeHoachMonTests
                 Assert.Equal({"1", "1", "1", "1"}, Rows(f, "Ca_hoc"))
             End Using
         Finally
-            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+            Param("Don_vi_su_dung", "")
         End Try
     End Sub
 
@@ -409,16 +405,6 @@ Public Class KeHoachMonTests
         End Using
     End Sub
 
-    ''' <summary>The data the report view is handed by the print button.</summary>
-    Private Function Printed(ByVal button As ToolStripItem) As DataView
-        Dim data As DataView = Nothing
-        WithDialog(Of frmReportView)(Sub(r)
-                                         data = r.mdtData
-                                         r.Close()
-                                     End Sub, Sub() button.PerformClick())
-        Return data
-    End Function
-
     <Fact>
     Public Sub J31_PrintsTheTermPlanFourWays()
         Curriculum(0, 0, 3, 30, 15, 1)
@@ -429,18 +415,18 @@ Public Class KeHoachMonTests
             Dim f As frmKeHoachMonChiTietList = Open(main)
             ' 1: per subject and major, theory periods plus practice, classes, their product.
             Dim cn0 As String = "CN0" & Tag
-            Dim m0 As DataRowView = Printed(f.cmdKeHoachMonTrongKy).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
+            Dim m0 As DataRowView = In_bao_cao(AddressOf f.cmdKeHoachMonTrongKy.PerformClick).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
             Assert.Equal({75, 2, 150}, {CInt(m0(cn0 & "_So_tiet")), CInt(m0(cn0 & "_So_lop")), CInt(m0(cn0 & "_tong_So_tiet"))})
             f.txtTen_lop.Text = "L1" & Tag
-            m0 = Printed(f.cmdKeHoachMonTrongKy).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
+            m0 = In_bao_cao(AddressOf f.cmdKeHoachMonTrongKy.PerformClick).Cast(Of DataRowView).Single(Function(r) CInt(r("ID_mon")) = mon(0))
             Assert.Equal({30, 1, 30}, {CInt(m0(cn0 & "_So_tiet")), CInt(m0(cn0 & "_So_lop")), CInt(m0(cn0 & "_tong_So_tiet"))})
             f.txtTen_lop.Text = ""
             ' 2: the rows on screen by department.
-            Assert.Equal(3, Printed(f.cmdPrintTheoBoMon).Count)
+            Assert.Equal(3, In_bao_cao(AddressOf f.cmdPrintTheoBoMon.PerformClick).Count)
             ' 3: the chosen class's plan; 4: its programme against its plan.
             f.HeKhoaKhoaLop1.cmbID_lop.SelectedValue = lop(0)
-            Assert.Equal({"Môn 0" & Tag, "Môn 0" & Tag}, Printed(f.cmdPrintKH_giangday).Cast(Of DataRowView).Select(Function(r) r("Ten_mon").ToString))
-            Dim s As DataRowView = Printed(f.cmdThongKeMoLop).Cast(Of DataRowView).Single
+            Assert.Equal({"Môn 0" & Tag, "Môn 0" & Tag}, In_bao_cao(AddressOf f.cmdPrintKH_giangday.PerformClick).Cast(Of DataRowView).Select(Function(r) r("Ten_mon").ToString))
+            Dim s As DataRowView = In_bao_cao(AddressOf f.cmdThongKeMoLop.PerformClick).Cast(Of DataRowView).Single
             Assert.Equal({"L0" & Tag, "45", "2"}, {s("Ten_lop").ToString, s("So_tiet_ke_hoach").ToString, s("So_lop_mo").ToString})
         End Using
     End Sub
@@ -508,10 +494,6 @@ Public Class KeHoachMonTests
             Assert.Equal("2|" & gv(1) & "|" & phong(1), String.Join("|", DataAccess.GetDataTable("SELECT c.Ca_hoc, c.ID_cb, t.ID_phong FROM tkbKeHoachMonChuyenDe c" &
                 " JOIN tkbKeHoachMonThiPhong t ON t.ID_kh_mon = c.ID_kh_mon WHERE c.ID_kh_mon = @p0", a).Rows(0).ItemArray))
         End Using
-    End Sub
-
-    Private Sub Param(ByVal name As String, ByVal value As String)
-        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = @p1 WHERE ID_tham_so = @p0", name, value)
     End Sub
 
     <Fact>

@@ -8,7 +8,7 @@ Public Class LichNgoaiKhoaTests
     Public Sub Calendar_ShowsWeeksAddsAnEventWithANoteAndDeletesIt()
         Dim s As New SchoolData
         ' Lecturer 1's practice session in week 3, Monday periods 4-8: the second and third pairs.
-        Dim khm As Integer = SchoolData.Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, ID_cb) VALUES (@p0, @p1, @p2, 1, @p3, @p4) RETURNING ID_kh_mon", s.Lop(0), s.Mon(0), s.ID_kh, s.Nam_hoc, s.Gv(1))
+        Dim khm As Integer = Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, ID_cb) VALUES (@p0, @p1, @p2, 1, @p3, @p4) RETURNING ID_kh_mon", s.Lop(0), s.Mon(0), s.ID_kh, s.Nam_hoc, s.Gv(1))
         DataAccess.ExecuteNonQuery("INSERT INTO tkbThoiKhoaBieu (ID_kh_tuan, Tuan_thu, ID_kh_mon, Buoi, ID_lop, ID_mon, ID_cb, Thu, Tu_tiet, So_tiet, Loai_tiet) VALUES (@p0, 3, @p1, 0, @p2, @p3, @p4, 0, 4, 5, 1)",
             s.Tuan(2), khm, s.Lop(0), s.Mon(0), s.Gv(1))
         Using main As New frmMain

@@ -9,10 +9,6 @@ Imports GarviLin.DAL
 Public Class PhanGiaoVienTests
     Private Tag As String = Guid.NewGuid.ToString("N").Substring(0, 6)
 
-    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Return CInt(DataAccess.ExecuteScalar(sql, values))
-    End Function
-
     ''' <summary>Raises a control's protected On… event method, as its input does.</summary>
     Private Sub Raise(ByVal c As Control, ByVal name As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})

@@ -13,10 +13,6 @@ Public Class SchoolData
     Public ID_kh, He, Khoa As Integer
     Public Cn(1), Dt(1), Bm(1), Mon(7), Lop(5), Gv(4), Tuan(51) As Integer
 
-    Public Shared Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Return CInt(DataAccess.ExecuteScalar(sql, values))
-    End Function
-
     Public Sub New()
         Using frm As New frmLogin
             frm.Show()

@@ -15,7 +15,7 @@ Public Class ThongKeGioGiangTests
         Dim sessions(,) As Integer = {{0, 1, 3}, {1, 1, 3}, {2, 2, 2}, {0, 20, 3}, {3, 30, 4}}
         Dim khm(3) As Integer
         For k As Integer = 0 To 3
-            khm(k) = SchoolData.Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, Tong_so_tiet, ID_cb) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6) RETURNING ID_kh_mon",
+            khm(k) = Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, Tong_so_tiet, ID_cb) VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6) RETURNING ID_kh_mon",
                 s.Lop(rows(k, 0)), s.Mon(rows(k, 1)), s.ID_kh, rows(k, 3), s.Nam_hoc, rows(k, 4), s.Gv(rows(k, 2)))
         Next
         For i As Integer = 0 To 4

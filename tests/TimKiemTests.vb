@@ -7,20 +7,20 @@ Imports NPOI.SS.UserModel
 <Collection("db")>
 Public Class TimKiemTests
     Private s As New SchoolData
-    Private Nha As Integer, Phong(3), Tkb(2) As Integer
+    Private Nha As Integer, Phong(3) As Integer
 
     ''' <summary>Four rooms in a building; week 1 (from Monday): L0 M0 GV0 P0 Monday periods 1-3,
     ''' L1 M1 GV1 P1 Monday 4-6, L2 M2 GV2 P2 Tuesday 1-3.</summary>
     Public Sub New()
-        Nha = SchoolData.Id("INSERT INTO tkbToaNha (Ten_nha) VALUES (@p0) RETURNING ID_nha", "Nhà " & s.Tag)
+        Nha = Id("INSERT INTO tkbToaNha (Ten_nha) VALUES (@p0) RETURNING ID_nha", "Nhà " & s.Tag)
         For p As Integer = 0 To 3
-            Phong(p) = SchoolData.Id("INSERT INTO tkbPhongHoc (So_phong, ID_nha, Suc_chua) VALUES (@p0, @p1, 40) RETURNING ID_phong", "P" & p & s.Tag, Nha)
+            Phong(p) = Id("INSERT INTO tkbPhongHoc (So_phong, ID_nha, Suc_chua) VALUES (@p0, @p1, 40) RETURNING ID_phong", "P" & p & s.Tag, Nha)
         Next
         For i As Integer = 0 To 2
-            Dim khm As Integer = SchoolData.Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, ID_cb, ID_phong) VALUES (@p0, @p1, @p2, 1, @p3, @p4, @p5) RETURNING ID_kh_mon",
+            Dim khm As Integer = Id("INSERT INTO tkbKeHoachMon (ID_lop, ID_mon, ID_kh, Hoc_ky, Nam_hoc, ID_cb, ID_phong) VALUES (@p0, @p1, @p2, 1, @p3, @p4, @p5) RETURNING ID_kh_mon",
                 s.Lop(i), s.Mon(i), s.ID_kh, s.Nam_hoc, s.Gv(i), Phong(i))
-            Tkb(i) = SchoolData.Id("INSERT INTO tkbThoiKhoaBieu (ID_kh_tuan, Tuan_thu, ID_kh_mon, Buoi, ID_lop, ID_mon, ID_cb, ID_phong, Thu, Tu_tiet, So_tiet)" &
-                " VALUES (@p0, 1, @p1, 0, @p2, @p3, @p4, @p5, @p6, @p7, 3) RETURNING ID_tkb", s.Tuan(0), khm, s.Lop(i), s.Mon(i), s.Gv(i), Phong(i), i \ 2, 1 + 3 * (i Mod 2))
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbThoiKhoaBieu (ID_kh_tuan, Tuan_thu, ID_kh_mon, Buoi, ID_lop, ID_mon, ID_cb, ID_phong, Thu, Tu_tiet, So_tiet)" &
+                " VALUES (@p0, 1, @p1, 0, @p2, @p3, @p4, @p5, @p6, @p7, 3)", s.Tuan(0), khm, s.Lop(i), s.Mon(i), s.Gv(i), Phong(i), i \ 2, 1 + 3 * (i Mod 2))
         Next
     End Sub
 
@@ -86,16 +86,9 @@ Public Class TimKiemTests
             ' The result exports and prints with each report.
             Dim xlsx As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
             SaveAs(xlsx, Sub() f.cmdExcel.PerformClick())
-            Using fs As New FileStream(xlsx, FileMode.Open)
-                Assert.Equal(T("L2"), WorkbookFactory.Create(fs).GetSheetAt(0).GetRow(1).GetCell(0).StringCellValue)
-            End Using
+            Assert.Equal(T("L2"), O_excel(xlsx, 1, 0))
             For Each item As ToolStripItem In {f.cmdLich_lop, f.cmdLich_phong, f.cmdLich_giao_vien}
-                Dim printed As Integer = 0
-                WithDialog(Of frmReportView)(Sub(r)
-                                                 printed = r.mdtData.Count
-                                                 r.Close()
-                                             End Sub, Sub() item.PerformClick())
-                Assert.Equal(1, printed)
+                Assert.Equal(1, In_bao_cao(AddressOf item.PerformClick).Count)
             Next
 
             ' "Xóa điều kiện" clears the conditions and the result.
@@ -109,7 +102,7 @@ Public Class TimKiemTests
 
     <Fact>
     Public Sub ChuyenTKB_Fendatec_MovesAnEventToAFreeSlotAndRefusesAClash()
-        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'FENDATEC' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Param("Don_vi_su_dung", "FENDATEC")
         Try
             Using main As New frmMain
                 main.Show()
@@ -139,14 +132,11 @@ Public Class TimKiemTests
                 Assert.Equal("P3" & s.Tag, CType(f.grdViewKetQua.DataSource, DataView)(1)("So_phong"))
                 ' The free rooms print, less those of building 12.
                 Dim free As Integer = Tim(f, f.optPhong_hoc_roi, "So_phong").Length, printed As Integer = -1
-                Assert.Empty(Messages(Sub() WithDialog(Of frmReportView)(Sub(r)
-                                                                             printed = r.mdtData.Count
-                                                                             r.Close()
-                                                                         End Sub, Sub() f.cmdLich_phong.PerformClick())))
+                Assert.Empty(Messages(Sub() printed = In_bao_cao(AddressOf f.cmdLich_phong.PerformClick).Count))
                 Assert.Equal(If(Nha = 12, 0, free), printed)
             End Using
         Finally
-            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+            Param("Don_vi_su_dung", "")
         End Try
     End Sub
 End Class

@@ -10,10 +10,6 @@ Public Class TimetableTests
     Private ID_kh As Integer
     Private tuan(2) As Integer
 
-    Private Function Id(ByVal sql As String, ByVal ParamArray values() As Object) As Integer
-        Return CInt(DataAccess.ExecuteScalar(sql, values))
-    End Function
-
     ''' <summary>L0–L3 study in the morning, L4–L5 in the afternoon; L0 and L1 take M9 together as
     ''' a merged class. 21 sessions a week.</summary>
     Public Sub New()
@@ -117,14 +113,7 @@ Public Class TimetableTests
             Assert.Equal(1, Id("SELECT count(DISTINCT (Thu, Tu_tiet)) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0 AND ID_lop_gep > 0", tuan(1)))
 
             ' Weeks 1 to 3 at once ("Chuyển TKB"): each week placed in full, week 3 keeping week 2's slots.
-            Dim seen As List(Of String) = Nothing
-            WithDialog(Of frmTKB_Chuyen)(Sub(d)
-                                             d.cmbTu_tuan.SelectedIndex = 0
-                                             d.cmbDen_tuan.SelectedIndex = 2
-                                             d.TreeViewLopCheck1.chkAll1.Checked = True
-                                             d.cmdOK.PerformClick()
-                                         End Sub, Sub() seen = Messages(Sub() f.cmdChuyenTKB.PerformClick()))
-            Assert.Equal({"Đã sắp xếp xong TKB các tuần !!!"}, seen)
+            Assert.Equal({"Đã sắp xếp xong TKB các tuần !!!"}, Nhieu_tuan(f.cmdChuyenTKB, 0, 2))
             For w As Integer = 0 To 2
                 Assert.Equal(21, Id("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_tuan = @p0", tuan(w)))
                 Assert.Equal(0, Trung(w))
@@ -292,23 +281,6 @@ Public Class TimetableTests
             Assert.Equal(14, tuan2)
         End Using
     End Sub
-    ''' <summary>The rows frmReportView is handed while act runs (it is closed at once).</summary>
-    Private Function In_bao_cao(ByVal act As Action) As DataView
-        Dim dv As DataView = Nothing
-        WithDialog(Of frmReportView)(Sub(d)
-                                         dv = d.mdtData
-                                         d.Close()
-                                     End Sub, act)
-        Return dv
-    End Function
-
-    ''' <summary>Cell (row, col) of the first sheet of an exported workbook, as text.</summary>
-    Private Function O_excel(ByVal file As String, ByVal row As Integer, ByVal col As Integer) As String
-        Using fs As New IO.FileStream(file, IO.FileMode.Open)
-            Return NPOI.SS.UserModel.WorkbookFactory.Create(fs).GetSheetAt(0).GetRow(row).GetCell(col).ToString
-        End Using
-    End Function
-
     <Fact>
     Public Sub LecturerTermGrid_ShowsTheWeeksAndExports()
         Using main As New frmMain
@@ -411,7 +383,7 @@ Public Class TimetableTests
     ''' <summary>MELVOZA: a subject's sessions of the week are placed side by side on one day.</summary>
     <Fact>
     Public Sub AutoScheduling_Melvoza_KeepsASubjectsSessionsTogether()
-        DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = 'MELVOZA' WHERE ID_tham_so = 'Don_vi_su_dung'")
+        Param("Don_vi_su_dung", "MELVOZA")
         Try
             Using main As New frmMain
                 Dim f As frmThoiKhoaBieuMain = Mo(main)
@@ -423,7 +395,7 @@ Public Class TimetableTests
                     " HAVING count(*) = 2 AND count(DISTINCT Thu) = 1 AND max(Tu_tiet) - min(Tu_tiet) = 3) x", tuan(1)))
             End Using
         Finally
-            DataAccess.ExecuteNonQuery("UPDATE htThamSoHeThong SET Gia_tri = '' WHERE ID_tham_so = 'Don_vi_su_dung'")
+            Param("Don_vi_su_dung", "")
         End Try
     End Sub
 End Class
