@@ -36,7 +36,7 @@ Public Module EnumNConst
 
     ''' <summary>Reads the system parameters the forms keep in globals.</summary>
     Public Sub Doc_tham_so_he_thong()
-        Don_vi_su_dung = New GarviLin.BLL.Business.ThamSoHeThong_BLL().Doc_tham_so("Don_vi_su_dung")
+        Don_vi_su_dung = gDon_vi_su_dung
         Ngay_tuan = GarviLin.BLL.Business.Scheduling_BLL.Ngay_tuan()
     End Sub
 End Module

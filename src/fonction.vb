@@ -19,6 +19,16 @@ Public Module fonction
         Return "Tiết " & (k * Scheduling_BLL.So_tiet_nhom + 1).ToString & "-" & ((k + 1) * Scheduling_BLL.So_tiet_nhom).ToString
     End Function
 
+    ''' <summary>The week's teaching days into cmbThu, the day's period groups into cmbNhom.</summary>
+    Public Sub Nap_thu_nhom(ByVal cmbThu As ComboBox, ByVal cmbNhom As ComboBox)
+        For d As Integer = 0 To Scheduling_BLL.Ngay_tuan() - 1
+            cmbThu.Items.Add(Get_Thu(d))
+        Next
+        For g As Integer = 0 To Scheduling_BLL.So_nhom_tiet_ngay - 1
+            cmbNhom.Items.Add(Get_Ca(g) & " - " & Get_Nhom_tiet(g))
+        Next
+    End Sub
+
     ''' <summary>Fixed cells grey and bold, data cells white with light borders.</summary>
     Public Sub Format_fix_region(ByVal fg As C1FlexGrid)
         fg.Styles.Fixed.BackColor = Color.FromName("Control")

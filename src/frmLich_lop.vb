@@ -8,13 +8,10 @@ Public Class frmLich_lop
     Public mNam_hoc As String = ""
     Public mID_kh As Integer
     Public mtuan_thu As Integer
-    ''' <summary>The previous week's engine (kept for the caller's contract).</summary>
-    Private us_truoc As Scheduling_BLL
 
     Public Sub New(ByVal us4 As Scheduling_BLL, ByVal us2 As Scheduling_BLL, ByVal ID_lop As Integer, ByVal Tuan As Object, ByVal Ten_tuan As String, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String)
         MyBase.New()
         us = us4
-        us_truoc = us2
         mCot = "ID_lop"
         mID = ID_lop
         Me.Text = "Xếp lịch lớp - " & Ten_tuan

@@ -21,13 +21,7 @@ Public Class frmLich_su_kien
 
     Private Sub frmLich_su_kien_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            Doc_tham_so_he_thong()
-            For a As Integer = 0 To Ngay_tuan - 1
-                cmbThu.Items.Add(fonction.Get_Thu(a))
-            Next
-            For b As Integer = 0 To So_nhom_tiet_ngay - 1
-                cmbNhom.Items.Add(fonction.Get_Ca(b) & " - " & fonction.Get_Nhom_tiet(b))
-            Next
+            fonction.Nap_thu_nhom(cmbThu, cmbNhom)
             SetUpDataGridView(grdSuKien)
             grdSuKien.AutoGenerateColumns = True
             Hien_thi()

@@ -16,12 +16,7 @@ Public Class frmTKB_ChuyenSukiens
     Private Sub frmTKB_ChuyenSukiens_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             FillCombo(cmbTuan, New KeHoachTuan_BLL().Load_KeHoachTuanChiTiet_List(mID_kh, mHoc_ky), "ID_kh_tuan", "Ten_tuan")
-            For d As Integer = 0 To Scheduling_BLL.Ngay_tuan() - 1
-                cmbThu.Items.Add(fonction.Get_Thu(d))
-            Next
-            For g As Integer = 0 To Scheduling_BLL.So_nhom_tiet_ngay - 1
-                cmbNhom.Items.Add(fonction.Get_Ca(g) & " - " & fonction.Get_Nhom_tiet(g))
-            Next
+            fonction.Nap_thu_nhom(cmbThu, cmbNhom)
             FillCombo(cmbPhong, New PhongHoc_BLL().DanhSachPhongHocList(), "ID_phong", "Ten_phong")
             ' The event where it is now.
             Dim r As DataRow = DataAccess.GetDataTable("SELECT t.ID_kh_tuan, t.Thu, t.Tu_tiet, t.ID_phong, l.Ten_lop, m.Ten_mon, coalesce(g.Ho_ten, '') AS ""Ho_ten""" &

@@ -1,11 +1,10 @@
 Imports GarviLin.BLL.Business
 ''' <summary>A class's timetable for the whole term, printed through frmReportView.</summary>
 Public Class frmThoiKhoaBieuInLopHocKy
-    Private mID_kh, mHoc_ky As Integer
+    Private mHoc_ky As Integer
     Private mNam_hoc As String = ""
 
     Public Overloads Sub ShowDialog(ByVal ID_kh As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String)
-        mID_kh = ID_kh
         mHoc_ky = Hoc_ky
         mNam_hoc = Nam_hoc
         MyBase.ShowDialog()

@@ -27,7 +27,7 @@ Partial Public Class frmThoiKhoaBieuMain
             Dim dm As New DanhMuc_BLL
             FillCombo(cmbID_bm, dm.DanhMuc_Load("tkbBoMon", "ID_bm", "Bo_mon"), "ID_bm", "Bo_mon")
             FillCombo(cmbID_toa_nha, dm.DanhMuc_Load("tkbToaNha", "ID_nha", "Ten_nha"), "ID_nha", "Ten_nha")
-            FillCombo(cmbNam_hoc, New KeHoachLop_BLL().Load_KeHoachNam_List(), "ID_kh", "Nam_hoc")
+            Add_Namhoc(cmbNam_hoc)
             If cmbNam_hoc.Items.Count > 0 Then cmbNam_hoc.SelectedIndex = cmbNam_hoc.Items.Count - 1
             cmbHoc_ky.SelectedIndex = 0
             loader = True
