@@ -1,11 +1,9 @@
-Imports GarviLin.DAL
-
 Namespace GarviLin.BLL.Business
     ''' <summary>Lecturers' titles: ID_chuc_danh, Chuc_danh.</summary>
     Public Class ChucDanhCanBo_BLL
         Public ReadOnly Property ChucDanhCanBo() As DataTable
             Get
-                Return DataAccess.GetDataTable("SELECT ID_chuc_danh, Chuc_danh FROM tkbChucDanh ORDER BY ID_chuc_danh")
+                Return New DanhMuc_BLL().DanhMuc_Load("tkbChucDanh", "ID_chuc_danh", "Chuc_danh")
             End Get
         End Property
     End Class
@@ -14,7 +12,7 @@ Namespace GarviLin.BLL.Business
     Public Class ChucVu_BLL
         Public ReadOnly Property DanhMucChucVu() As DataTable
             Get
-                Return DataAccess.GetDataTable("SELECT ID_chuc_vu, Chuc_vu FROM tkbChucVu ORDER BY ID_chuc_vu")
+                Return New DanhMuc_BLL().DanhMuc_Load("tkbChucVu", "ID_chuc_vu", "Chuc_vu")
             End Get
         End Property
     End Class
@@ -23,7 +21,7 @@ Namespace GarviLin.BLL.Business
     Public Class HocHam_BLL
         Public ReadOnly Property DanhMucHocHam() As DataTable
             Get
-                Return DataAccess.GetDataTable("SELECT ID_hoc_ham, Hoc_ham FROM tkbHocHam ORDER BY ID_hoc_ham")
+                Return New DanhMuc_BLL().DanhMuc_Load("tkbHocHam", "ID_hoc_ham", "Hoc_ham")
             End Get
         End Property
     End Class
@@ -32,7 +30,7 @@ Namespace GarviLin.BLL.Business
     Public Class HocVi_BLL
         Public ReadOnly Property DanhMucHocVi() As DataTable
             Get
-                Return DataAccess.GetDataTable("SELECT ID_hoc_vi, Hoc_vi FROM tkbHocVi ORDER BY ID_hoc_vi")
+                Return New DanhMuc_BLL().DanhMuc_Load("tkbHocVi", "ID_hoc_vi", "Hoc_vi")
             End Get
         End Property
     End Class

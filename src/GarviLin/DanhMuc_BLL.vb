@@ -8,7 +8,6 @@ Namespace GarviLin.BLL.Business
             Return DataAccess.GetDataTable("SELECT " & ID & ", " & Name & " FROM " & Table & " ORDER BY " & ID)
         End Function
 
-        ''' <summary>The rows of a catalogue query.</summary>
         ''' <summary>The rows of a catalogue SELECT (the callers' own statement).</summary>
         Public Function DanhMuc_Load(ByVal sql As String) As DataTable
             Return DataAccess.GetDataTable(sql)

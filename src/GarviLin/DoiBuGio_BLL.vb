@@ -7,7 +7,7 @@ Namespace GarviLin.BLL.Business
         ''' 0 = classes without one), with their class, subject, lecturer, the statuses in words and
         ''' the class's hệ, khoa, khóa học, chuyên ngành; Chon False.</summary>
         Public Function Load_DoiBuGio_List_All(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_dt_list As String) As DataTable
-            Dim dsID_dt As Integer() = ID_dt_list.Split(","c).Select(Function(s) CInt(s)).ToArray
+            Dim dsID_dt As Integer() = KeHoachMon_BLL.Ids(ID_dt_list)
             Return DataAccess.GetDataTable("SELECT false AS ""Chon"", d.ID_doi_gio, l.Ten_lop, m.Ten_mon, k.Hoc_ky, k.Nam_hoc, g.Ho_ten, d.Tu_ngay, d.Tu_tiet," &
                 " d.Den_ngay, d.Den_tiet, d.Ly_do, d.Ghi_chu, (ARRAY['Tất cả', 'Đăng ký đổi, bù giờ', 'Đăng ký nghỉ'])[d.ID_trang_thai] AS ""Trang_thai_dang_ky""," &
                 " (ARRAY['Chưa duyệt', 'Đã duyệt', 'Hủy duyệt'])[d.Duyet + 1] AS ""Trang_thai_duyet"", d.Ly_do_huy_duyet, d.Ngay_duyet, l.ID_he, l.ID_khoa," &

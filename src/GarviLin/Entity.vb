@@ -98,7 +98,6 @@ Namespace GarviLin.Entity.Entity
         Public Hoc_van_hoa As Boolean
     End Class
 
-    ''' <summary>A week of a year plan (tkbKeHoachTuan).</summary>
     ''' <summary>A merged class (lớp ghép) of one subject in a term.</summary>
     Public Class LopGep
         Public Hoc_ky As Integer

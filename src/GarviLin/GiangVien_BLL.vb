@@ -72,15 +72,11 @@ Namespace GarviLin.BLL.Business
             mDang_day = Dang_day
         End Sub
 
-        Private Function DanhSach(ByVal where As String, ByVal ParamArray values() As Object) As DataTable
-            Return DataAccess.GetDataTable("SELECT g.ID_cb, g.Ma_cb, g.Ho_ten, g.ID_khoa FROM tkbGiaoVien g WHERE " & where &
-                If(mDang_day, " AND NOT g.Not_active", "") & " ORDER BY g.Ho_ten, g.ID_cb", values)
-        End Function
-
         ''' <summary>Lecturers (ID_cb, Ma_cb, Ho_ten, ID_khoa) of faculty ID_khoa and department
         ''' ID_bm; 0 = any.</summary>
         Public Function DanhSachGiangVien(ByVal ID_khoa As Integer, ByVal ID_bm As Integer) As DataTable
-            Return DanhSach("(@p0 = 0 OR g.ID_khoa = @p0) AND (@p1 = 0 OR g.ID_cb IN (SELECT ID_cb FROM tkbBoMonGiangVien WHERE ID_bm = @p1))", ID_khoa, ID_bm)
+            Return DataAccess.GetDataTable("SELECT g.ID_cb, g.Ma_cb, g.Ho_ten, g.ID_khoa FROM tkbGiaoVien g WHERE (@p0 = 0 OR g.ID_khoa = @p0)" &
+                " AND (@p1 = 0 OR g.ID_cb IN (SELECT ID_cb FROM tkbBoMonGiangVien WHERE ID_bm = @p1))" & If(mDang_day, " AND NOT g.Not_active", "") & " ORDER BY g.Ho_ten, g.ID_cb", ID_khoa, ID_bm)
         End Function
 
         Public Function DanhSachGiaoVien_ThoiKhoaBieu() As DataTable

@@ -4,10 +4,6 @@ Namespace GarviLin.BLL.Business
     ''' <summary>The lecturer assignment plan of a term (tkbKeHoachPhanGiaoVien): the planned periods
     ''' of each class's subject and its lecturer.</summary>
     Partial Public Class KeHoachPhanGiaoVien_BLL
-        Private Shared Function Lops(ByVal dsID_lop As String) As Integer()
-            Return If(dsID_lop, "").Split(","c).Where(Function(x) IsNumeric(x)).Select(Function(x) CInt(x)).ToArray
-        End Function
-
         ''' <summary>The term's plan, of department ID_Bomon (the subject's) and faculty ID_khoa (the
         ''' class's), 0 = all: Chon 0, ID_kh_giao_vien, the class (Ten_he, Khoa_hoc, Ten_lop, ID_he,
         ''' ID_khoa, ID_chuyen_nganh, ID_lop), the subject (ID_mon, Ten_mon, Ky_hieu, So_hoc_trinh,
@@ -26,13 +22,13 @@ Namespace GarviLin.BLL.Business
             DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachPhanGiaoVien (ID_kh, Hoc_ky, Nam_hoc, ID_lop, ID_mon, So_tiet_ke_hoach)" &
                 " SELECT @p0, @p1, @p2, l.ID_lop, c.ID_mon, c.Tong_so_tiet FROM svLop l JOIN svChuongTrinhDaoTaoChiTiet c ON c.ID_dt = l.ID_dt" &
                 " WHERE l.ID_lop = ANY(@p3) AND c.Ky_thu = (@p4 - l.Khoa_hoc) * 2 + @p1 ON CONFLICT DO NOTHING",
-                ID_kh, Hoc_ky, Nam_hoc, Lops(dsID_lop), CInt(Val(Nam_hoc.Split("-"c)(0))))
+                ID_kh, Hoc_ky, Nam_hoc, KeHoachMon_BLL.Ids(dsID_lop), CInt(Val(Nam_hoc.Split("-"c)(0))))
         End Sub
 
         ''' <summary>Adds the chosen subjects (dtKHMon: ID_mon, Tong_so_tiet) to each class of dsID_lop
         ''' that does not have them in the loaded plan dtKHL.</summary>
         Public Sub ThemKehoachChiTietPhanGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal dsID_lop As String, ByVal dtKHMon As DataTable, ByVal dtKHL As DataTable, ByVal ID_kh As Integer)
-            For Each ID_lop As Integer In Lops(dsID_lop)
+            For Each ID_lop As Integer In KeHoachMon_BLL.Ids(dsID_lop)
                 For Each r As DataRow In dtKHMon.Rows
                     If dtKHL.Select("ID_lop=" & ID_lop & " AND ID_mon=" & CInt(r("ID_mon"))).Length = 0 Then
                         DataAccess.ExecuteNonQuery("INSERT INTO tkbKeHoachPhanGiaoVien (ID_kh, Hoc_ky, Nam_hoc, ID_lop, ID_mon, So_tiet_ke_hoach) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)" &

@@ -7,7 +7,7 @@ Namespace GarviLin.BLL.Business
         ''' curriculum and code: Chon 0, ID_chung_chi, ID_mon, ID_dt, Ten_he, Ten_khoa, Khoa_hoc,
         ''' Chuyen_nganh, Ky_hieu, Ten_mon, Loai_chung_chi.</summary>
         Public Function Load_LoaiChungChiDSChuongTrinhDaoTao(ByVal dsID_dt As String, ByVal ID_chung_chi As Integer) As DataTable
-            Dim ids() As Integer = If(dsID_dt, "").Split(","c).Where(Function(x) IsNumeric(x)).Select(Function(x) CInt(x)).ToArray
+            Dim ids() As Integer = KeHoachMon_BLL.Ids(dsID_dt)
             Return DataAccess.GetDataTable("SELECT 0 AS ""Chon"", x.ID_chung_chi, x.ID_mon, x.ID_dt, h.Ten_he, k.Ten_khoa, d.Khoa_hoc, c.Chuyen_nganh, m.Ky_hieu, m.Ten_mon, t.Loai_chung_chi" &
                 " FROM svLoaiChungChiDanhSachMon x JOIN svLoaiChungchi t ON t.ID_chung_chi = x.ID_chung_chi JOIN tkbMonHoc m ON m.ID_mon = x.ID_mon" &
                 " JOIN svChuongTrinhDaoTao d ON d.ID_dt = x.ID_dt JOIN svHe h ON h.ID_he = d.ID_he JOIN svKhoa k ON k.ID_khoa = d.ID_khoa" &

@@ -8,7 +8,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>dsID_dt: the curricula, a comma list ("0,3,5"); ID_bm: only that department's
         ''' subjects, 0 = all.</summary>
         Public Sub New(ByVal dsID_dt As String, ByVal ID_bm As Integer)
-            mID_dt = If(dsID_dt, "").Split(","c).Where(Function(x) IsNumeric(x)).Select(Function(x) CInt(x)).ToArray
+            mID_dt = KeHoachMon_BLL.Ids(dsID_dt)
             mID_bm = ID_bm
         End Sub
 

@@ -4,11 +4,6 @@ Imports GarviLin.Entity.Entity
 Namespace GarviLin.BLL.Business
     ''' <summary>The lecturers' extra-curricular calendar (tkbLichNgoaiKhoa).</summary>
     Partial Public Class Scheduling_BLL
-        ''' <summary>Period pairs ("cặp tiết") of one shift; a day has three shifts.</summary>
-        Private Const So_cap_tiet_ca As Integer = 2
-        ''' <summary>Periods of a pair (an added event spans one pair).</summary>
-        Private Const So_tiet_cap As Integer = 3
-
         ''' <summary>The calendar of lecturer ID_cb (Nothing: none) in the weeks of term Hoc_ky of
         ''' plan ID_kh (term 1 weeks 1-26, term 2 from week 24): one row per day Thu (from the
         ''' parameters Thu_bat_dau to Thu_ket_thuc) and period pair Tiet of the day (from 1; Ca is
@@ -25,7 +20,7 @@ Namespace GarviLin.BLL.Business
             Next
             Dim ts As New ThamSoHeThong_BLL
             For Thu As Integer = CInt(ts.Doc_tham_so("Thu_bat_dau")) To CInt(ts.Doc_tham_so("Thu_ket_thuc"))
-                For Tiet As Integer = 1 To 3 * So_cap_tiet_ca
+                For Tiet As Integer = 1 To So_nhom_tiet_ngay
                     dt.Rows.Add(Thu, Tiet - 1, Tiet)
                 Next
             Next
@@ -36,16 +31,16 @@ Namespace GarviLin.BLL.Business
             For Each t As DataRow In DataAccess.GetDataTable("SELECT t.ID_kh_tuan, t.Thu, t.Tu_tiet, t.So_tiet, t.Loai_tiet, m.Ky_hieu, l.Ten_lop FROM tkbThoiKhoaBieu t" &
                     " JOIN tkbKeHoachTuan b ON b.ID_kh_tuan = t.ID_kh_tuan JOIN tkbMonHoc m ON m.ID_mon = t.ID_mon JOIN svLop l ON l.ID_lop = t.ID_lop" &
                     " WHERE b.ID_kh = @p0 AND t.ID_cb = @p1 ORDER BY t.Tu_tiet", ID_kh, CInt(ID_cb)).Rows
-                For cap As Integer = (t("Tu_tiet") - 1) \ So_tiet_cap To (t("Tu_tiet") + t("So_tiet") - 2) \ So_tiet_cap
-                    Dim row As Integer = (t("Thu") + 2 - first) * 3 * So_cap_tiet_ca + cap, col As String = "T." & t("ID_kh_tuan").ToString
-                    If dt.Columns.Contains(col) AndAlso row >= 0 AndAlso row < dt.Rows.Count AndAlso cap < 3 * So_cap_tiet_ca Then
+                For cap As Integer = (t("Tu_tiet") - 1) \ So_tiet_nhom To (t("Tu_tiet") + t("So_tiet") - 2) \ So_tiet_nhom
+                    Dim row As Integer = (t("Thu") + 2 - first) * So_nhom_tiet_ngay + cap, col As String = "T." & t("ID_kh_tuan").ToString
+                    If dt.Columns.Contains(col) AndAlso row >= 0 AndAlso row < dt.Rows.Count AndAlso cap < So_nhom_tiet_ngay Then
                         dt.Rows(row)(col) = t("Ky_hieu") & " " & t("Ten_lop") & If(t("Loai_tiet") = 1, vbLf, "")
                     End If
                 Next
             Next
             For Each sk As DataRow In DataAccess.GetDataTable("SELECT s.ID_kh_tuan, s.Thu, s.Tiet, s.Mo_ta FROM tkbLichNgoaiKhoa s JOIN tkbKeHoachTuan b ON b.ID_kh_tuan = s.ID_kh_tuan" &
                     " WHERE b.ID_kh = @p0 AND s.ID_cb = @p1", ID_kh, CInt(ID_cb)).Rows
-                Dim col As String = "T." & sk("ID_kh_tuan").ToString, row As Integer = (sk("Thu") + 2 - first) * 3 * So_cap_tiet_ca + sk("Tiet")
+                Dim col As String = "T." & sk("ID_kh_tuan").ToString, row As Integer = (sk("Thu") + 2 - first) * So_nhom_tiet_ngay + sk("Tiet")
                 If dt.Columns.Contains(col) AndAlso row >= 0 AndAlso row < dt.Rows.Count Then dt.Rows(row)(col) = sk("Mo_ta")
             Next
             Return dt

@@ -16,8 +16,7 @@ Namespace GarviLin.BLL.Business
         Public Const So_tiet_nhom As Integer = 3
         Public Const So_nhom_tiet_ngay As Integer = So_nhom_tiet_ca * So_ca_ngay
 
-        Private mID_kh_tuan, mHoc_ky, mTuan_thu, mID_khoa As Integer
-        Private mNam_hoc As String = ""
+        Private mID_kh_tuan, mTuan_thu As Integer
         Private mNgay_tuan As Integer = 6
         ''' <summary>The week's sessions; Thu and Nhom are -1 while unplaced.</summary>
         Private ReadOnly mSK As New DataTable
@@ -29,7 +28,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>Loads plan week ID_kh_tuan (week number Tuan_thu) of the term, for faculty
         ''' ID_khoa (0 = all): its sessions and the ones already placed.</summary>
         Public Sub New(ByVal ID_kh_tuan As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal Tuan_thu As Integer, ByVal ID_khoa As Integer)
-            mID_kh_tuan = ID_kh_tuan : mHoc_ky = Hoc_ky : mNam_hoc = Nam_hoc : mTuan_thu = Tuan_thu : mID_khoa = ID_khoa
+            mID_kh_tuan = ID_kh_tuan : mTuan_thu = Tuan_thu
             mNgay_tuan = Ngay_tuan()
             Dim plan As DataTable = DataAccess.GetDataTable("SELECT k.ID_kh_mon, k.ID_lop, k.ID_lop_gep, k.ID_mon, k.ID_cb, k.ID_phong, k.So_tiet_tuan," &
                 " k.Chia_cap_tiet, k.Loai_gio, k.Top_thu, k.Locked_kh, CASE WHEN k.Ca_hoc >= 0 THEN k.Ca_hoc WHEN l.Ca_hoc >= 0 THEN l.Ca_hoc ELSE 0 END AS ""Ca""," &
@@ -472,7 +471,7 @@ Namespace GarviLin.BLL.Business
             Dim dt As New DataTable
             dt.Columns.Add("Thu", GetType(String))
             dt.Columns.Add("CapTiet", GetType(String))
-            For Each w As DataRow In DataAccess.GetDataTable("SELECT Tuan_thu FROM tkbKeHoachTuan WHERE ID_kh = @p0 AND (Tuan_thu <= 26) = (@p1 = 1) ORDER BY Tuan_thu", ID_kh, Hoc_ky).Rows
+            For Each w As DataRow In New KeHoachTuan_BLL().Load_KeHoachTuanChiTiet_List(ID_kh, Hoc_ky).Rows
                 dt.Columns.Add("T" & w("Tuan_thu").ToString, GetType(Integer))
             Next
             For a As Integer = 0 To Ngay_tuan() - 1
@@ -493,7 +492,7 @@ Namespace GarviLin.BLL.Business
         Public Function Thongke_GioGiang_Tuan(ByVal ID_kh As Integer, ByVal Hoc_ky As Integer, ByVal ID_cb As Integer) As DataTable
             Dim dt As New DataTable
             dt.Columns.Add("Ho_ten", GetType(String))
-            For Each w As DataRow In DataAccess.GetDataTable("SELECT Tuan_thu FROM tkbKeHoachTuan WHERE ID_kh = @p0 AND (Tuan_thu <= 26) = (@p1 = 1) ORDER BY Tuan_thu", ID_kh, Hoc_ky).Rows
+            For Each w As DataRow In New KeHoachTuan_BLL().Load_KeHoachTuanChiTiet_List(ID_kh, Hoc_ky).Rows
                 dt.Columns.Add("T" & w("Tuan_thu").ToString, GetType(Integer))
             Next
             dt.Columns.Add("Tong", GetType(Integer))
