@@ -260,8 +260,9 @@ Partial Public Class frmKeHoachMonChiTietList
 #End Region
     Private Sub grdViewKHMon_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewKHMon.CurrentCellChanged
         Try
-            ' The chosen plan row's topic sessions and exam rooms, for the two save commands.
-            If grdViewKHMon.CurrentRow Is Nothing OrElse clsKHMon Is Nothing Then Exit Sub
+            ' The chosen plan row's topic sessions and exam rooms, for the two save commands. A
+            ' current row the view no longer holds (a row above it just deleted) is left alone.
+            If grdViewKHMon.CurrentRow Is Nothing OrElse clsKHMon Is Nothing OrElse grdViewKHMon.CurrentRow.Index >= CType(grdViewKHMon.DataSource, DataView).Count Then Exit Sub
             Dim id As Integer = CInt(CType(grdViewKHMon.DataSource, DataView)(grdViewKHMon.CurrentRow.Index)("ID_kh_mon"))
             If id = mID_kh_mon AndAlso grdViewKHMonChuyenDe.DataSource IsNot Nothing Then Exit Sub
             mID_kh_mon = id

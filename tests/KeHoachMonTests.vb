@@ -175,15 +175,18 @@ Public Class KeHoachMonTests
             f.grdViewKHMon.CurrentCell = cell
             Assert.Equal({"Giáo viện đã có được xếp kế hoạch ở lớp: L0" & Tag & "- Tên môn: Môn 0" & Tag}, Messages(Sub() cell.Value = gv(0)).Take(1))
 
-            ' Delete: a row in the timetable stays; its events are deleted on their own.
+            ' Delete: a row in the timetable stays, also when it is current below the deleted one;
+            ' its events are deleted on their own.
             DataAccess.ExecuteNonQuery("INSERT INTO tkbThoiKhoaBieu (ID_kh_tuan, Tuan_thu, ID_kh_mon, Buoi, ID_lop, ID_mon, Thu, Tu_tiet, So_tiet)" &
                 " SELECT w.ID_kh_tuan, w.Tuan_thu, k.ID_kh_mon, 0, k.ID_lop, k.ID_mon, 0, 1, 3 FROM tkbKeHoachMon k JOIN tkbKeHoachTuan w ON w.ID_kh = k.ID_kh AND w.Tuan_thu = 1 WHERE k.ID_kh_mon = @p0", b)
+            f.HeKhoaKhoaLop1.cmbID_khoa.SelectedValue = khoa(0)
             row(a)("Chon") = True
             row(b)("Chon") = True
+            f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(at(b)).Cells("Chon")
             Assert.Equal({"Bạn có chắc chắn muốn xóa kế hoạch môn hay không?", "Các kế hoạch môn: L1" & Tag & " - Môn 1" & Tag & " đã xếp TKB nên không thể xóa, vui lòng xóa TKB trước khi xóa kế hoạch môn!"},
                 Messages(Sub() f.cmdDelete_KeHoach.PerformClick(), DialogResult.Yes))
             Assert.Null(Get_("ID_kh_mon", a))
-            Assert.Equal(2, View(f).Count)
+            Assert.Equal({"L1" & Tag}, Rows(f, "Ten_lop"))
             Assert.Equal(1, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM htNhatKy WHERE Noi_dung LIKE @p0", "%L0" & Tag & "%")))
             Assert.Equal({"Bạn có chắc chắn muốn xóa TKB của môn hay không?", "Xóa TKB thành công!"}, Messages(Sub() f.cmdDelete_SK_KeHoach.PerformClick(), DialogResult.Yes))
             Assert.Equal(0, CInt(DataAccess.ExecuteScalar("SELECT count(*) FROM tkbThoiKhoaBieu WHERE ID_kh_mon = @p0", b)))
