@@ -41,8 +41,9 @@ Public Class frmChungChiAddMonHoc
     End Sub
 
     Private Sub frmChungChiAddMonHoc_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim Bg As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90)
-        e.Graphics.FillRectangle(Bg, 0, 0, Me.Width, Me.Height)
+        Using Bg As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90)
+            e.Graphics.FillRectangle(Bg, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub HeKhoaKhoaLop1_HeKhoaKhoaChuyenNganhLop_Selected_() Handles HeKhoaKhoaLop1.HeKhoaKhoaChuyenNganhLop_Selected_
@@ -156,6 +157,7 @@ Public Class frmChungChiAddMonHoc
 
             grdMonHocChungChi.EndEdit()
             Dim dv As DataView = CType(grdMonHocChungChi.DataSource, DataView)
+            If dv Is Nothing Then Exit Sub
             Dim clsLoai As New LoaiChungChiDanhSachMon_BLL
             For i As Integer = 0 To dv.Count - 1
                 ' This grid's Chon holds 1/0 (TrueValue "1"), unlike grdMonHoc's True/False, and
