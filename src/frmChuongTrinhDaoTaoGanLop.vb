@@ -42,8 +42,9 @@ Public Class frmChuongTrinhDaoTaoGanLop
         End Try
     End Sub
     Private Sub frmChuongTrinhDaoTaoGanLop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim lgBrush As Brush = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(lgBrush, 0, 0, Me.Width, Me.Height)
+        Using lgBrush As Brush = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(lgBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub chkAll1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAll1.CheckedChanged
