@@ -38,8 +38,9 @@ Public Class frmKeHoachMonChiTietChonMon
 
     Private Sub frmKeHoachMonChiTietChonMon_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' A 90-degree angle makes the gradient run from top to bottom across the whole form.
-        Dim objBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
-        e.Graphics.FillRectangle(objBrush, 0, 0, Me.Width, Me.Height)
+        Using objBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
+            e.Graphics.FillRectangle(objBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub frmKeHoachMonChiTietChonMon_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
