@@ -67,8 +67,9 @@ Public Class frmKeHoachMonChiTietCopy
 
 #Region "Event"
     Private Sub frmKeHoachMonChiTietCopy_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
-        Dim mpaint As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
-        e.Graphics.FillRectangle(mpaint, 0, 0, Me.Width, Me.Height)
+        Using mpaint As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
+            e.Graphics.FillRectangle(mpaint, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub cmdCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCopy.Click
