@@ -124,19 +124,19 @@ Partial Public Class frmKeHoachMonChiTietList
 
             'Loc theo ma mon
             If txtKy_hieu.Text <> "" Then
-                strKey = strKey & " And Ky_hieu Like '%" & txtKy_hieu.Text.Trim & "%'"
+                strKey = strKey & " And Ky_hieu Like '%" & txtKy_hieu.Text.Trim.Replace("'", "''") & "%'"
             End If
             'Loc theo hoc phan
             If txtHoc_phan.Text <> "" Then
-                strKey = strKey & " AND Ten_mon Like '%" & txtHoc_phan.Text.Trim & "%'"
+                strKey = strKey & " AND Ten_mon Like '%" & txtHoc_phan.Text.Trim.Replace("'", "''") & "%'"
             End If
             'Loc theo phong hoc
             If txtPhong_hoc.Text <> "" Then
-                strKey = strKey & " AND Ten_phong Like '%" & txtPhong_hoc.Text.Trim & "%'"
+                strKey = strKey & " AND Ten_phong Like '%" & txtPhong_hoc.Text.Trim.Replace("'", "''") & "%'"
             End If
             'Loc theo giao vien
             If txtGiao_vien.Text <> "" Then
-                strKey = strKey & " AND (Ho_ten Like '%" & txtGiao_vien.Text & "%' OR Ma_cb Like '%" & txtGiao_vien.Text & "%')"
+                strKey = strKey & " AND (Ho_ten Like '%" & txtGiao_vien.Text.Replace("'", "''") & "%' OR Ma_cb Like '%" & txtGiao_vien.Text.Replace("'", "''") & "%')"
             End If
             'Loc nhung lop chua hoan thanh
             If chkLoc_chua_hoan_thanh.Checked = True Then
@@ -172,7 +172,7 @@ Partial Public Class frmKeHoachMonChiTietList
             End If
             'Loc theo ten lop
             If txtTen_lop.Text.Trim <> "" Then
-                strKey = strKey & " AND( Ten_lop like '%" & txtTen_lop.Text & "%'  OR Ten_lop_gep like '%" & txtTen_lop.Text & "%')"
+                strKey = strKey & " AND( Ten_lop like '%" & txtTen_lop.Text.Replace("'", "''") & "%'  OR Ten_lop_gep like '%" & txtTen_lop.Text.Replace("'", "''") & "%')"
             End If
 
 
@@ -415,7 +415,7 @@ Partial Public Class frmKeHoachMonChiTietList
                     clsLopGepObj.Hoc_ky = cmbHoc_ky.SelectedIndex + 1
                     clsLopGepObj.Nam_hoc = cmbNam_hoc.Text
                     clsLopGepObj.ID_mon = dtgrdView.Item(i)("ID_mon")
-                    If clsLopGepObj.Ten_lop_gep.Contains(dtgrdView.Item(i)("Ten_lop")) = False Then
+                    If (";" & clsLopGepObj.Ten_lop_gep).Contains(";" & dtgrdView.Item(i)("Ten_lop").ToString & ";") = False Then
                         clsLopGepObj.Ten_lop_gep += dtgrdView.Item(i)("Ten_lop") + ";"
                     End If
                     clsLopGepObj.So_sv_lop_ghep += dtgrdView.Item(i)("So_sv")
