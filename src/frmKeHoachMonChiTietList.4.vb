@@ -114,6 +114,7 @@ Partial Public Class frmKeHoachMonChiTietList
     Private Sub frmKeHoachMonChiTiet_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim myBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -273,7 +274,7 @@ Partial Public Class frmKeHoachMonChiTietList
         frm.ShowDialog()
         If frm.OK = True Then
             ' This reloads only when the merge was confirmed.
-            LoadKeHoachMonToanTruong(cmbHoc_ky.SelectedIndex + 1, CStr(cmbNam_hoc.SelectedValue))
+            LoadKeHoachMonToanTruong(cmbHoc_ky.SelectedIndex + 1, cmbNam_hoc.Text)
         End If
         ' Re-running the term and year handler reloads the plan and reapplies the grid format
         ' whether or not the merge was confirmed.
@@ -327,41 +328,43 @@ Partial Public Class frmKeHoachMonChiTietList
     Private Sub cmdTachLopThucHanh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdTachLopThucHanh.Click
         ' Moving focus off the grid commits any pending cell edit before the view is handed over.
         cmbNam_hoc.Focus()
-        ThemNhomThucHanh()
+        If Not ThemNhomThucHanh() Then Exit Sub
         LoadKeHoachMonToanTruong(mHoc_ky, mNam_hoc)
         Thongbao("Tách nhóm thực hành thành công")
     End Sub
 
-    Private Sub ThemNhomThucHanh()
+    Private Function ThemNhomThucHanh() As Boolean
         Try
             Dim clsBll As New KeHoachMon_BLL
             Dim dv As DataView = CType(grdViewKHMon.DataSource, DataView)
             ' The view is passed as filtered on screen.
             clsBll.ThemNhomThucHanh(dv, gobjUser.UserName)
-
+            Return True
         Catch ex As Exception
             Thongbao(ex.Message)
+            Return False
         End Try
-    End Sub
+    End Function
 
     Private Sub cmdTachGiaiDoan_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdTachGiaiDoan.Click
         ' Moving focus off the grid commits any pending cell edit before the view is handed over.
         cmbNam_hoc.Focus()
-        TachGiaiDoan()
+        If Not TachGiaiDoan() Then Exit Sub
         LoadKeHoachMonToanTruong(mHoc_ky, mNam_hoc)
         Thongbao("Tách giao đoạn thành công")
     End Sub
 
-    Private Sub TachGiaiDoan()
+    Private Function TachGiaiDoan() As Boolean
         Try
             Dim clsBll As New KeHoachMon_BLL
             Dim dv As DataView = CType(grdViewKHMon.DataSource, DataView)
             clsBll.TachGiaiDoan(dv, gobjUser.UserName)
-
+            Return True
         Catch ex As Exception
             Thongbao(ex.Message)
+            Return False
         End Try
-    End Sub
+    End Function
 
     Private Sub cmdKeHoach_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdKeHoach.Click
     End Sub
