@@ -208,6 +208,9 @@ Partial Public Class frmKeHoachMonChiTietList
         Dim Loaigio As New DataGridViewComboBoxColumn
         With Loaigio
             .Name = "Ten_loai_gio"
+            .DataSource = LoaiGioTable
+            .DisplayMember = "Ten_loai_gio"
+            .ValueMember = "Ten_loai_gio"
             .HeaderText = "Loại giờ"
             .DataPropertyName = "Ten_loai_gio"
             .Visible = True
