@@ -309,7 +309,7 @@ Public Class frmKeHoachPhanGiaoVien
             ' Lưu kế hoạch giảng viên đối với từng lớp
             clsKeHoachMon.LuuKeHoachPhanGiangVien(dv, mID_kh, cmbHoc_ky.Text)
         Catch ex As Exception
-            Thongbao(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
+            Throw
         End Try
     End Sub
     Private Sub ThemKeHoachPhanGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal dsID_lop As String, ByVal dtKHMon As DataTable)
