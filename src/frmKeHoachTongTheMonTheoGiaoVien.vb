@@ -83,6 +83,7 @@ Public Class frmKeHoachTongTheMonTheoGiaoVien
         ' An angle of 90 degrees runs the gradient from top to bottom over the whole form.
         gr = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(gr, 0, 0, Me.Width, Me.Height)
+        gr.Dispose()
     End Sub
 #End Region
 
@@ -193,7 +194,7 @@ Public Class frmKeHoachTongTheMonTheoGiaoVien
                     ' Semester 2 takes its span from the Tuan_thu of the last row of dtKH_Tuan, so
                     ' that table must be non-empty and ordered by week. An empty table throws
                     ' here, and the error goes to the message box below.
-                    max_tuan = dtKH_Tuan.Rows(dtKH_Tuan.Rows.Count - 1).Item("Tuan_thu")
+                    max_tuan = CInt(dtKH_Tuan.Rows(dtKH_Tuan.Rows.Count - 1).Item("Tuan_thu")) - min_tuan
                 End If
                 ' One column per week, named T.(min_tuan+1) through T.(min_tuan+max_tuan); for
                 ' semester 1 that is T.1 to T.26. FormatFlexgrid and Set_Style reach the week
@@ -640,6 +641,7 @@ Public Class frmKeHoachTongTheMonTheoGiaoVien
         Try
             FillterKeHoachMonGiaoVien()
         Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
