@@ -68,6 +68,7 @@ Public Class frmKeHoachTongTheMonTheoPhongHoc
         ' An angle of 90 makes the gradient run top to bottom over the whole client area.
         Dim objBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90)
         e.Graphics.FillRectangle(objBrush, 0, 0, Me.Width, Me.Height)
+        objBrush.Dispose()
     End Sub
 #End Region
 
@@ -157,16 +158,16 @@ Public Class frmKeHoachTongTheMonTheoPhongHoc
             Dim boKLTDB As New KeHoachLop_BLL
             Dim dvKHLSDB As DataView = boKLTDB.Load_KeHoachLop_NamHoc_List(Nam_hoc).DefaultView
             If dtKeHoachPhongHoc.Rows.Count > 0 Then
-                ' Semester 1 covers weeks 1 to 26. Semester 2 starts at week 27 and adds as many
-                ' columns as the Tuan_thu of the last week-plan row. For example, a last Tuan_thu
-                ' of 40 gives columns T.27 to T.66. If the week plan is empty, Rows(-1) throws and
+                ' Semester 1 covers weeks 1 to 26. Semester 2 starts at week 27 and runs up to
+                ' the Tuan_thu of the last week-plan row. For example, a last Tuan_thu
+                ' of 40 gives columns T.27 to T.40. If the week plan is empty, Rows(-1) throws and
                 ' the Catch below reports it.
                 If Hoc_ky = 1 Then
                     vBatdau1 = 0
                     vSotuan = 26
                 Else
                     vBatdau1 = 26
-                    vSotuan = dtKLT.Rows(dtKLT.Rows.Count - 1)("Tuan_thu")
+                    vSotuan = dtKLT.Rows(dtKLT.Rows.Count - 1)("Tuan_thu") - 26
                 End If
                 For j As Integer = vBatdau1 To vBatdau1 + vSotuan - 1
                     ' No type is given, so these are String columns. Period counts are stored as
@@ -419,8 +420,8 @@ Public Class frmKeHoachTongTheMonTheoPhongHoc
             Dim gtr As Integer = 0
             Dim oCellStyle As C1.Win.C1FlexGrid.CellStyle
             For iRow = fg.Rows.Fixed To fg.Rows.Count - 1
-                ' Scanning starts at Cols.Fixed (6), so column 6 and the hidden field columns are
-                ' tested as well.
+                ' Scanning starts at Cols.Fixed (6), but only the week columns "T.n" can be
+                ' highlighted.
                 For icol = fg.Cols.Fixed To fg.Cols.Count - 1
                     Kieu_mon = 0
                     sThuChi = fg(iRow, icol).ToString
@@ -431,7 +432,7 @@ Public Class frmKeHoachTongTheMonTheoPhongHoc
                             Kieu_mon = fg(iRow, icol)
                         End If
                     End If
-                    If Kieu_mon > (tong_so_gio * 2) Then
+                    If Kieu_mon > (tong_so_gio * 2) AndAlso fg.Cols(icol).Name.StartsWith("T.") Then
                         oCellStyle = fg.Styles.Add("MyCellStyleSucCang")
                         oCellStyle.Font = New Font("Arial", 10, FontStyle.Bold)
                         oCellStyle.BackColor = Color.Red
