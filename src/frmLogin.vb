@@ -32,8 +32,9 @@ Public Class frmLogin
     Private Sub frmLogin_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim bgColor1 As Color = gBgColor1
         Dim bgColor2 As Color = gBgColor2
-        Dim brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), bgColor1, bgColor2, 90.0F)
-        e.Graphics.FillRectangle(brush, 0, 0, System.Convert.ToInt32(Me.Width), System.Convert.ToInt32(Me.Height))
+        Using brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), bgColor1, bgColor2, 90.0F)
+            e.Graphics.FillRectangle(brush, 0, 0, System.Convert.ToInt32(Me.Width), System.Convert.ToInt32(Me.Height))
+        End Using
     End Sub
 
     Private Sub frmLogin_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
