@@ -65,6 +65,7 @@ Public Class frmLopGepList
         ' at the bottom.
         brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
 
