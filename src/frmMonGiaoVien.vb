@@ -84,8 +84,9 @@ Public Class frmMonGiaoVien
 
     Private Sub frmPhanGiaoVien_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim formGraphics As System.Drawing.Graphics = e.Graphics
-        Dim myBrush As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
-        formGraphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        Using myBrush As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
+            formGraphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
