@@ -36,6 +36,7 @@ Public Class frmPhanGiaoVien
         mclsKHM = New KeHoachMon_BLL(Hoc_ky, Nam_hoc, 0, 0)
         fgLop.DataSource = mclsKHM.PhanBoGiaoVien().DefaultView
         FormatFlexGridLop()
+        HeKhoaKhoaLop1_HeKhoaKhoaChuyenNganhLop_Selected_()
     End Sub
     '***********************************************
     Private Sub frmPhanGiaoVien_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -65,6 +66,7 @@ Public Class frmPhanGiaoVien
     Private Sub frmPhanGiaoVien_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim Brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(Brush, 0, 0, Me.Width, Me.Height)
+        Brush.Dispose()
     End Sub
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
@@ -237,7 +239,7 @@ Public Class frmPhanGiaoVien
 
                 ' HitTest gives -1 when the press was outside a cell, so no drag starts from empty
                 ' space. A drag also starts only after the pointer leaves the pressed cell.
-                If dndMouseDownRow <> -1 And dndMouseDownCol <> -1 Then
+                If dndMouseDownRow > 0 And dndMouseDownCol <> -1 Then
                     If ht.Row = dndMouseDownRow And ht.Column = dndMouseDownCol Then
                         Exit Sub
                     End If
@@ -254,6 +256,7 @@ Public Class frmPhanGiaoVien
                     ' The "ID-name" string is only the drag payload, and fgLop_DragDrop never
                     ' reads it.
                     Me.DoDragDrop(ID_cb.ToString + "-" + Ho_ten.ToString, DragDropEffects.Copy)
+                    Drop = False
                 End If
             End If
         Catch ex As Exception
