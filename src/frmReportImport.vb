@@ -12,8 +12,9 @@ Public Class frmReportImport
     End Sub
 
     Private Sub frmReportImport_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim oBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
-        e.Graphics.FillRectangle(oBrush, 0, 0, Me.Width, Me.Height)
+        Using oBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
+            e.Graphics.FillRectangle(oBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
     
     Private Sub cmdOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOpenFile.Click
