@@ -67,8 +67,9 @@ Public Class frmThoiKhoaBieuGiaoVienHocKy
 
     Private Sub frmLapKeHoachNam_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' A 90-degree angle gives a top-to-bottom gradient over the whole form.
-        Dim br As Brush = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        Using br As Brush = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub cmdHienthiTKB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHienthiTKB.Click
