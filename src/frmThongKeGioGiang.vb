@@ -49,6 +49,7 @@ Public Class frmThongKeGioGiang
     Private Sub frmTimKiem_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim gbrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(gbrush, 0, 0, Me.Width, Me.Height)
+        gbrush.Dispose()
     End Sub
 
     Private Sub frmThongKeGioGiang_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
