@@ -8,8 +8,9 @@ Public Class frmUniSoftInfo
     Private Sub frmUniSoftInfo_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         ' Width and Height are the outer window size, so the vertical gradient covers the whole
         ' client area.
-        Dim backBrush As Brush = New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(backBrush, 0, 0, Me.Width, Me.Height)
+        Using backBrush As Brush = New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(backBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
 
