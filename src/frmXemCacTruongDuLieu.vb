@@ -18,8 +18,9 @@ Public Class frmXemCacTruongDuLieu
         End Try
     End Sub
     Private Sub frmMonHocList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim backBrush As Brush = New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(backBrush, 0, 0, Me.Width, Me.Height)
+        Using backBrush As Brush = New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(backBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
    
     ''' <summary>
