@@ -17,10 +17,7 @@ Module mdlEnumNConst
 
     Public Enum DatabaseType
         SQLExpress = 0
-        ''' <summary>
-        ''' Both members share 0, so a value of this type cannot tell them apart.
-        ''' </summary>
-        SQLServer = 0
+        SQLServer = 1
     End Enum
 
 End Module
