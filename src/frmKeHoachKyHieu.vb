@@ -40,6 +40,7 @@ Public Class frmKeHoachKyHieu
     Private Sub frmMonHocList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim lgBrush As New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(lgBrush, 0, 0, Me.Width, Me.Height)
+        lgBrush.Dispose()
     End Sub
 
 

@@ -38,6 +38,7 @@ Public Class frmLapKeHoachNamCreate
         Dim gBr As Drawing.Brush
         gBr = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(gBr, 0, 0, Me.Width, Me.Height)
+        gBr.Dispose()
     End Sub
 
     Private Sub cmdCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCreate.Click

@@ -34,6 +34,7 @@ Public Class frmLichNgoaiKhoaGiaoVien
         ' Fills the form with a vertical (90 degree) gradient from gBgColor1 to gBgColor2.
         Dim brush As Brush = New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
     Private Sub frmLichNgoaiKhoaLop_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

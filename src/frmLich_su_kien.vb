@@ -33,6 +33,7 @@ Public Class frmLich_su_kien
     Private Sub frmLich_su_kien_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     ''' <summary>The sessions with their slot in words ("" while unplaced).</summary>

@@ -32,6 +32,7 @@ Public Class frmPhanBoCaHoc
 
         br = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     Private Sub frmPhanBoCaHoc_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -35,6 +35,7 @@ Public Class frmReportView
     Private Sub frmReportView_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim oBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(oBrush, 0, 0, Me.Width, Me.Height)
+        oBrush.Dispose()
     End Sub
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click

@@ -29,6 +29,7 @@ Public Class frmTKB_GhepLop
     Private Sub frmTKB_GhepLop_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles Me.Paint
         Dim myBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 
     ''' <summary>As frmKeHoachMonChiTietList.TaoLopGhep: one subject, two rows or more, no class

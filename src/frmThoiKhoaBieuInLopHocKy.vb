@@ -17,6 +17,7 @@ Public Class frmThoiKhoaBieuInLopHocKy
     Private Sub frmThoiKhoaBieuInLopHocKy_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     ''' <summary>The chosen class's placed sessions of the term: subject, day, first period,

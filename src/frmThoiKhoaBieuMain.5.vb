@@ -205,6 +205,7 @@ Partial Public Class frmThoiKhoaBieuMain
     Private Sub frmThoiKhoaBieuMain_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     Private Sub frmThoiKhoaBieuMain_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -27,6 +27,7 @@ Public Class frmThongKeGioGiangGiaoVienTuan
     Private Sub frmThongKeGioGiangGiaoVienTuan_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExcel.Click

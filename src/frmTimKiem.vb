@@ -633,6 +633,7 @@ Public Class frmTimKiem
         ' top to gBgColor2 at the bottom.
         Dim br As Brush = New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90S)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     ''' <summary>
