@@ -68,7 +68,7 @@ Partial Public Class frmKeHoachMonChiTietList
           phanXet = 0 : so_lop = 0
           ndv.RowFilter = "1 = 1" 'Xóa điều kiện lọc kế hoach đào tạo cho từng chuyên ngành đào tạo 
           ' Theory rows (loai_gio = 1) set the class count and start the period sum.
-          ndv.RowFilter = "ID_mon = " & dtKeHoachMonLocThongKe.Rows(i)("ID_mon").ToString & " and ID_Chuyen_nganh = " & dtNganh.Rows(j)("ID_chuyen_nganh").ToString & " and loai_gio = 1 and Ten_lop like '%" & Me.txtTen_lop.Text.Trim & "%'"
+          ndv.RowFilter = "ID_mon = " & dtKeHoachMonLocThongKe.Rows(i)("ID_mon").ToString & " and ID_Chuyen_nganh = " & dtNganh.Rows(j)("ID_chuyen_nganh").ToString & " and loai_gio = 1 and Ten_lop like '%" & Me.txtTen_lop.Text.Trim.Replace("'", "''") & "%'"
           If ndv.Count > 0 Then
             phanXet = 0 : so_lop = ndv.Count
             For k As Integer = 0 To ndv.Count - 1
@@ -76,7 +76,7 @@ Partial Public Class frmKeHoachMonChiTietList
             Next
           End If
           ndv.RowFilter = "1 = 1" 'Xóa điều kiện lọc kế hoach đào tạo cho từng chuyên ngành đào tạo 
-          ndv.RowFilter = "ID_mon = " & dtKeHoachMonLocThongKe.Rows(i)("ID_mon").ToString & " and ID_Chuyen_nganh = " & dtNganh.Rows(j)("ID_chuyen_nganh").ToString & " and loai_gio = 2 and Ten_lop like '%" & Me.txtTen_lop.Text.Trim & "%'"
+          ndv.RowFilter = "ID_mon = " & dtKeHoachMonLocThongKe.Rows(i)("ID_mon").ToString & " and ID_Chuyen_nganh = " & dtNganh.Rows(j)("ID_chuyen_nganh").ToString & " and loai_gio = 2 and Ten_lop like '%" & Me.txtTen_lop.Text.Trim.Replace("'", "''") & "%'"
           ' Practical periods are added only when theory rows exist. With no theory rows, the
           ' class count is the practical count and the periods stay 0. Example: two theory rows of
           ' 30 and two practical rows of 15 give 90 periods, 2 classes, 180 in total.
