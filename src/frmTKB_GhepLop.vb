@@ -48,7 +48,7 @@ Public Class frmTKB_GhepLop
             End If
             Dim obj As New LopGep With {.Hoc_ky = mHoc_ky, .Nam_hoc = mNam_hoc, .ID_mon = CInt(rows(0)("ID_mon"))}
             For Each r As DataRowView In rows
-                If Not obj.Ten_lop_gep.Contains(r("Ten_lop").ToString) Then obj.Ten_lop_gep &= r("Ten_lop").ToString & ";"
+                If Not (";" & obj.Ten_lop_gep).Contains(";" & r("Ten_lop").ToString & ";") Then obj.Ten_lop_gep &= r("Ten_lop").ToString & ";"
                 obj.So_sv_lop_ghep += CInt(r("So_sv"))
             Next
             obj.Ten_lop_gep = obj.Ten_lop_gep.TrimEnd(";"c) & "(" & rows(0)("Ky_hieu").ToString & ")"
