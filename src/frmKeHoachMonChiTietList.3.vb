@@ -473,7 +473,7 @@ Partial Public Class frmKeHoachMonChiTietList
 
 #Region "Update Function"
 
-    Private Sub LuuKeHoachMon()
+    Private Function LuuKeHoachMon() As Boolean
         Try
             Dim clsKHMonObj As New KeHoachMon_BLL
             Dim dtgrdView As DataView = CType(grdViewKHMon.DataSource, DataView)
@@ -484,10 +484,12 @@ Partial Public Class frmKeHoachMonChiTietList
                 strKT += vbCrLf & " đã xếp TKB chi tiết, vui lòng kiểm tra lại trước khi điều chỉnh?"
                 Thongbao(strKT, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
+            Return True
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            Return False
         End Try
-    End Sub
+    End Function
 
 #End Region
 

@@ -234,7 +234,7 @@ Partial Public Class frmKeHoachMonChiTietList
                 If strMsg <> "" Then
                     If Thongbao(strMsg + " bạn có muốn tiếp tục lưu hay không?", MsgBoxStyle.Critical + MsgBoxStyle.YesNo, _
                "Thông báo") = MsgBoxResult.Yes Then
-                        LuuKeHoachMon()
+                        If Not LuuKeHoachMon() Then Exit Sub
                         ' The reload uses the term and year stored by the last combo change, not
                         ' the current combo text.
                         LoadKeHoachMonToanTruong(mHoc_ky, mNam_hoc)
@@ -242,12 +242,12 @@ Partial Public Class frmKeHoachMonChiTietList
                     End If
 
                 Else
-                    LuuKeHoachMon()
+                    If Not LuuKeHoachMon() Then Exit Sub
                     LoadKeHoachMonToanTruong(mHoc_ky, mNam_hoc)
                     Thongbao("Lưu kế hoạch thành công")
                 End If
             Else
-                LuuKeHoachMon()
+                If Not LuuKeHoachMon() Then Exit Sub
                 LoadKeHoachMonToanTruong(mHoc_ky, mNam_hoc)
                 Thongbao("Lưu kế hoạch thành công")
             End If
