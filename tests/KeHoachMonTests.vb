@@ -89,6 +89,9 @@ Public Class KeHoachMonTests
             f.txtHoc_phan.Text = "Môn 1"
             Assert.Equal({"L1" & Tag}, Rows(f, "Ten_lop"))
             Assert.Equal("45", f.lblTong_so_tiet_ctdt.Text)
+            ' An apostrophe is searched for, not read as the filter's quote.
+            Assert.Empty(Messages(Sub() f.txtHoc_phan.Text = "Môn 1'"))
+            Assert.Empty(Rows(f, "Ten_lop"))
             f.txtHoc_phan.Text = ""
             f.txtTu_tuan.Text = "12"
             Assert.Equal({"L1" & Tag}, Rows(f, "Ten_lop"))
@@ -237,6 +240,8 @@ Public Class KeHoachMonTests
     <Fact>
     Public Sub J23_MergesClassesListsAndDeletesTheMerge()
         Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(1, 0, 1, 30, 3, 1, 10), c As Integer = Plan(1, 1, 1, 30, 3, 1, 10)
+        ' The first class's name holds the second's whole.
+        DataAccess.ExecuteNonQuery("UPDATE svLop SET Ten_lop = @p0 WHERE ID_lop = @p1", "AL1" & Tag, lop(0))
         Using main As New frmMain
             Dim f As frmKeHoachMonChiTietList = Open(main)
             Dim seen As List(Of String) = Nothing
@@ -251,7 +256,7 @@ Public Class KeHoachMonTests
             Row(f, b)("Chon") = True
             WithDialog(Of frmTKB_GhepLop)(Sub(d) seen = Messages(Sub() d.cmdSave.PerformClick()), Sub() f.cmdGopLop.PerformClick())
             Assert.Equal({"Đã tạo lớp ghép thành công !"}, seen)
-            Dim name As String = "L0" & Tag & ";L1" & Tag & "(M0" & Tag & ")"
+            Dim name As String = "AL1" & Tag & ";L1" & Tag & "(M0" & Tag & ")"
             Assert.Equal({name, name, ""}, {a, b, c}.Select(Function(k) Row(f, k)("Ten_lop_gep").ToString))
 
             f.cmdGopLopList.PerformClick()

@@ -99,6 +99,12 @@ Public Class PhanGiaoVienTests
             f.cmbCa_hoc.SelectedIndex = -1
             picker.cmbID_he.SelectedValue = he(0)
             Assert.Equal({L0M0, L0M1}, Rows(fg))
+            ' Another term and back keeps the choice.
+            Assert.Empty(Messages(Sub()
+                                      f.cmbHoc_ky.SelectedIndex = 1
+                                      f.cmbHoc_ky.SelectedIndex = 0
+                                  End Sub))
+            Assert.Equal({L0M0, L0M1}, Rows(fg))
 
             ' Drag GV1 onto L0×M1's lecturer cell: press on GV1's name, move to the next cell (the
             ' form starts the drag there), and inside the drag drop on the row and let go.
