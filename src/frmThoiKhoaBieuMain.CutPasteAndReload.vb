@@ -31,47 +31,47 @@ Partial Public Class frmThoiKhoaBieuMain
 #Region "Function (Cut Paste)"
     Private Sub Cut_Cell(ByVal fg As C1.Win.C1FlexGrid.C1FlexGrid)
         Try
-            Dim ID_tkb As Integer
+            Dim STT As Integer
             Dim temp As String()
-            Dim ID_mon, ID_lop As Integer
+            Dim Thu, Nhom As Integer
 
             Select Case rptType
                 Case EnumNConst.REPORT_TYPE.THEO_GIAOVIEN
                     ' Any earlier cut is cleared before a new one starts, so only one cell carries
                     ' the chosen style.
                     If (src.Row <> -1) And (src.Col <> -1) Then Clear_move(fgGiaoVien)
-                    ID_tkb = CInt(fg.Item(fg.RowSel, "STT"))
-                    ' Slot columns are named "mon.lop", so "12.3" gives ID_mon 12 and ID_lop 3. A
+                    STT = CInt(fg.Item(fg.RowSel, "STT"))
+                    ' Slot columns are named "Thu.Nhom", so "2.1" gives Thu 2 and Nhom 1. A
                     ' column name without a dot throws here, and the exception goes to the caller.
                     temp = fg.Cols(fg.ColSel).Name.Split(CChar("."))
-                    ID_mon = CInt(temp(0))
-                    ID_lop = CInt(temp(1))
+                    Thu = CInt(temp(0))
+                    Nhom = CInt(temp(1))
                     'dd-mm lop he da chot dang ky ko cho di chuyen
-                    If us4.Loai_sk_gv(ID_tkb, ID_mon, ID_lop) Then
+                    If us4.Loai_sk_gv(STT, Thu, Nhom) Then
                         Exit Sub
                     End If
                     src = New EnumNConst.my_Cell(fg.RowSel, fg.ColSel, False)
                     Set_Cell(fgGiaoVien, src.Row, src.Col, 2)
                 Case EnumNConst.REPORT_TYPE.THEO_LOP
                     If (src.Row <> -1) And (src.Col <> -1) Then Clear_move(fgLop)
-                    ID_tkb = CInt(fg.Item(fg.RowSel, "STT"))
+                    STT = CInt(fg.Item(fg.RowSel, "STT"))
                     temp = fg.Cols(fg.ColSel).Name.Split(CChar("."))
-                    ID_mon = CInt(temp(0))
-                    ID_lop = CInt(temp(1))
+                    Thu = CInt(temp(0))
+                    Nhom = CInt(temp(1))
                     'dd-mm lop he da chot dang ky ko cho di chuyen
-                    If us4.Loai_sk_lop(ID_tkb, ID_mon, ID_lop) Then
+                    If us4.Loai_sk_lop(STT, Thu, Nhom) Then
                         Exit Sub
                     End If
                     src = New EnumNConst.my_Cell(fg.RowSel, fg.ColSel, False)
                     Set_Cell(fgLop, src.Row, src.Col, 2)
                 Case EnumNConst.REPORT_TYPE.THEO_PHONG
                     If (src.Row <> -1) And (src.Col <> -1) Then Clear_move(fgPhong)
-                    ID_tkb = CInt(fg.Item(fg.RowSel, "STT"))
+                    STT = CInt(fg.Item(fg.RowSel, "STT"))
                     temp = fg.Cols(fg.ColSel).Name.Split(CChar("."))
-                    ID_mon = CInt(temp(0))
-                    ID_lop = CInt(temp(1))
+                    Thu = CInt(temp(0))
+                    Nhom = CInt(temp(1))
                     'dd-mm lop he da chot dang ky ko cho di chuyen
-                    If us4.Loai_sk_phong(ID_tkb, ID_mon, ID_lop) Then
+                    If us4.Loai_sk_phong(STT, Thu, Nhom) Then
                         Exit Sub
                     End If
                     src = New EnumNConst.my_Cell(fg.RowSel, fg.ColSel, False)
@@ -93,25 +93,25 @@ Partial Public Class frmThoiKhoaBieuMain
         If fg.ColSel = src.Col Then Exit Sub
         Try
             Dim temp As String()
-            Dim src_ID_mon, src_ID_lop, dest_ID_mon, dest_ID_lop As Integer
+            Dim src_Thu, src_Nhom, dest_Thu, dest_Nhom As Integer
             Dim tmp_item As Object
-            Dim src_id_tkb As String
+            Dim src_STT As String
             Select Case rptType
                 Case EnumNConst.REPORT_TYPE.THEO_GIAOVIEN
-                    'Lay ra id tkb cua su kien cung
-                    src_id_tkb = fg.Item(src.Row, "STT").ToString
-                    'Lay ID_mon va ID_lop cua o dich
+                    'Lay ra STT cua su kien cung
+                    src_STT = fg.Item(src.Row, "STT").ToString
+                    'Lay Thu va Nhom cua o dich
                     temp = fg.Cols(fg.ColSel).Name.Split(CChar("."))
-                    dest_ID_mon = CInt(temp(0))
-                    dest_ID_lop = CInt(temp(1))
+                    dest_Thu = CInt(temp(0))
+                    dest_Nhom = CInt(temp(1))
 
                     temp = fg.Cols(src.Col).Name.Split(CChar("."))
-                    src_ID_mon = CInt(temp(0))
-                    src_ID_lop = CInt(temp(1))
+                    src_Thu = CInt(temp(0))
+                    src_Nhom = CInt(temp(1))
 
                     ' The grid cells are swapped only after the business layer accepts the move,
                     ' so on False the display is left untouched.
-                    If us4.Move_gv(CInt(src_id_tkb), src_ID_mon, src_ID_lop, dest_ID_mon, dest_ID_lop) Then
+                    If us4.Move_gv(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
                         'saoLuu tmep theo thu tu o dich truoc
                         tmp_item = fg.Item(src.Row, src.Col)
                         'ghi de o nguon
@@ -126,18 +126,18 @@ Partial Public Class frmThoiKhoaBieuMain
                     ' and end the pending cut.
                     Clear_move(fgGiaoVien)
                 Case EnumNConst.REPORT_TYPE.THEO_LOP
-                    'Lay ra id tkb cua su kien cung
-                    src_id_tkb = fg.Item(src.Row, "STT").ToString
-                    'Lay ID_mon va ID_lop cua o dich
+                    'Lay ra STT cua su kien cung
+                    src_STT = fg.Item(src.Row, "STT").ToString
+                    'Lay Thu va Nhom cua o dich
                     temp = fg.Cols(fg.ColSel).Name.Split(CChar("."))
-                    dest_ID_mon = CInt(temp(0))
-                    dest_ID_lop = CInt(temp(1))
+                    dest_Thu = CInt(temp(0))
+                    dest_Nhom = CInt(temp(1))
 
                     temp = fg.Cols(src.Col).Name.Split(CChar("."))
-                    src_ID_mon = CInt(temp(0))
-                    src_ID_lop = CInt(temp(1))
+                    src_Thu = CInt(temp(0))
+                    src_Nhom = CInt(temp(1))
 
-                    If us4.Move_lp(CInt(src_id_tkb), src_ID_mon, src_ID_lop, dest_ID_mon, dest_ID_lop) Then
+                    If us4.Move_lp(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
                         'saoLuu tmep theo thu tu o dich truoc
                         tmp_item = fg.Item(src.Row, src.Col)
                         'ghi de o nguon
@@ -150,18 +150,18 @@ Partial Public Class frmThoiKhoaBieuMain
                     End If
                     Clear_move(fgLop)
                 Case EnumNConst.REPORT_TYPE.THEO_PHONG
-                    'Lay ra id tkb cua su kien cung
-                    src_id_tkb = fg.Item(src.Row, "STT").ToString
-                    'Lay ID_mon va ID_lop cua o dich
+                    'Lay ra STT cua su kien cung
+                    src_STT = fg.Item(src.Row, "STT").ToString
+                    'Lay Thu va Nhom cua o dich
                     temp = fg.Cols(fg.ColSel).Name.Split(CChar("."))
-                    dest_ID_mon = CInt(temp(0))
-                    dest_ID_lop = CInt(temp(1))
+                    dest_Thu = CInt(temp(0))
+                    dest_Nhom = CInt(temp(1))
 
                     temp = fg.Cols(src.Col).Name.Split(CChar("."))
-                    src_ID_mon = CInt(temp(0))
-                    src_ID_lop = CInt(temp(1))
+                    src_Thu = CInt(temp(0))
+                    src_Nhom = CInt(temp(1))
 
-                    If us4.Move_ph(CInt(src_id_tkb), src_ID_mon, src_ID_lop, dest_ID_mon, dest_ID_lop) Then
+                    If us4.Move_ph(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
                         'saoLuu tmep theo thu tu o dich truoc
                         tmp_item = fg.Item(src.Row, src.Col)
                         'ghi de o nguon

@@ -174,7 +174,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Shared Function Ten_ca(ByVal Ca As Integer) As String
-            Return {"Sáng", "Chiều", "Tối"}(Math.Max(0, Math.Min(2, Ca)))
+            Return {"Sáng", "Chiều", "Tối"}(Math.Max(0, Math.Min(So_ca_ngay - 1, Ca)))
         End Function
 
         ''' <summary>Lecturer rows (STT = ID_cb) over every slot of the day, of department ID_bm and
@@ -273,8 +273,7 @@ Namespace GarviLin.BLL.Business
         ''' it had in the previous week when that is free, else at the first free slot of its shift,
         ''' spreading a plan row's sessions over different days where it can.</summary>
         Public Sub Algo(ByVal dsID_lop As String, ByVal us_truoc As Scheduling_BLL)
-            Dim lops As HashSet(Of Integer) = Lop_IDs(dsID_lop)
-            For Each s As DataRow In SK_lop(lops)
+            For Each s As DataRow In SK_lop(Lop_IDs(dsID_lop))
                 If Da_xep(s) Then Continue For
                 Dim unit As List(Of DataRow) = Nhom_cua(s)
                 If us_truoc IsNot Nothing AndAlso us_truoc.mSK.Columns.Contains("Nhom_gep") Then
@@ -293,8 +292,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>MELVOZA: a plan row's sessions of the week on one day, in consecutive period
         ''' groups of the shift when they fit; otherwise placed one by one.</summary>
         Public Sub Algo_VDHT(ByVal dsID_lop As String)
-            Dim lops As HashSet(Of Integer) = Lop_IDs(dsID_lop)
-            For Each s As DataRow In SK_lop(lops)
+            For Each s As DataRow In SK_lop(Lop_IDs(dsID_lop))
                 If Da_xep(s) Then Continue For
                 Dim units As List(Of List(Of DataRow)) = mSK.Select("ID_kh_mon = " & s("ID_kh_mon").ToString & " AND Thu < 0", "Buoi").Select(Function(r) Nhom_cua(r)).ToList
                 Dim ca As Integer = CInt(s("Ca")), done As Boolean = False
@@ -367,26 +365,26 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>Swaps what the row (ID in column col) has at the two slots; False when a
         ''' session would change shift or meet its class, lecturer or room there.</summary>
-        Private Function Doi_cho(ByVal col As String, ByVal ID As Integer, ByVal a1 As Integer, ByVal b1 As Integer, ByVal a2 As Integer, ByVal b2 As Integer) As Boolean
-            Dim u1 As List(Of DataRow) = O(col, ID, a1, b1), u2 As List(Of DataRow) = O(col, ID, a2, b2)
+        Private Function Doi_cho(ByVal col As String, ByVal ID As Integer, ByVal Thu1 As Integer, ByVal Nhom1 As Integer, ByVal Thu2 As Integer, ByVal Nhom2 As Integer) As Boolean
+            Dim u1 As List(Of DataRow) = O(col, ID, Thu1, Nhom1), u2 As List(Of DataRow) = O(col, ID, Thu2, Nhom2)
             Dim both As New List(Of DataRow)(u1.Union(u2))
-            If Not (Trong_nhom(u1, a2, b2, both) AndAlso Trong_nhom(u2, a1, b1, both)) Then Return False
-            Dat(u1, a2, b2)
-            Dat(u2, a1, b1)
+            If Not (Trong_nhom(u1, Thu2, Nhom2, both) AndAlso Trong_nhom(u2, Thu1, Nhom1, both)) Then Return False
+            Dat(u1, Thu2, Nhom2)
+            Dat(u2, Thu1, Nhom1)
             Return True
         End Function
 
-        Public Function Move_lp(ByVal ID_tkb As Integer, ByVal a1 As Integer, ByVal b1 As Integer, ByVal a2 As Integer, ByVal b2 As Integer) As Boolean
-            Dim ca As Integer = ID_tkb Mod 10
-            Return Doi_cho("ID_lop", ID_tkb \ 10, a1, ca * So_nhom_tiet_ca + b1, a2, ca * So_nhom_tiet_ca + b2)
+        Public Function Move_lp(ByVal STT As Integer, ByVal Thu1 As Integer, ByVal Nhom1 As Integer, ByVal Thu2 As Integer, ByVal Nhom2 As Integer) As Boolean
+            Dim ca As Integer = STT Mod 10
+            Return Doi_cho("ID_lop", STT \ 10, Thu1, ca * So_nhom_tiet_ca + Nhom1, Thu2, ca * So_nhom_tiet_ca + Nhom2)
         End Function
 
-        Public Function Move_gv(ByVal ID_tkb As Integer, ByVal a1 As Integer, ByVal b1 As Integer, ByVal a2 As Integer, ByVal b2 As Integer) As Boolean
-            Return Doi_cho("ID_cb", ID_tkb, a1, b1, a2, b2)
+        Public Function Move_gv(ByVal STT As Integer, ByVal Thu1 As Integer, ByVal Nhom1 As Integer, ByVal Thu2 As Integer, ByVal Nhom2 As Integer) As Boolean
+            Return Doi_cho("ID_cb", STT, Thu1, Nhom1, Thu2, Nhom2)
         End Function
 
-        Public Function Move_ph(ByVal ID_tkb As Integer, ByVal a1 As Integer, ByVal b1 As Integer, ByVal a2 As Integer, ByVal b2 As Integer) As Boolean
-            Return Doi_cho("ID_phong", ID_tkb, a1, b1, a2, b2)
+        Public Function Move_ph(ByVal STT As Integer, ByVal Thu1 As Integer, ByVal Nhom1 As Integer, ByVal Thu2 As Integer, ByVal Nhom2 As Integer) As Boolean
+            Return Doi_cho("ID_phong", STT, Thu1, Nhom1, Thu2, Nhom2)
         End Function
 
         ''' <summary>True when a session at the slot belongs to a locked plan row (may not move).</summary>
@@ -394,16 +392,16 @@ Namespace GarviLin.BLL.Business
             Return O(col, ID, Thu, Nhom).Any(Function(r) CBool(r("Locked_kh")))
         End Function
 
-        Public Function Loai_sk_lop(ByVal ID_tkb As Integer, ByVal a As Integer, ByVal b As Integer) As Boolean
-            Return Khoa("ID_lop", ID_tkb \ 10, a, (ID_tkb Mod 10) * So_nhom_tiet_ca + b)
+        Public Function Loai_sk_lop(ByVal STT As Integer, ByVal Thu As Integer, ByVal Nhom As Integer) As Boolean
+            Return Khoa("ID_lop", STT \ 10, Thu, (STT Mod 10) * So_nhom_tiet_ca + Nhom)
         End Function
 
-        Public Function Loai_sk_gv(ByVal ID_tkb As Integer, ByVal a As Integer, ByVal b As Integer) As Boolean
-            Return Khoa("ID_cb", ID_tkb, a, b)
+        Public Function Loai_sk_gv(ByVal STT As Integer, ByVal Thu As Integer, ByVal Nhom As Integer) As Boolean
+            Return Khoa("ID_cb", STT, Thu, Nhom)
         End Function
 
-        Public Function Loai_sk_phong(ByVal ID_tkb As Integer, ByVal a As Integer, ByVal b As Integer) As Boolean
-            Return Khoa("ID_phong", ID_tkb, a, b)
+        Public Function Loai_sk_phong(ByVal STT As Integer, ByVal Thu As Integer, ByVal Nhom As Integer) As Boolean
+            Return Khoa("ID_phong", STT, Thu, Nhom)
         End Function
 #End Region
 
