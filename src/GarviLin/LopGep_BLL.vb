@@ -14,7 +14,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>Stores the merged class; returns its new ID_lop_gep.</summary>
         Public Function Insert_LopGep(ByVal obj As LopGep) As Integer
             Return CInt(DataAccess.ExecuteScalar("INSERT INTO tkbLopGep (Hoc_ky, Nam_hoc, ID_mon, Ten_lop_gep, So_sv_lop_ghep) VALUES (@p0, @p1, @p2, @p3, @p4) RETURNING ID_lop_gep",
-                obj.Hoc_ky, obj.Nam_hoc, obj.ID_mon, obj.Ten_lop_gep, CInt(obj.So_sv_lop_ghep)))
+                obj.Hoc_ky, obj.Nam_hoc, obj.ID_mon, obj.Ten_lop_gep, obj.So_sv_lop_ghep))
         End Function
 
         Public Sub Delete_LopGepChiTiet(ByVal ID_lop_gep As Integer, ByVal ID_lop As Object)
