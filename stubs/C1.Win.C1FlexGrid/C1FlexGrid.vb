@@ -112,15 +112,15 @@ Namespace C1.Win.C1FlexGrid
                 If dv IsNot Nothing Then RemoveHandler dv.ListChanged, AddressOf ListChanged
                 _src = value
                 dv = If(TypeOf value Is DataTable, DirectCast(value, DataTable).DefaultView, TryCast(value, DataView))
-                Dim nf As Integer = If(dv Is Nothing, _rows.F, Math.Max(1, _rows.F)), cf As Integer = _cols.F
-                _rows.L.Clear() : _cols.L.Clear() : _rows.F = 0 : _cols.F = 0
-                _rows.Count = nf : _rows.F = nf
-                _cols.Count = cf : _cols.F = cf
+                Dim nf As Integer = If(dv Is Nothing, _rows.FixedCount, Math.Max(1, _rows.FixedCount)), cf As Integer = _cols.FixedCount
+                _rows.Items.Clear() : _cols.Items.Clear() : _rows.FixedCount = 0 : _cols.FixedCount = 0
+                _rows.Count = nf : _rows.FixedCount = nf
+                _cols.Count = cf : _cols.FixedCount = cf
                 If dv IsNot Nothing Then
                     For Each dc As DataColumn In dv.Table.Columns
                         Dim c As Column = _cols.Make()
                         c.Field = dc : c.Name = dc.ColumnName : c.Caption = dc.ColumnName
-                        _cols.L.Add(c)
+                        _cols.Items.Add(c)
                     Next
                     _rows.Count = nf + dv.Count
                     AddHandler dv.ListChanged, AddressOf ListChanged
@@ -135,7 +135,7 @@ Namespace C1.Win.C1FlexGrid
         ' unbound values and styles already on a grid row stay with that row position.
         Private Sub ListChanged(sender As Object, e As ListChangedEventArgs)
             If e.ListChangedType <> ListChangedType.ItemChanged Then
-                _rows.Count = _rows.F + dv.Count
+                _rows.Count = _rows.FixedCount + dv.Count
                 If _row >= _rows.Count OrElse _rowSel >= _rows.Count Then SetSel(-1, -1, -1, -1)
             End If
             Invalidate()
@@ -148,8 +148,8 @@ Namespace C1.Win.C1FlexGrid
             Get
                 Dim c As Column = _cols(col), r As Row = _rows(row)
                 If c.Field IsNot Nothing Then
-                    If row = 0 AndAlso _rows.F > 0 Then Return c.Caption
-                    If row >= _rows.F Then Return dv(row - _rows.F).Row(c.Field)
+                    If row = 0 AndAlso _rows.FixedCount > 0 Then Return c.Caption
+                    If row >= _rows.FixedCount Then Return dv(row - _rows.FixedCount).Row(c.Field)
                 End If
                 Dim v As Object = Nothing
                 r.Cells.TryGetValue(c, v)
@@ -157,10 +157,10 @@ Namespace C1.Win.C1FlexGrid
             End Get
             Set(value As Object)
                 Dim c As Column = _cols(col), r As Row = _rows(row)
-                If c.Field IsNot Nothing AndAlso row = 0 AndAlso _rows.F > 0 Then
+                If c.Field IsNot Nothing AndAlso row = 0 AndAlso _rows.FixedCount > 0 Then
                     c.Caption = If(value Is Nothing, "", value.ToString())
-                ElseIf c.Field IsNot Nothing AndAlso row >= _rows.F Then
-                    dv(row - _rows.F).Row(c.Field) = If(value, DBNull.Value)
+                ElseIf c.Field IsNot Nothing AndAlso row >= _rows.FixedCount Then
+                    dv(row - _rows.FixedCount).Row(c.Field) = If(value, DBNull.Value)
                 Else
                     r.Cells(c) = value
                 End If
@@ -209,7 +209,7 @@ Namespace C1.Win.C1FlexGrid
         ' Style layers of a cell, lowest first: Normal, Fixed (fixed cells), column, row, cell.
         Private Function Layers(r As Integer, c As Integer) As List(Of CellStyle)
             Dim l As New List(Of CellStyle) From {_styles.Normal}
-            If r < _rows.F OrElse c < _cols.F Then l.Add(_styles.Fixed)
+            If r < _rows.FixedCount OrElse c < _cols.FixedCount Then l.Add(_styles.Fixed)
             l.Add(_cols(c).Style) : l.Add(_rows(r).Style) : l.Add(GetCellStyle(r, c))
             l.RemoveAll(Function(s) s Is Nothing)
             Return l
@@ -218,7 +218,7 @@ Namespace C1.Win.C1FlexGrid
         Private Shared Function Eff(l As List(Of CellStyle), key As String) As Object
             Dim v As Object = Nothing
             For i As Integer = l.Count - 1 To 0 Step -1
-                If l(i).V.TryGetValue(key, v) Then Return v
+                If l(i).Values.TryGetValue(key, v) Then Return v
             Next
             Return Nothing
         End Function
@@ -274,7 +274,7 @@ Namespace C1.Win.C1FlexGrid
         Public Function HitTest(x As Integer, y As Integer) As HitTestInfo
             DoLayout()
             If x < 0 OrElse y < 0 OrElse x >= viewW OrElse y >= viewH Then Return New HitTestInfo(-1, -1)
-            Return New HitTestInfo(Find(rTop, rH, y, fixH, _rows.F), Find(cLeft, cW, x, fixW, _cols.F))
+            Return New HitTestInfo(Find(rTop, rH, y, fixH, _rows.FixedCount), Find(cLeft, cW, x, fixW, _cols.FixedCount))
         End Function
 
         Private Shared Function Find(pos() As Integer, size() As Integer, p As Integer, fixSize As Integer, nFixed As Integer) As Integer
@@ -293,11 +293,11 @@ Namespace C1.Win.C1FlexGrid
             fixH = 0 : fixW = 0
             For i As Integer = 0 To nr - 1
                 rH(i) = Math.Max(0, _rows(i).Size())
-                If i < _rows.F Then fixH += rH(i) Else contH += rH(i)
+                If i < _rows.FixedCount Then fixH += rH(i) Else contH += rH(i)
             Next
             For i As Integer = 0 To nc - 1
                 cW(i) = Math.Max(0, _cols(i).Size())
-                If i < _cols.F Then fixW += cW(i) Else contW += cW(i)
+                If i < _cols.FixedCount Then fixW += cW(i) Else contW += cW(i)
             Next
             Dim w As Integer = ClientSize.Width, h As Integer = ClientSize.Height
             Dim bw As Integer = SystemInformation.VerticalScrollBarWidth, bh As Integer = SystemInformation.HorizontalScrollBarHeight
@@ -311,10 +311,10 @@ Namespace C1.Win.C1FlexGrid
             SetBar(hs, needH, contW, viewW - fixW, New Rectangle(0, viewH, viewW, bh))
             Dim y As Integer = fixH - vs.Value, x As Integer = fixW - hs.Value, fy As Integer = 0, fx As Integer = 0
             For i As Integer = 0 To nr - 1
-                If i < _rows.F Then rTop(i) = fy : fy += rH(i) Else rTop(i) = y : y += rH(i)
+                If i < _rows.FixedCount Then rTop(i) = fy : fy += rH(i) Else rTop(i) = y : y += rH(i)
             Next
             For i As Integer = 0 To nc - 1
-                If i < _cols.F Then cLeft(i) = fx : fx += cW(i) Else cLeft(i) = x : x += cW(i)
+                If i < _cols.FixedCount Then cLeft(i) = fx : fx += cW(i) Else cLeft(i) = x : x += cW(i)
             Next
         End Sub
 
@@ -332,11 +332,11 @@ Namespace C1.Win.C1FlexGrid
 
         Private Sub EnsureVisible(r As Integer, c As Integer)
             DoLayout()
-            If vs.Visible AndAlso r >= _rows.F Then
+            If vs.Visible AndAlso r >= _rows.FixedCount Then
                 If rTop(r) < fixH Then vs.Value = Math.Max(0, vs.Value - (fixH - rTop(r)))
                 If rTop(r) + rH(r) > viewH Then vs.Value = Math.Min(vs.Maximum - vs.LargeChange + 1, vs.Value + rTop(r) + rH(r) - viewH)
             End If
-            If hs.Visible AndAlso c >= _cols.F Then
+            If hs.Visible AndAlso c >= _cols.FixedCount Then
                 If cLeft(c) < fixW Then hs.Value = Math.Max(0, hs.Value - (fixW - cLeft(c)))
                 If cLeft(c) + cW(c) > viewW Then hs.Value = Math.Min(hs.Maximum - hs.LargeChange + 1, hs.Value + cLeft(c) + cW(c) - viewW)
             End If
@@ -355,7 +355,7 @@ Namespace C1.Win.C1FlexGrid
             Focus()
             If e.Button = MouseButtons.Left Then
                 Dim h As HitTestInfo = HitTest(e.X, e.Y)
-                If h.Row >= _rows.F AndAlso h.Column >= _cols.F Then
+                If h.Row >= _rows.FixedCount AndAlso h.Column >= _cols.FixedCount Then
                     If (ModifierKeys And Keys.Shift) <> 0 AndAlso _row >= 0 Then SetSel(_row, _col, h.Row, h.Column) Else SetSel(h.Row, h.Column, h.Row, h.Column)
                     selecting = True
                 End If
@@ -366,7 +366,7 @@ Namespace C1.Win.C1FlexGrid
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
             If selecting AndAlso e.Button = MouseButtons.Left Then
                 Dim h As HitTestInfo = HitTest(e.X, e.Y)
-                If h.Row >= _rows.F AndAlso h.Column >= _cols.F AndAlso (h.Row <> _rowSel OrElse h.Column <> _colSel) Then SetSel(_row, _col, h.Row, h.Column)
+                If h.Row >= _rows.FixedCount AndAlso h.Column >= _cols.FixedCount AndAlso (h.Row <> _rowSel OrElse h.Column <> _colSel) Then SetSel(_row, _col, h.Row, h.Column)
             End If
             MyBase.OnMouseMove(e)
         End Sub
@@ -398,9 +398,9 @@ Namespace C1.Win.C1FlexGrid
                 Case Keys.PageDown : dr = 10
                 Case Else : Return
             End Select
-            If _rows.F >= _rows.Count OrElse _cols.F >= _cols.Count Then Return
+            If _rows.FixedCount >= _rows.Count OrElse _cols.FixedCount >= _cols.Count Then Return
             If _row < 0 Then
-                SetSel(_rows.F, _cols.F, _rows.F, _cols.F)
+                SetSel(_rows.FixedCount, _cols.FixedCount, _rows.FixedCount, _cols.FixedCount)
             Else
                 Dim ext As Boolean = e.Shift
                 Dim nr As Integer = StepTo(_rows, If(ext, _rowSel, _row), dr), nc As Integer = StepTo(_cols, If(ext, _colSel, _col), dc)
@@ -415,8 +415,8 @@ Namespace C1.Win.C1FlexGrid
             Dim s As Integer = Math.Sign(d)
             For k As Integer = 1 To Math.Abs(d)
                 Dim j As Integer = i + s
-                While j >= cl.F AndAlso j < cl.Count AndAlso cl(j).Size() <= 0 : j += s : End While
-                If j < cl.F OrElse j >= cl.Count Then Exit For
+                While j >= cl.FixedCount AndAlso j < cl.Count AndAlso cl(j).Size() <= 0 : j += s : End While
+                If j < cl.FixedCount OrElse j >= cl.Count Then Exit For
                 i = j
             Next
             Return i
@@ -429,7 +429,7 @@ Namespace C1.Win.C1FlexGrid
         ' across it; blocks never cross from fixed into scrollable cells.
         Private Function Merged(r As Integer, c As Integer) As Integer()
             Dim m() As Integer = {r, c, r, c}
-            Dim fr As Boolean = r < _rows.F, fc As Boolean = c < _cols.F
+            Dim fr As Boolean = r < _rows.FixedCount, fc As Boolean = c < _cols.FixedCount
             Select Case _merge
                 Case AllowMergingEnum.Free, AllowMergingEnum.RestrictRows
                 Case AllowMergingEnum.FixedOnly
@@ -440,12 +440,12 @@ Namespace C1.Win.C1FlexGrid
             Dim t As String = CellText(r, c)
             If t = "" Then Return m
             If _cols(c).AllowMerging Then
-                While m(0) > 0 AndAlso (m(0) - 1 < _rows.F) = fr AndAlso CellText(m(0) - 1, c) = t AndAlso Restrict(m(0) - 1, c) : m(0) -= 1 : End While
-                While m(2) < _rows.Count - 1 AndAlso (m(2) + 1 < _rows.F) = fr AndAlso CellText(m(2) + 1, c) = t AndAlso Restrict(m(2), c) : m(2) += 1 : End While
+                While m(0) > 0 AndAlso (m(0) - 1 < _rows.FixedCount) = fr AndAlso CellText(m(0) - 1, c) = t AndAlso Restrict(m(0) - 1, c) : m(0) -= 1 : End While
+                While m(2) < _rows.Count - 1 AndAlso (m(2) + 1 < _rows.FixedCount) = fr AndAlso CellText(m(2) + 1, c) = t AndAlso Restrict(m(2), c) : m(2) += 1 : End While
             End If
             If m(0) = m(2) AndAlso _rows(r).AllowMerging Then
-                While m(1) > 0 AndAlso (m(1) - 1 < _cols.F) = fc AndAlso CellText(r, m(1) - 1) = t : m(1) -= 1 : End While
-                While m(3) < _cols.Count - 1 AndAlso (m(3) + 1 < _cols.F) = fc AndAlso CellText(r, m(3) + 1) = t : m(3) += 1 : End While
+                While m(1) > 0 AndAlso (m(1) - 1 < _cols.FixedCount) = fc AndAlso CellText(r, m(1) - 1) = t : m(1) -= 1 : End While
+                While m(3) < _cols.Count - 1 AndAlso (m(3) + 1 < _cols.FixedCount) = fc AndAlso CellText(r, m(3) + 1) = t : m(3) += 1 : End While
             End If
             Return m
         End Function
@@ -470,9 +470,9 @@ Namespace C1.Win.C1FlexGrid
                     If clip.Width <= 0 OrElse clip.Height <= 0 Then Continue For
                     g.SetClip(clip)
                     For r As Integer = 0 To rTop.Length - 1
-                        If (r < _rows.F) <> fr OrElse rH(r) = 0 OrElse rTop(r) + rH(r) <= clip.Top OrElse rTop(r) >= clip.Bottom Then Continue For
+                        If (r < _rows.FixedCount) <> fr OrElse rH(r) = 0 OrElse rTop(r) + rH(r) <= clip.Top OrElse rTop(r) >= clip.Bottom Then Continue For
                         For c As Integer = 0 To cLeft.Length - 1
-                            If (c < _cols.F) <> fc OrElse cW(c) = 0 OrElse cLeft(c) + cW(c) <= clip.Left OrElse cLeft(c) >= clip.Right Then Continue For
+                            If (c < _cols.FixedCount) <> fc OrElse cW(c) = 0 OrElse cLeft(c) + cW(c) <= clip.Left OrElse cLeft(c) >= clip.Right Then Continue For
                             Dim m() As Integer = Merged(r, c)
                             If drawn.Add(CLng(m(0)) << 32 Or m(1)) Then DrawBlock(g, m)
                         Next
@@ -488,7 +488,7 @@ Namespace C1.Win.C1FlexGrid
             Dim rc As Rectangle = Rectangle.FromLTRB(cLeft(m(1)), rTop(m(0)), cLeft(m(3)) + cW(m(3)), rTop(m(2)) + rH(m(2)))
             If rc.Width <= 0 OrElse rc.Height <= 0 Then Return
             Dim l As List(Of CellStyle) = Layers(m(0), m(1))
-            Dim fixedCell As Boolean = m(0) < _rows.F OrElse m(1) < _cols.F
+            Dim fixedCell As Boolean = m(0) < _rows.FixedCount OrElse m(1) < _cols.FixedCount
             Dim cur As Boolean = _row >= m(0) AndAlso _row <= m(2) AndAlso _col >= m(1) AndAlso _col <= m(3)
             Dim sel As Boolean = Not fixedCell AndAlso Not cur AndAlso _row >= 0 AndAlso
                 Math.Min(_row, _rowSel) <= m(2) AndAlso Math.Max(_row, _rowSel) >= m(0) AndAlso

@@ -49,7 +49,7 @@ Namespace C1.Win.C1FlexGrid
 
     ''' <summary>A style; properties left unset fall through to the layer below (Normal/Fixed, column, row, cell).</summary>
     Public Class CellStyle
-        Friend ReadOnly V As New Dictionary(Of String, Object)
+        Friend ReadOnly Values As New Dictionary(Of String, Object)
         Private ReadOnly _border As CellBorder
 
         Friend Sub New()
@@ -58,7 +58,7 @@ Namespace C1.Win.C1FlexGrid
 
         Friend Function GetV(key As String, dflt As Object) As Object
             Dim o As Object = Nothing
-            Return If(V.TryGetValue(key, o), o, dflt)
+            Return If(Values.TryGetValue(key, o), o, dflt)
         End Function
 
         Public Property BackColor As Color
@@ -66,7 +66,7 @@ Namespace C1.Win.C1FlexGrid
                 Return GetV("BackColor", Color.Empty)
             End Get
             Set(value As Color)
-                V("BackColor") = value
+                Values("BackColor") = value
             End Set
         End Property
         Public Property ForeColor As Color
@@ -74,7 +74,7 @@ Namespace C1.Win.C1FlexGrid
                 Return GetV("ForeColor", Color.Empty)
             End Get
             Set(value As Color)
-                V("ForeColor") = value
+                Values("ForeColor") = value
             End Set
         End Property
         Public Property Font As Font
@@ -82,7 +82,7 @@ Namespace C1.Win.C1FlexGrid
                 Return GetV("Font", Nothing)
             End Get
             Set(value As Font)
-                V("Font") = value
+                Values("Font") = value
             End Set
         End Property
         Public Property TextAlign As TextAlignEnum
@@ -90,7 +90,7 @@ Namespace C1.Win.C1FlexGrid
                 Return GetV("TextAlign", TextAlignEnum.LeftCenter)
             End Get
             Set(value As TextAlignEnum)
-                V("TextAlign") = value
+                Values("TextAlign") = value
             End Set
         End Property
         ''' <summary>Kept only; the grid draws no images.</summary>
@@ -99,7 +99,7 @@ Namespace C1.Win.C1FlexGrid
                 Return GetV("ImageAlign", ImageAlignEnum.RightBottom)
             End Get
             Set(value As ImageAlignEnum)
-                V("ImageAlign") = value
+                Values("ImageAlign") = value
             End Set
         End Property
         Public Property WordWrap As Boolean
@@ -107,7 +107,7 @@ Namespace C1.Win.C1FlexGrid
                 Return GetV("WordWrap", False)
             End Get
             Set(value As Boolean)
-                V("WordWrap") = value
+                Values("WordWrap") = value
             End Set
         End Property
         Public ReadOnly Property Border As CellBorder
@@ -127,7 +127,7 @@ Namespace C1.Win.C1FlexGrid
                 Return s.GetV("BorderColor", Color.Empty)
             End Get
             Set(value As Color)
-                s.V("BorderColor") = value
+                s.Values("BorderColor") = value
             End Set
         End Property
         Public Property Style As BorderStyleEnum
@@ -135,7 +135,7 @@ Namespace C1.Win.C1FlexGrid
                 Return s.GetV("BorderStyle", BorderStyleEnum.Flat)
             End Get
             Set(value As BorderStyleEnum)
-                s.V("BorderStyle") = value
+                s.Values("BorderStyle") = value
             End Set
         End Property
     End Class
@@ -185,7 +185,7 @@ Namespace C1.Win.C1FlexGrid
 
     ''' <summary>What Row and Column share.</summary>
     Public MustInherit Class RowCol
-        Friend G As C1FlexGrid
+        Friend Grid As C1FlexGrid
         Friend Style As CellStyle
         Private _merge As Boolean, _visible As Boolean = True
 
@@ -196,7 +196,7 @@ Namespace C1.Win.C1FlexGrid
                 Return _merge
             End Get
             Set(value As Boolean)
-                _merge = value : G?.Invalidate()
+                _merge = value : Grid?.Invalidate()
             End Set
         End Property
         Public Property Visible As Boolean
@@ -204,7 +204,7 @@ Namespace C1.Win.C1FlexGrid
                 Return _visible
             End Get
             Set(value As Boolean)
-                _visible = value : G?.Invalidate()
+                _visible = value : Grid?.Invalidate()
             End Set
         End Property
         ''' <summary>Kept only; cells are not edited in place.</summary>
@@ -221,7 +221,7 @@ Namespace C1.Win.C1FlexGrid
                 Return StyleDisplay.TextAlign
             End Get
             Set(value As TextAlignEnum)
-                StyleDisplay.TextAlign = value : G?.Invalidate()
+                StyleDisplay.TextAlign = value : Grid?.Invalidate()
             End Set
         End Property
     End Class
@@ -235,10 +235,10 @@ Namespace C1.Win.C1FlexGrid
         ''' <summary>-1 (the default) means Rows.DefaultSize; 0 hides the row.</summary>
         Public Property Height As Integer
             Get
-                Return If(_h < 0, G.Rows.DefaultSize, _h)
+                Return If(_h < 0, Grid.Rows.DefaultSize, _h)
             End Get
             Set(value As Integer)
-                _h = value : G?.Invalidate()
+                _h = value : Grid?.Invalidate()
             End Set
         End Property
         Friend Overrides Function Size() As Integer
@@ -254,10 +254,10 @@ Namespace C1.Win.C1FlexGrid
         ''' <summary>-1 (the default) means Cols.DefaultSize; 0 hides the column.</summary>
         Public Property Width As Integer
             Get
-                Return If(_w < 0, G.Cols.DefaultSize, _w)
+                Return If(_w < 0, Grid.Cols.DefaultSize, _w)
             End Get
             Set(value As Integer)
-                _w = value : G?.Invalidate()
+                _w = value : Grid?.Invalidate()
             End Set
         End Property
         ''' <summary>Bound columns carry the field name.</summary>
@@ -268,7 +268,7 @@ Namespace C1.Win.C1FlexGrid
                 Return _caption
             End Get
             Set(value As String)
-                _caption = value : G?.Invalidate()
+                _caption = value : Grid?.Invalidate()
             End Set
         End Property
         Friend Overrides Function Size() As Integer
@@ -277,47 +277,47 @@ Namespace C1.Win.C1FlexGrid
     End Class
 
     Public Class RowColCollection(Of T As {RowCol, New})
-        Friend ReadOnly L As New List(Of T)
-        Friend F As Integer
-        Friend ReadOnly G As C1FlexGrid
+        Friend ReadOnly Items As New List(Of T)
+        Friend FixedCount As Integer
+        Friend ReadOnly Grid As C1FlexGrid
         Private _def As Integer
 
         Friend Sub New(grid As C1FlexGrid, count As Integer, fixedCount As Integer, defaultSize As Integer)
-            G = grid : _def = defaultSize : Me.Count = count : F = fixedCount
+            Me.Grid = grid : _def = defaultSize : Me.Count = count : Me.FixedCount = fixedCount
         End Sub
 
         Friend Function Make() As T
             Dim x As New T()
-            x.G = G
+            x.Grid = Grid
             Return x
         End Function
 
         Public Property Count As Integer
             Get
-                Return L.Count
+                Return Items.Count
             End Get
             Set(value As Integer)
-                While L.Count < value : L.Add(Make()) : End While
-                While L.Count > value : L.RemoveAt(L.Count - 1) : End While
-                If F > value Then F = value
-                G.Invalidate()
+                While Items.Count < value : Items.Add(Make()) : End While
+                While Items.Count > value : Items.RemoveAt(Items.Count - 1) : End While
+                If FixedCount > value Then FixedCount = value
+                Grid.Invalidate()
             End Set
         End Property
 
         ''' <summary>Unbound: the first n are fixed. Bound: the n fixed ones are unbound and come before the data.</summary>
         Public Property Fixed As Integer
             Get
-                Return F
+                Return FixedCount
             End Get
             Set(value As Integer)
-                If G.Bound Then
-                    While F < value : L.Insert(F, Make()) : F += 1 : End While
-                    While F > value : L.RemoveAt(F - 1) : F -= 1 : End While
+                If Grid.Bound Then
+                    While FixedCount < value : Items.Insert(FixedCount, Make()) : FixedCount += 1 : End While
+                    While FixedCount > value : Items.RemoveAt(FixedCount - 1) : FixedCount -= 1 : End While
                 Else
-                    If L.Count < value Then Count = value
-                    F = value
+                    If Items.Count < value Then Count = value
+                    FixedCount = value
                 End If
-                G.Invalidate()
+                Grid.Invalidate()
             End Set
         End Property
 
@@ -326,13 +326,13 @@ Namespace C1.Win.C1FlexGrid
                 Return _def
             End Get
             Set(value As Integer)
-                _def = value : G.Invalidate()
+                _def = value : Grid.Invalidate()
             End Set
         End Property
 
         Default Public ReadOnly Property Item(index As Integer) As T
             Get
-                Return L(index)
+                Return Items(index)
             End Get
         End Property
     End Class
@@ -351,8 +351,8 @@ Namespace C1.Win.C1FlexGrid
         End Sub
 
         Friend Function IndexOf(name As String) As Integer
-            For i As Integer = 0 To L.Count - 1
-                If String.Equals(L(i).Name, name, StringComparison.OrdinalIgnoreCase) Then Return i
+            For i As Integer = 0 To Items.Count - 1
+                If String.Equals(Items(i).Name, name, StringComparison.OrdinalIgnoreCase) Then Return i
             Next
             Return -1
         End Function
@@ -362,7 +362,7 @@ Namespace C1.Win.C1FlexGrid
             Get
                 Dim i As Integer = IndexOf(name)
                 If i < 0 Then Throw New ArgumentException("No column named '" & name & "'.")
-                Return L(i)
+                Return Items(i)
             End Get
         End Property
     End Class
@@ -401,7 +401,7 @@ Namespace C1.Win.C1FlexGrid
                 Dim s As New CellStyle()
                 Dim old As CellStyle = g.GetCellStyle(TopRow, LeftCol)
                 If old IsNot Nothing Then
-                    For Each kv In old.V : s.V(kv.Key) = kv.Value : Next
+                    For Each kv In old.Values : s.Values(kv.Key) = kv.Value : Next
                 End If
                 For r As Integer = TopRow To BottomRow
                     For c As Integer = LeftCol To RightCol
