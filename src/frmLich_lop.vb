@@ -9,9 +9,9 @@ Public Class frmLich_lop
     Public mID_kh As Integer
     Public mtuan_thu As Integer
 
-    Public Sub New(ByVal us4 As Scheduling_BLL, ByVal us2 As Scheduling_BLL, ByVal ID_lop As Integer, ByVal Tuan As Object, ByVal Ten_tuan As String, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String)
+    Public Sub New(ByVal us_tuan As Scheduling_BLL, ByVal us_tuan_truoc As Scheduling_BLL, ByVal ID_lop As Integer, ByVal Tuan As Object, ByVal Ten_tuan As String, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String)
         MyBase.New()
-        us = us4
+        us = us_tuan
         mCot = "ID_lop"
         mID = ID_lop
         Me.Text = "Xếp lịch lớp - " & Ten_tuan

@@ -47,7 +47,7 @@ Partial Public Class frmThoiKhoaBieuMain
                     Thu = CInt(temp(0))
                     Nhom = CInt(temp(1))
                     'dd-mm lop he da chot dang ky ko cho di chuyen
-                    If us4.Loai_sk_gv(STT, Thu, Nhom) Then
+                    If us_tuan.Loai_sk_gv(STT, Thu, Nhom) Then
                         Exit Sub
                     End If
                     src = New EnumNConst.my_Cell(fg.RowSel, fg.ColSel, False)
@@ -59,7 +59,7 @@ Partial Public Class frmThoiKhoaBieuMain
                     Thu = CInt(temp(0))
                     Nhom = CInt(temp(1))
                     'dd-mm lop he da chot dang ky ko cho di chuyen
-                    If us4.Loai_sk_lop(STT, Thu, Nhom) Then
+                    If us_tuan.Loai_sk_lop(STT, Thu, Nhom) Then
                         Exit Sub
                     End If
                     src = New EnumNConst.my_Cell(fg.RowSel, fg.ColSel, False)
@@ -71,7 +71,7 @@ Partial Public Class frmThoiKhoaBieuMain
                     Thu = CInt(temp(0))
                     Nhom = CInt(temp(1))
                     'dd-mm lop he da chot dang ky ko cho di chuyen
-                    If us4.Loai_sk_phong(STT, Thu, Nhom) Then
+                    If us_tuan.Loai_sk_phong(STT, Thu, Nhom) Then
                         Exit Sub
                     End If
                     src = New EnumNConst.my_Cell(fg.RowSel, fg.ColSel, False)
@@ -111,7 +111,7 @@ Partial Public Class frmThoiKhoaBieuMain
 
                     ' The grid cells are swapped only after the business layer accepts the move,
                     ' so on False the display is left untouched.
-                    If us4.Move_gv(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
+                    If us_tuan.Move_gv(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
                         'saoLuu tmep theo thu tu o dich truoc
                         tmp_item = fg.Item(src.Row, src.Col)
                         'ghi de o nguon
@@ -137,7 +137,7 @@ Partial Public Class frmThoiKhoaBieuMain
                     src_Thu = CInt(temp(0))
                     src_Nhom = CInt(temp(1))
 
-                    If us4.Move_lp(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
+                    If us_tuan.Move_lp(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
                         'saoLuu tmep theo thu tu o dich truoc
                         tmp_item = fg.Item(src.Row, src.Col)
                         'ghi de o nguon
@@ -161,7 +161,7 @@ Partial Public Class frmThoiKhoaBieuMain
                     src_Thu = CInt(temp(0))
                     src_Nhom = CInt(temp(1))
 
-                    If us4.Move_ph(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
+                    If us_tuan.Move_ph(CInt(src_STT), src_Thu, src_Nhom, dest_Thu, dest_Nhom) Then
                         'saoLuu tmep theo thu tu o dich truoc
                         tmp_item = fg.Item(src.Row, src.Col)
                         'ghi de o nguon
@@ -210,19 +210,19 @@ Partial Public Class frmThoiKhoaBieuMain
 #Region "Reload data"
     Private Sub Reload()
         Try
-            us4 = New Scheduling_BLL(tuan_no, CInt(Hoc_ky), Nam_hoc, tuan_thu, gobjUser.ID_khoa)
-            show_sukien(us4.List_su_kien().DefaultView)
+            us_tuan = New Scheduling_BLL(tuan_no, CInt(Hoc_ky), Nam_hoc, tuan_thu, gobjUser.ID_khoa)
+            show_sukien(us_tuan.List_su_kien().DefaultView)
             ' An empty list or "0" means no class is chosen, and the user's own class list is
             ' shown instead.
             If HeKhoaKhoaLop1.ID_lop_list <> "" AndAlso HeKhoaKhoaLop1.ID_lop_list <> "0" Then
                 ' lop dc chon hien thi
-                Dim dv As DataView = (us4.Baocao_TKB_Lop_new(Nothing, HeKhoaKhoaLop1.ID_lop_list)).DefaultView
+                Dim dv As DataView = (us_tuan.Baocao_TKB_Lop_new(Nothing, HeKhoaKhoaLop1.ID_lop_list)).DefaultView
                 ' Classes stay grouped by system, faculty, intake and major, then by name and
                 ' shift.
                 dv.Sort = "ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, Ten_lop, ID_ca_hoc"
                 show_lop_new(dv)
             Else 'hien thi lien tuc
-                Dim dv As DataView = (us4.Baocao_TKB_Lop_new(Nothing, gobjUser.dsID_lop)).DefaultView
+                Dim dv As DataView = (us_tuan.Baocao_TKB_Lop_new(Nothing, gobjUser.dsID_lop)).DefaultView
                 dv.Sort = "ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, Ten_lop, ID_ca_hoc"
                 show_lop_new(dv)
             End If
@@ -235,7 +235,7 @@ Partial Public Class frmThoiKhoaBieuMain
     End Sub
     Private Sub Update_SK_chua_xep_lich()
         ' Unscheduled over total, for example "5/40".
-        lblNo.Text = us4.So_su_kien_chua_xep_lich.ToString & "/" & us4.So_su_kien.ToString
+        lblNo.Text = us_tuan.So_su_kien_chua_xep_lich.ToString & "/" & us_tuan.So_su_kien.ToString
     End Sub
 #End Region
 #Region "Tu dong xep lich"
@@ -245,7 +245,7 @@ Partial Public Class frmThoiKhoaBieuMain
     ''' <remarks></remarks>
     Private Sub Tudong()
         Try
-            If us4 Is Nothing Then Exit Sub
+            If us_tuan Is Nothing Then Exit Sub
             ' The previous week is built only after week 1. Otherwise us_truoc keeps its earlier
             ' value when passed to Algo.
             If tuan_thu > 1 Then us_truoc = New Scheduling_BLL(tuan_no - 1, CInt(Hoc_ky), Nam_hoc, tuan_thu - 1, gobjUser.ID_khoa)
@@ -254,16 +254,16 @@ Partial Public Class frmThoiKhoaBieuMain
             frm.ShowDialog()
             ' Cancelling the dialog leaves the schedule and the grid unchanged.
             If frm.OK_click Then
-                us4.Algo(frm.dsID_lops, us_truoc)
+                us_tuan.Algo(frm.dsID_lops, us_truoc)
                 ' The result is saved before the grid is refilled, so the grid shows the stored
                 ' timetable.
-                us4.SaveDB(frm.dsID_lops)
+                us_tuan.SaveDB(frm.dsID_lops)
 
                 ' The grid shows the classes picked in the selector, not those chosen in the
                 ' dialog.
-                show_lop_new(us4.Baocao_TKB_Lop_new(Nothing, HeKhoaKhoaLop1.ID_lop_list).DefaultView)
+                show_lop_new(us_tuan.Baocao_TKB_Lop_new(Nothing, HeKhoaKhoaLop1.ID_lop_list).DefaultView)
                 Set_Style(fgLop)
-                Thongbao("Số lượng sự kiện chưa thể xếp lịch là : " & us4.So_su_kien_chua_xep_lich.ToString, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                Thongbao("Số lượng sự kiện chưa thể xếp lịch là : " & us_tuan.So_su_kien_chua_xep_lich.ToString, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Update_SK_chua_xep_lich()
             End If
 

@@ -135,17 +135,17 @@ Partial Public Class frmThoiKhoaBieuMain
 #Region " Laod Lich Lop "
     Private Function Lich_lop() As Boolean
         ' Returns False without opening anything when no schedule has been loaded.
-        If us4 Is Nothing Then Return False
+        If us_tuan Is Nothing Then Return False
         Try
-            ' Hoc_ky must hold a number or CType throws. us2 receives tuan_no and tuan_thu each
+            ' Hoc_ky must hold a number or CType throws. us_tuan_truoc receives tuan_no and tuan_thu each
             ' reduced by one.
-            Dim us2 As Scheduling_BLL = New Scheduling_BLL(tuan_no - 1, CType(Hoc_ky, Integer), Nam_hoc, tuan_thu - 1, mdlCommon.gobjUser.ID_khoa)
+            Dim us_tuan_truoc As Scheduling_BLL = New Scheduling_BLL(tuan_no - 1, CType(Hoc_ky, Integer), Nam_hoc, tuan_thu - 1, mdlCommon.gobjUser.ID_khoa)
 
             Dim ID_lop As Integer = 0
             ' ID_lop stays 0 unless RowSel is at least 2, the first data row under the two fixed
             ' rows set by show_lop_new. With no selection RowSel is negative, so 0 is passed.
             If fgLop.RowSel - 2 >= 0 Then ID_lop = fgLop.Item(fgLop.RowSel, "ID_lop")
-            Dim frm As New frmLich_lop(us4, us2, ID_lop, cmbTuan.SelectedValue, cmbTuan.Text, cmbHoc_ky.SelectedIndex + 1, cmbNam_hoc.Text)
+            Dim frm As New frmLich_lop(us_tuan, us_tuan_truoc, ID_lop, cmbTuan.SelectedValue, cmbTuan.Text, cmbHoc_ky.SelectedIndex + 1, cmbNam_hoc.Text)
             ' The list is wrapped as "0,...," so every id, including the first and last, has a
             ' comma on both sides.
             frm.mID_lops = "0," & HeKhoaKhoaLop1.ID_lop_list & ","
@@ -165,11 +165,11 @@ Partial Public Class frmThoiKhoaBieuMain
 
 #Region " Laod Lich GV "
     Private Function Lich_gv() As Boolean
-        If us4 Is Nothing Then Return False
+        If us_tuan Is Nothing Then Return False
         Try
             ' RowSel - 3 turns a grid row into a data row index by taking away the three fixed
             ' header rows. Row 3, the first data row, becomes 0.
-            Dim frm As frmLich_gv = New frmLich_gv(us4, fgGiaoVien.RowSel - 3, cmbTuan.Text)
+            Dim frm As frmLich_gv = New frmLich_gv(us_tuan, fgGiaoVien.RowSel - 3, cmbTuan.Text)
             frm.ShowDialog()
             ' Returns whether the dialog reported a change, so the caller can decide whether to
             ' reload.
@@ -182,11 +182,11 @@ Partial Public Class frmThoiKhoaBieuMain
 
 #Region " Laod Lich Phong "
     Private Function Lich_phong() As Boolean
-        If us4 Is Nothing Then Return False
+        If us_tuan Is Nothing Then Return False
         Try
             ' Like Lich_gv, this subtracts three header rows from RowSel to get the data row
             ' index.
-            Dim frm As frmLich_phong = New frmLich_phong(us4, fgPhong.RowSel - 3, cmbTuan.Text)
+            Dim frm As frmLich_phong = New frmLich_phong(us_tuan, fgPhong.RowSel - 3, cmbTuan.Text)
             frm.ShowDialog()
             Return frm.Changed
         Catch ex As Exception
@@ -197,12 +197,12 @@ Partial Public Class frmThoiKhoaBieuMain
 
 #Region " Huy_lich "
     Private Sub Huy_lich()
-        If us4 Is Nothing Then Return
+        If us_tuan Is Nothing Then Return
         Try
             ' The cancel must run before the refresh so that the event list and the unscheduled
             ' count show the new state.
-            us4.Huy_lich()
-            show_sukien(us4.List_su_kien.DefaultView)
+            us_tuan.Huy_lich()
+            show_sukien(us_tuan.List_su_kien.DefaultView)
             Update_SK_chua_xep_lich()
         Catch ex As Exception
             Throw ex
@@ -216,7 +216,7 @@ Partial Public Class frmThoiKhoaBieuMain
             ' Both ends of the range are deleted. If Tu_tuan is greater than Den_tuan nothing
             ' runs. An exception stops the loop, and weeks already deleted are not restored here.
             For i As Integer = Tu_tuan To Den_tuan
-                us4.DeleteDB_List(ID_kh, i, dsID_lop)
+                us_tuan.DeleteDB_List(ID_kh, i, dsID_lop)
             Next
         Catch ex As Exception
             Throw ex
@@ -225,7 +225,7 @@ Partial Public Class frmThoiKhoaBieuMain
 #End Region
 
     Private Sub Thongke_lop()
-        Dim dt As DataTable = us4.Thongke_Sotiet_lop()
+        Dim dt As DataTable = us_tuan.Thongke_Sotiet_lop()
         Dim _f As New frmThoiKhoaBieuThongKeLop(dt)
         _f.ShowDialog()
     End Sub
@@ -326,7 +326,7 @@ Partial Public Class frmThoiKhoaBieuMain
 #Region "Thoi khoa bieu theo tuan GV"
     Private Sub Thongke_gv()
 
-        Dim dt As DataTable = us4.Thongke_Sotiet_giaovien()
+        Dim dt As DataTable = us_tuan.Thongke_Sotiet_giaovien()
         Dim _f As New frmThoiKhoaBieuThongKeGiaoVien(dt)
         _f.ShowDialog()
 

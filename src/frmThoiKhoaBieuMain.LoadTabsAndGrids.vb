@@ -49,7 +49,7 @@ Partial Public Class frmThoiKhoaBieuMain
         For i As Integer = 0 To tuan.Count - 1
             If tuan.KeHoachTuan(i).Tuan_thu >= 1 AndAlso tuan.KeHoachTuan(i).Tuan_thu <= ID_tuan_full.Length Then ID_tuan_full(tuan.KeHoachTuan(i).Tuan_thu - 1) = tuan.KeHoachTuan(i).ID_kh_tuan
         Next
-        us4 = Nothing
+        us_tuan = Nothing
         FillCombo(cmbTuan, tuan.Load_KeHoachTuanChiTiet_List(mID_KH, CInt(Hoc_ky)), "Tuan_thu", "Ten_tuan")
         If cmbTuan.Items.Count = 0 Then lblNo.Text = "0/0" Else cmbTuan.SelectedIndex = 0
     End Sub
@@ -80,20 +80,20 @@ Partial Public Class frmThoiKhoaBieuMain
 #Region "Tabs and grids"
     ''' <summary>Draws the grid of the selected tab from the loaded week and sets rptType.</summary>
     Private Sub Ve_tab()
-        If us4 Is Nothing Then Exit Sub
+        If us_tuan Is Nothing Then Exit Sub
         Select Case TabControl1.SelectedTab.Name
             Case "TabLop"
                 Ve_lop()
             Case "TabGiaoVien"
-                If cmbGiaoVien.SelectedIndex < 0 Then Nap_chon(cmbGiaoVien, us4.Baocao_TKB_GiaoVien(Chon(cmbID_bm)), "Ten_giaovien")
-                show_giaovien(us4.Baocao_TKB_GiaoVien(Chon(cmbID_bm), Chon(cmbGiaoVien)))
+                If cmbGiaoVien.SelectedIndex < 0 Then Nap_chon(cmbGiaoVien, us_tuan.Baocao_TKB_GiaoVien(Chon(cmbID_bm)), "Ten_giaovien")
+                show_giaovien(us_tuan.Baocao_TKB_GiaoVien(Chon(cmbID_bm), Chon(cmbGiaoVien)))
                 Set_Style(fgGiaoVien)
             Case "TabPhong"
-                If cmbPhongHoc.SelectedIndex < 0 Then Nap_chon(cmbPhongHoc, us4.Baocao_TKB_Phong(Chon(cmbID_toa_nha)), "Ten_phong")
-                show_phong(us4.Baocao_TKB_Phong(Chon(cmbID_toa_nha), Chon(cmbPhongHoc)))
+                If cmbPhongHoc.SelectedIndex < 0 Then Nap_chon(cmbPhongHoc, us_tuan.Baocao_TKB_Phong(Chon(cmbID_toa_nha)), "Ten_phong")
+                show_phong(us_tuan.Baocao_TKB_Phong(Chon(cmbID_toa_nha), Chon(cmbPhongHoc)))
                 Set_Style(fgPhong)
             Case Else
-                Dim dv As DataView = us4.List_su_kien().DefaultView
+                Dim dv As DataView = us_tuan.List_su_kien().DefaultView
                 If HeKhoaKhoaLop_ChuaXepLich.ID_lop_list IsNot Nothing AndAlso HeKhoaKhoaLop_ChuaXepLich.ID_lop_list <> "0" Then dv.RowFilter = "ID_lop IN (" & HeKhoaKhoaLop_ChuaXepLich.ID_lop_list & ")"
                 show_sukien(dv)
         End Select
@@ -119,7 +119,7 @@ Partial Public Class frmThoiKhoaBieuMain
     Private Sub Ve_lop()
         Dim list As String = HeKhoaKhoaLop1.ID_lop_list
         If list Is Nothing OrElse list = "" OrElse list = "0" Then list = gobjUser.dsID_lop
-        Dim dv As DataView = us4.Baocao_TKB_Lop_new(Nothing, list).DefaultView
+        Dim dv As DataView = us_tuan.Baocao_TKB_Lop_new(Nothing, list).DefaultView
         dv.Sort = "ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, Ten_lop, ID_ca_hoc"
         show_lop_new(dv)
         Set_Style(fgLop)
@@ -214,7 +214,7 @@ Partial Public Class frmThoiKhoaBieuMain
 
     ''' <summary>Offers to save a changed week before the form closes.</summary>
     Private Sub frmThoiKhoaBieuMain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        If Not mChanged OrElse us4 Is Nothing Then Exit Sub
+        If Not mChanged OrElse us_tuan Is Nothing Then Exit Sub
         If Thongbao("Thời khóa biểu tuần đã thay đổi, bạn có muốn lưu không?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then cmdSave.PerformClick()
     End Sub
 
@@ -250,7 +250,7 @@ Partial Public Class frmThoiKhoaBieuMain
                 Case Else
                     Lich_lop()
             End Select
-            If us4 IsNot Nothing Then Update_SK_chua_xep_lich()
+            If us_tuan IsNot Nothing Then Update_SK_chua_xep_lich()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
@@ -258,8 +258,8 @@ Partial Public Class frmThoiKhoaBieuMain
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
-            If us4 Is Nothing Then Exit Sub
-            us4.SaveDB(Lop_hien_thi())
+            If us_tuan Is Nothing Then Exit Sub
+            us_tuan.SaveDB(Lop_hien_thi())
             mChanged = False
             Thongbao("Đã lưu thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Catch ex As Exception
@@ -270,7 +270,7 @@ Partial Public Class frmThoiKhoaBieuMain
     ''' <summary>Deletes the shown week's timetable of the classes chosen in frmTKB_Delete_lop.</summary>
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Try
-            If us4 Is Nothing Then Exit Sub
+            If us_tuan Is Nothing Then Exit Sub
             Dim frm As New frmTKB_Delete_lop
             frm.ShowDialog()
             If Not frm.OK_click Then Exit Sub
@@ -312,13 +312,13 @@ Partial Public Class frmThoiKhoaBieuMain
     ''' <summary>The shown week's places, for the chosen classes, copied into each week of the range and saved.</summary>
     Private Sub mnuSave_as_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave_as.Click
         Try
-            If us4 Is Nothing Then Exit Sub
+            If us_tuan Is Nothing Then Exit Sub
             Dim frm As frmTKB_Chuyen = Chon_tuan(mnuSave_as.Text)
             If frm Is Nothing Then Exit Sub
             For w As Integer = frm.Tuan_thu(frm.cmbTu_tuan) To frm.Tuan_thu(frm.cmbDen_tuan)
                 If w = tuan_thu OrElse ID_tuan_full(w - 1) = 0 Then Continue For
                 Dim us As New Scheduling_BLL(ID_tuan_full(w - 1), CInt(Hoc_ky), Nam_hoc, w, gobjUser.ID_khoa)
-                us.Chep_lich(us4, frm.dsID_lop)
+                us.Chep_lich(us_tuan, frm.dsID_lop)
                 us.SaveDB(frm.dsID_lop)
             Next
             Thongbao("Đã lưu TKB thành nhiều tuần !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -328,11 +328,11 @@ Partial Public Class frmThoiKhoaBieuMain
     End Sub
 
     Private Sub mnuThongKeGiaoVien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThongKeGiaoVien.Click
-        If us4 IsNot Nothing Then Thongke_gv()
+        If us_tuan IsNot Nothing Then Thongke_gv()
     End Sub
 
     Private Sub mnuThongKeLop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuThongKeLop.Click
-        If us4 IsNot Nothing Then Thongke_lop()
+        If us_tuan IsNot Nothing Then Thongke_lop()
     End Sub
 
     Private Sub mnuTKBLopHocKy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTKBLopHocKy.Click
@@ -363,7 +363,7 @@ Partial Public Class frmThoiKhoaBieuMain
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         Try
             Dim fg As C1FlexGrid = If(rptType = EnumNConst.REPORT_TYPE.THEO_GIAOVIEN, fgGiaoVien, If(rptType = EnumNConst.REPORT_TYPE.THEO_PHONG, fgPhong, If(rptType = EnumNConst.REPORT_TYPE.THEO_LOP, fgLop, Nothing)))
-            If fg Is Nothing OrElse us4 Is Nothing Then Exit Sub
+            If fg Is Nothing OrElse us_tuan Is Nothing Then Exit Sub
             Dim dt As New DataTable
             Dim cols As New List(Of Integer)
             dt.Columns.Add(fg(0, 0).ToString)

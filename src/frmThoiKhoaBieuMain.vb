@@ -33,7 +33,7 @@ Partial Public Class frmThoiKhoaBieuMain
     ''' Declared without New, so it stays Nothing until assigned; us_truoc, by contrast, exists as
     ''' soon as the form is constructed.
     ''' </summary>
-    Private us4 As Scheduling_BLL
+    Private us_tuan As Scheduling_BLL
     Private us_truoc As New Scheduling_BLL()
     ''' <summary>
     ''' The form starts in the by-event report mode until another mode is chosen.
