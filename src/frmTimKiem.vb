@@ -754,11 +754,11 @@ Public Class frmTimKiem
                 For i As Integer = 0 To dtResults.Table.Rows.Count - 1
                     ' Only Ca_hoc values 0, 1 and 2 get a name; any other value leaves Ten_ca_hoc
                     ' empty.
-                    If dtResults.Table.Rows(i)("Ca_hoc") = 0 Then
+                    If dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Sang Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Sáng"
-                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = 1 Then
+                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Chieu Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Chiều"
-                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = 2 Then
+                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Toi Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Tối"
                     End If
                 Next
@@ -790,11 +790,11 @@ Public Class frmTimKiem
             If Not dtResults.Table.Columns.Contains("Ten_ca_hoc") Then dtResults.Table.Columns.Add("Ten_ca_hoc")
             If dtResults.Table.Columns.Contains("Ca_hoc") Then
                 For i As Integer = 0 To dtResults.Table.Rows.Count - 1
-                    If dtResults.Table.Rows(i)("Ca_hoc") = 0 Then
+                    If dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Sang Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Sáng"
-                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = 1 Then
+                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Chieu Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Chiều"
-                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = 2 Then
+                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Toi Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Tối"
                     End If
                 Next
@@ -814,11 +814,11 @@ Public Class frmTimKiem
             If Not dtResults.Table.Columns.Contains("Ten_ca_hoc") Then dtResults.Table.Columns.Add("Ten_ca_hoc")
             If dtResults.Table.Columns.Contains("Ca_hoc") Then
                 For i As Integer = 0 To dtResults.Table.Rows.Count - 1
-                    If dtResults.Table.Rows(i)("Ca_hoc") = 0 Then
+                    If dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Sang Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Sáng"
-                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = 1 Then
+                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Chieu Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Chiều"
-                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = 2 Then
+                    ElseIf dtResults.Table.Rows(i)("Ca_hoc") = EnumNConst.eCA_HOC.Toi Then
                         dtResults.Table.Rows(i)("Ten_ca_hoc") = "Tối"
                     End If
                 Next
