@@ -1,6 +1,6 @@
 Imports GarviLin.DAL
 
-''' <summary>J9, J10, J11, J13: the lecturer dialog, plan symbols, lecturers per subject and class
+''' <summary>The lecturer dialog, plan symbols, lecturers per subject and class
 ''' shifts, each from where the program opens it.</summary>
 <Collection("db")>
 Public Class CatalogueTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports GarviLin.DAL
 Imports NPOI.SS.UserModel
 
-''' <summary>J15 and J16: the screens of a curriculum chosen from the main menu: its classes, and
+''' <summary>The screens of a curriculum chosen from the main menu: its classes, and
 ''' its certificate subjects.</summary>
 <Collection("db")>
 Public Class ChuongTrinhDaoTaoTests

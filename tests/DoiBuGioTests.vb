@@ -2,7 +2,7 @@ Imports System.IO
 Imports GarviLin.DAL
 Imports NPOI.SS.UserModel
 
-''' <summary>J41: swapped and make-up hours (frmQuanLyDoiBuGio from the main menu): filtered,
+''' <summary>Swapped and make-up hours (frmQuanLyDoiBuGio from the main menu): filtered,
 ''' approved and withdrawn with a reason, printed and exported.</summary>
 <Collection("db")>
 Public Class DoiBuGioTests

@@ -1,6 +1,6 @@
 Imports GarviLin.DAL
 
-''' <summary>J20–J33: the term plan frmKeHoachMonChiTietList, opened from the main menu, on a year
+''' <summary>The term plan frmKeHoachMonChiTietList, opened from the main menu, on a year
 ''' plan "2024-…" of 20 weeks, faculties K0 (classes L0, L1 of major CN0, programme DT0) and K1
 ''' (L2, CN1, DT1), subjects M0–M2 of department BM taught by GV0 and GV1, rooms P0, P1.</summary>
 <Collection("db")>
@@ -72,7 +72,7 @@ Public Class KeHoachMonTests
     End Function
 
     <Fact>
-    Public Sub J20_OpensChoosesTheTermAndFiltersWithTotals()
+    Public Sub OpensChoosesTheTermAndFiltersWithTotals()
         Plan(0, 0, 1, 30, 3, 1, 10)
         Plan(1, 1, 1, 45, 3, 1, 15)
         Plan(2, 2, 2, 15, 2, 6, 13)
@@ -110,7 +110,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J21_CreatesThePlanFromTheCurriculumAndAddsSubjects()
+    Public Sub CreatesThePlanFromTheCurriculumAndAddsSubjects()
         ' Term 1 of 2024-… is the third term of intake 2023.
         Curriculum(0, 0, 3, 30, 15, 2)
         Curriculum(0, 1, 4, 45, 0, 1)
@@ -147,7 +147,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J22_SavesEditsWarnsOfClashesDeletesAndLocks()
+    Public Sub SavesEditsWarnsOfClashesDeletesAndLocks()
         Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10, gv(0)), b As Integer = Plan(1, 1, 1, 45, 3, 5, 12, gv(0)), c As Integer = Plan(2, 2, 1, 30, 3, 1, 10)
         Dim Get_ As Func(Of String, Integer, Object) = Function(col, k) DataAccess.ExecuteScalar("SELECT " & col & " FROM tkbKeHoachMon WHERE ID_kh_mon = @p0", k)
         Using main As New frmMain
@@ -238,7 +238,7 @@ Public Class KeHoachMonTests
     End Function
 
     <Fact>
-    Public Sub J23_MergesClassesListsAndDeletesTheMerge()
+    Public Sub MergesClassesListsAndDeletesTheMerge()
         Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(1, 0, 1, 30, 3, 1, 10), c As Integer = Plan(1, 1, 1, 30, 3, 1, 10)
         ' The first class's name holds the second's whole.
         DataAccess.ExecuteNonQuery("UPDATE svLop SET Ten_lop = @p0 WHERE ID_lop = @p1", "AL1" & Tag, lop(0))
@@ -274,7 +274,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J24_AddsGroupsAndStagesSplitsSessionsAndSetsTheShift()
+    Public Sub AddsGroupsAndStagesSplitsSessionsAndSetsTheShift()
         Dim a As Integer = Plan(0, 0, 2, 30, 8, 1, 10), b As Integer = Plan(1, 1, 1, 45, 7, 1, 15)
         Using main As New frmMain
             Dim f As frmKeHoachMonChiTietList = Open(main)
@@ -305,7 +305,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J25_AssignsLecturersAndRoomsAutomatically()
+    Public Sub AssignsLecturersAndRoomsAutomatically()
         Dim k() As Integer = {Plan(0, 0, 1, 30, 3, 1, 10), Plan(1, 0, 1, 30, 3, 1, 10), Plan(2, 0, 1, 30, 3, 1, 10), Plan(2, 1, 2, 30, 3, 1, 10)}
         Using main As New frmMain
             Dim f As frmKeHoachMonChiTietList = Open(main)
@@ -328,7 +328,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J26_CopiesAClassPlanToAnotherClass()
+    Public Sub CopiesAClassPlanToAnotherClass()
         Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(0, 1, 2, 15, 2, 1, 8)
         Plan(1, 0, 1, 30, 3, 1, 10)
         Using main As New frmMain
@@ -357,7 +357,7 @@ Public Class KeHoachMonTests
     End Function
 
     <Fact>
-    Public Sub J28_J29_ShowTheWorkloadAndTheOverallPlanByClassLecturerAndRoom()
+    Public Sub ShowTheWorkloadAndTheOverallPlanByClassLecturerAndRoom()
         Plan(0, 0, 1, 30, 3, 1, 10, gv(0), phong(0))
         Plan(1, 1, 1, 30, 2, 4, 8, gv(0), phong(0))
         Using main As New frmMain
@@ -414,7 +414,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J31_PrintsTheTermPlanFourWays()
+    Public Sub PrintsTheTermPlanFourWays()
         Curriculum(0, 0, 3, 30, 15, 1)
         Plan(0, 0, 1, 30, 3, 1, 10)
         Plan(1, 0, 1, 30, 3, 1, 10)
@@ -440,7 +440,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J32_ExportsThePlanToExcelAndImportsItBack()
+    Public Sub ExportsThePlanToExcelAndImportsItBack()
         Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10, gv(1), phong(1)), b As Integer = Plan(1, 1, 2, 15, 2, 2, 9)
         Dim xlsx As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".xlsx")
         Using main As New frmMain
@@ -460,7 +460,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J27_SavesTopicSessionsAndExamRoomsOfThePlanRow()
+    Public Sub SavesTopicSessionsAndExamRoomsOfThePlanRow()
         Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10), b As Integer = Plan(1, 0, 1, 30, 3, 1, 10)
         Using main As New frmMain
             Dim f As frmKeHoachMonChiTietList = Open(main)
@@ -505,7 +505,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J30_ShowsTheTermPlanPerRoom()
+    Public Sub ShowsTheTermPlanPerRoom()
         Plan(0, 0, 1, 30, 3, 1, 10, gv(0), phong(1))
         Plan(1, 1, 1, 30, 3, 2, 8, 0, phong(0))
         Plan(2, 2, 1, 30, 3, 1, 10)
@@ -526,7 +526,7 @@ Public Class KeHoachMonTests
     End Sub
 
     <Fact>
-    Public Sub J33_GarlariaWorksOutTheEndDateAndWeeksFromTheStartDate()
+    Public Sub GarlariaWorksOutTheEndDateAndWeeksFromTheStartDate()
         Dim a As Integer = Plan(0, 0, 1, 30, 3, 0, 0)
         Param("Don_vi_su_dung", "GARLARIA")
         Param("Tu_ngay_khong_sinh_tu_dong_theo_tuan", "1")

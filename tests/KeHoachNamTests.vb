@@ -1,6 +1,6 @@
 Imports GarviLin.DAL
 
-''' <summary>J14: the year plan and its weeks, created and re-created through frmLapKeHoachNamCreate
+''' <summary>The year plan and its weeks, created and re-created through frmLapKeHoachNamCreate
 ''' from the main menu.</summary>
 <Collection("db")>
 Public Class KeHoachNamTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports GarviLin.DAL
 Imports NPOI.SS.UserModel
 
-''' <summary>J17: the term's lecturer assignment plan from the main menu: generated from the
+''' <summary>The term's lecturer assignment plan from the main menu: generated from the
 ''' curricula, a subject added through frmKeHoachMonChiTietChonMon, filtered, hours and lecturer
 ''' saved, a row deleted, exported.</summary>
 <Collection("db")>

@@ -1,6 +1,6 @@
 Imports GarviLin.DAL
 
-''' <summary>J18: a lecturer's extra-curricular calendar from the main menu: shown by week, an event
+''' <summary>A lecturer's extra-curricular calendar from the main menu: shown by week, an event
 ''' added over selected cells with a note (frmNote), one deleted.</summary>
 <Collection("db")>
 Public Class LichNgoaiKhoaTests

@@ -3,7 +3,7 @@ Imports System.Drawing
 Imports C1.Win.C1FlexGrid
 Imports GarviLin.DAL
 
-''' <summary>J12: frmPhanGiaoVien from the main menu assigns lecturers to a term's plan rows by drag
+''' <summary>frmPhanGiaoVien from the main menu assigns lecturers to a term's plan rows by drag
 ''' and drop, clears them with Delete and saves.</summary>
 <Collection("db")>
 Public Class PhanGiaoVienTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports GarviLin.DAL
 Imports NPOI.SS.UserModel
 
-''' <summary>J19: teaching hours per lecturer from the main menu, over the timetable of a term and
+''' <summary>Teaching hours per lecturer from the main menu, over the timetable of a term and
 ''' dates, and over the term plan; exported.</summary>
 <Collection("db")>
 Public Class ThongKeGioGiangTests

@@ -2,7 +2,7 @@ Imports System.IO
 Imports GarviLin.DAL
 Imports NPOI.SS.UserModel
 
-''' <summary>J42, J43: the search of free and busy classes, lecturers and rooms (frmTimKiem from the
+''' <summary>The search of free and busy classes, lecturers and rooms (frmTimKiem from the
 ''' main menu) on a scheduled week, and moving an event from it (FENDATEC).</summary>
 <Collection("db")>
 Public Class TimKiemTests

@@ -2,7 +2,7 @@ Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 Imports GarviLin.DAL
 
-''' <summary>J34–J36: the weekly timetable frmThoiKhoaBieuMain from the main menu, on a year plan
+''' <summary>The weekly timetable frmThoiKhoaBieuMain from the main menu, on a year plan
 ''' with three weeks and a term plan of six classes, ten subjects, five lecturers and four rooms.</summary>
 <Collection("db")>
 Public Class TimetableTests
