@@ -301,16 +301,13 @@ Public Class frmKeHoachPhanGiaoVien
         End With
     End Sub
 
+    ''' <summary>An error of the save goes to cmdSave_Click, which shows it instead of the success message.</summary>
     Private Sub LuuKeHoachPhanGiaoVien()
-        Try
-            Dim clsKeHoachMon As New BLL.Business.KeHoachPhanGiaoVien_BLL()
-            ' This is the grid's view, carrying whatever row filter is currently applied.
-            Dim dv As DataView = grdViewKHGiaoVien.DataSource
-            ' Lưu kế hoạch giảng viên đối với từng lớp
-            clsKeHoachMon.LuuKeHoachPhanGiangVien(dv, mID_kh, cmbHoc_ky.Text)
-        Catch ex As Exception
-            Throw
-        End Try
+        Dim clsKeHoachMon As New BLL.Business.KeHoachPhanGiaoVien_BLL()
+        ' This is the grid's view, carrying whatever row filter is currently applied.
+        Dim dv As DataView = grdViewKHGiaoVien.DataSource
+        ' Lưu kế hoạch giảng viên đối với từng lớp
+        clsKeHoachMon.LuuKeHoachPhanGiangVien(dv, mID_kh, cmbHoc_ky.Text)
     End Sub
     Private Sub ThemKeHoachPhanGiaoVien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal dsID_lop As String, ByVal dtKHMon As DataTable)
         Try

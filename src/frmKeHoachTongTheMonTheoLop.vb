@@ -71,11 +71,8 @@ Public Class frmKeHoachTongTheMonTheoLop
     Private Sub frmLapKeHoachNam_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim blueBrush As System.Drawing.Brush
         blueBrush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
-        Try
-            e.Graphics.FillRectangle(blueBrush, 0, 0, Me.Width, Me.Height)
-        Finally
-            blueBrush.Dispose()
-        End Try
+        e.Graphics.FillRectangle(blueBrush, 0, 0, Me.Width, Me.Height)
+        blueBrush.Dispose()
     End Sub
     ''' <summary>
     ''' Runs for both the class selector event and the shift combo, so changing either refreshes the
