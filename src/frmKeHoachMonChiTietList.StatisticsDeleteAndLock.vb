@@ -20,8 +20,10 @@ Partial Public Class frmKeHoachMonChiTietList
                     txtPhong_hoc.Focus()
                     Exit Sub
                 End If
-                ' This loads the whole-school plan for the term rather than the grid rows.
+                ' This loads the whole-school plan for the term rather than the grid rows, and keeps
+                ' the rows of the entered room, matched as the room filter matches it.
                 Dim dtReport As DataView = LoadKeHoachMonToanTruong_TKB(mHoc_ky, mNam_hoc)
+                dtReport.RowFilter = "Ten_phong Like '%" & txtPhong_hoc.Text.Trim.Replace("'", "''") & "%'"
                 dtReport.Sort = "Ten_lop,Tu_tuan, Den_tuan, Ten_mon, giai_doan, Thu, Tu_tiet"
                 Dim tieu_de_bao_cao As String = "KẾ HOẠCH CHI TIẾT PHÒNG "
                 Dim thoi_gian As String = "HỌC KỲ " & mHoc_ky & " - NĂM HỌC " & mNam_hoc
@@ -103,10 +105,8 @@ Partial Public Class frmKeHoachMonChiTietList
                     If ID_cb > 0 Then
                         Dim filter As String = ""
                         ' A clash needs the same Ca_hoc and teacher, a different ID_kh_mon, and a
-                        ' week range that contains this row's Tu_tuan or Den_tuan. A range lying
-                        ' wholly inside this row's range, such as 3-5 against 1-10, matches
-                        ' neither test.
-                        filter = "Ca_hoc = '" & Ca_hoc.ToString & "' And ID_cb = '" & ID_cb.ToString & "' And ((Tu_tuan <='" & Tu_tuan.ToString & "' And Den_tuan >='" & Tu_tuan.ToString & "') OR (Tu_tuan <='" & Den_tuan.ToString & "' And Den_tuan >='" & Den_tuan.ToString & "')) And ID_kh_mon <>'" & ID_kh_mon.ToString & "'"
+                        ' week range that overlaps this row's Tu_tuan to Den_tuan.
+                        filter = "Ca_hoc = '" & Ca_hoc.ToString & "' And ID_cb = '" & ID_cb.ToString & "' And Tu_tuan <='" & Den_tuan.ToString & "' And Den_tuan >='" & Tu_tuan.ToString & "' And ID_kh_mon <>'" & ID_kh_mon.ToString & "'"
 
                         dtKiemTraTrung.RowFilter = filter
                         If dtKiemTraTrung.Count > 0 Then
@@ -120,7 +120,7 @@ Partial Public Class frmKeHoachMonChiTietList
                 If grdViewKHMon.CurrentCell.ColumnIndex = 25 Or grdViewKHMon.CurrentCell.ColumnIndex = 19 Or grdViewKHMon.CurrentCell.ColumnIndex = 20 Then
                     If ID_phong > 0 Then
                         Dim filter As String = ""
-                        filter = "Ca_hoc = '" & Ca_hoc.ToString & "' And ID_phong = '" & ID_phong.ToString & "' And ((Tu_tuan <='" & Tu_tuan.ToString & "' And Den_tuan >='" & Tu_tuan.ToString & "') OR (Tu_tuan <='" & Den_tuan.ToString & "' And Den_tuan >='" & Den_tuan.ToString & "')) And ID_kh_mon <>'" & ID_kh_mon.ToString & "'"
+                        filter = "Ca_hoc = '" & Ca_hoc.ToString & "' And ID_phong = '" & ID_phong.ToString & "' And Tu_tuan <='" & Den_tuan.ToString & "' And Den_tuan >='" & Tu_tuan.ToString & "' And ID_kh_mon <>'" & ID_kh_mon.ToString & "'"
 
                         dtKiemTraTrung.RowFilter = filter
                         If dtKiemTraTrung.Count > 0 Then
@@ -409,9 +409,10 @@ Partial Public Class frmKeHoachMonChiTietList
                             If tong_so_tiet_can_xep > so_tiet_so_sanh_trong_1_tuan Then
                                 ' With the settings above and 30 periods from a Monday: the first
                                 ' week holds 20, so_tuan_thu is 5, so_tuan_2 is Fix(10 / 20) = 0,
-                                ' the remaining 10 give so_tuan_con_lai 3, and so_tuan = 5 + 0 + 0
-                                ' + 3 - 1 = 7 days added to the start.
-                                so_tuan = (so_tuan_thu + (6 - Thu_ket_thuc) + so_tuan_2 * 7 + so_tuan_con_lai - 1)
+                                ' the remaining 10 give so_tuan_con_lai 3, and so_tuan = 5 + 2 + 0
+                                ' + 3 - 1 = 9 days added to the start: the 2 are the days from the
+                                ' last teaching day to the next week's first, Saturday and Sunday.
+                                so_tuan = (so_tuan_thu + (6 - Thu_ket_thuc + Thu_bat_dau) + so_tuan_2 * 7 + so_tuan_con_lai - 1)
                             Else
                                 so_tuan = so_tuan_thu + so_tuan_2 * 7 + so_tuan_con_lai - 1
                             End If
@@ -436,10 +437,11 @@ Partial Public Class frmKeHoachMonChiTietList
                                 End If
                             Next
 
-                            ' An end date on Saturday or Sunday moves forward by 6 - Thu_ket_thuc
-                            ' days, which is zero when Thu_ket_thuc is 6.
-                            If Den_ngay.DayOfWeek = DayOfWeek.Saturday Or Den_ngay.DayOfWeek = DayOfWeek.Sunday Then
-                                Den_ngay = Den_ngay.AddDays(6 - Thu_ket_thuc)
+                            ' An end date after the week's last teaching day (Saturday or Sunday when
+                            ' Thu_ket_thuc is 6, Sunday only when it is 7) moves forward by the days
+                            ' from that day to the next week's first, 2 for Monday to Friday.
+                            If Weekday(Den_ngay, FirstDayOfWeek.Monday) - 1 + Thu_bat_dau > Thu_ket_thuc Then
+                                Den_ngay = Den_ngay.AddDays(6 - Thu_ket_thuc + Thu_bat_dau)
                             End If
                             grdViewKHMon.Rows(grdViewKHMon.CurrentRow.Index).Cells(21).Value = Tu_ngay
                             grdViewKHMon.Rows(grdViewKHMon.CurrentRow.Index).Cells(22).Value = Den_ngay

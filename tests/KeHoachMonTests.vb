@@ -148,7 +148,7 @@ Public Class KeHoachMonTests
 
     <Fact>
     Public Sub SavesEditsWarnsOfClashesDeletesAndLocks()
-        Dim a As Integer = Plan(0, 0, 1, 30, 3, 1, 10, gv(0)), b As Integer = Plan(1, 1, 1, 45, 3, 5, 12, gv(0)), c As Integer = Plan(2, 2, 1, 30, 3, 1, 10)
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 2, 9, gv(0), phong(0)), b As Integer = Plan(1, 1, 1, 45, 3, 5, 12, gv(0)), c As Integer = Plan(2, 2, 1, 30, 3, 1, 10)
         Dim Get_ As Func(Of String, Integer, Object) = Function(col, k) DataAccess.ExecuteScalar("SELECT " & col & " FROM tkbKeHoachMon WHERE ID_kh_mon = @p0", k)
         Using main As New frmMain
             Dim f As frmKeHoachMonChiTietList = Open(main)
@@ -173,10 +173,14 @@ Public Class KeHoachMonTests
             Assert.Equal({2, gv(1), phong(1)}, {CInt(Get_("Ca_hoc", b)), CInt(Get_("ID_cb", b)), CInt(Get_("ID_phong", b))})
             Assert.Equal({"Lý thuyết", "Tối", "Giáo viên 1" & Tag, "P1" & Tag}, shown(b))
 
-            ' Editing a lecturer warns when the lecturer has the same shift in those weeks.
+            ' Editing a lecturer or room warns when it has the same shift in weeks that overlap
+            ' these (a's 2-9 lie inside c's 1-10).
             Dim cell As DataGridViewCell = f.grdViewKHMon.Rows(View(f).Cast(Of DataRowView).ToList.IndexOf(row(c))).Cells("ID_cb")
             f.grdViewKHMon.CurrentCell = cell
             Assert.Equal({"Giáo viện đã có được xếp kế hoạch ở lớp: L0" & Tag & "- Tên môn: Môn 0" & Tag}, Messages(Sub() cell.Value = gv(0)).Take(1))
+            cell = f.grdViewKHMon.Rows(cell.RowIndex).Cells("ID_phong")
+            f.grdViewKHMon.CurrentCell = cell
+            Assert.Equal({"Phòng học đã có được xếp kế hoạch ở lớp: L0" & Tag & "- Tên môn: Môn 0" & Tag}, Messages(Sub() cell.Value = phong(0)).Take(1))
 
             ' Delete: a row in the timetable stays, also when it is current below the deleted one;
             ' its events are deleted on their own.
@@ -527,35 +531,49 @@ Public Class KeHoachMonTests
 
     <Fact>
     Public Sub GarlariaWorksOutTheEndDateAndWeeksFromTheStartDate()
-        Dim a As Integer = Plan(0, 0, 1, 30, 3, 0, 0)
+        Dim a As Integer = Plan(0, 0, 1, 30, 3, 0, 0), b As Integer = Plan(1, 1, 1, 20, 3, 0, 0)
         Param("Don_vi_su_dung", "GARLARIA")
         Param("Tu_ngay_khong_sinh_tu_dong_theo_tuan", "1")
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         ApplyShortDate()
-        Try
-            Using main As New frmMain
-                Dim f As frmKeHoachMonChiTietList = Open(main)
-                Dim r As DataRowView = Row(f, a)
+        ' A start date entered in a ticked row's Tu_ngay works out its end date and weeks.
+        Dim Den As Func(Of frmKeHoachMonChiTietList, Integer, String()) =
+            Function(f, k)
+                Dim r As DataRowView = Row(f, k)
                 r("Chon") = True
                 r("Tu_ngay") = New Date(2024, 9, 2)
                 Dim i As Integer = View(f).Cast(Of DataRowView).ToList.IndexOf(r)
                 Assert.Equal("Tu_ngay", f.grdViewKHMon.Columns(21).Name)
-                ' A start date entered in a ticked row's Tu_ngay works out its end date and weeks.
                 f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(21)
                 f.grdViewKHMon.BeginEdit(True)
                 Assert.Empty(Messages(Sub() f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(2)))
-                ' 30 periods from Monday 2/9 at 5 a day: six days, the Saturday end moved back to
-                ' the week's last teaching day; both in week 1.
-                Dim cells As DataGridViewCellCollection = f.grdViewKHMon.Rows(i).Cells
-                Assert.Equal({"06/09/2024", "1", "1"}, {CDate(cells(22).Value).ToString("dd/MM/yyyy"), cells(19).Value.ToString, cells(20).Value.ToString})
                 f.grdViewKHMon.EndEdit()
-                Assert.Equal({"06/09/2024", "1", "1"}, {CDate(r("Den_ngay")).ToString("dd/MM/yyyy"), r("Tu_tuan").ToString, r("Den_tuan").ToString})
+                Return {CDate(r("Den_ngay")).ToString("dd/MM/yyyy"), r("Tu_tuan").ToString, r("Den_tuan").ToString}
+            End Function
+        Try
+            Using main As New frmMain
+                ' 30 periods from Monday 2/9 at 5 a day, Monday to Saturday: six days, in week 1.
+                Assert.Equal({"07/09/2024", "1", "1"}, Den(Open(main), a))
+            End Using
+            ' Monday to Friday at 4 a day with Wednesday 4/9 off: 30 periods run over the weekend
+            ' to Thursday 12/9; 20 end on Saturday 7/9, which moves to Monday 9/9.
+            Param("Thu_ket_thuc", "6")
+            Param("So_tiet_xep_tkb_mot_ngay", "4")
+            Param("So_tiet_tuan_mac_dinh", "20")
+            DataAccess.ExecuteNonQuery("INSERT INTO tkbSkKhacTruong (ID_kh, Ngay_nghi) VALUES (@p0, @p1)", ID_kh, New Date(2024, 9, 4))
+            Using main As New frmMain
+                Dim f As frmKeHoachMonChiTietList = Open(main)
+                Assert.Equal({"12/09/2024", "1", "2"}, Den(f, a))
+                Assert.Equal({"09/09/2024", "1", "2"}, Den(f, b))
             End Using
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
             Globalization.CultureInfo.DefaultThreadCurrentCulture = Nothing
             Param("Don_vi_su_dung", "")
             Param("Tu_ngay_khong_sinh_tu_dong_theo_tuan", "0")
+            Param("Thu_ket_thuc", "7")
+            Param("So_tiet_xep_tkb_mot_ngay", "5")
+            Param("So_tiet_tuan_mac_dinh", "5")
         End Try
     End Sub
 End Class
