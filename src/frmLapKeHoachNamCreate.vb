@@ -81,10 +81,11 @@ Public Class frmLapKeHoachNamCreate
         Try
             ID_kh = mkhLop.CheckExist_tkbKeHoachNam(cmbNam_hoc.Text)
             If ID_kh > 0 Then
-                ' Answering No skips only the year update; the week records below are still
-                ' inserted or updated for the existing plan.
+                ' Answering No leaves the existing plan and its weeks as they are.
                 If Thongbao("Kế hoạch này đã được tạo, bạn có tạo lại không?", MsgBoxStyle.YesNo + MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
                     mkhLop.Update_KeHoachNam(ID_kh, Nam_hoc, Tu_ngay, Den_ngay)
+                Else
+                    Exit Sub
                 End If
             Else
                 ID_kh = mkhLop.Insert_KeHoachNam(Nam_hoc, Tu_ngay, Den_ngay)

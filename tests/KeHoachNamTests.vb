@@ -59,6 +59,14 @@ Public Class KeHoachNamTests
             Assert.Equal(1L, DataAccess.ExecuteScalar("SELECT count(*) FROM tkbKeHoachNam WHERE Nam_hoc = @p0", Nam_hoc))
             Assert.Equal(monday.AddDays(364), CDate(DataAccess.ExecuteScalar("SELECT Den_ngay FROM tkbKeHoachNam WHERE ID_kh = @p0", ID_kh)))
             Assert.Equal(ids.Take(52), CheckWeeks(ID_kh, monday, monday.AddDays(364), 52))
+
+            ' Answering No leaves the plan and its weeks as they are.
+            WithDialog(Of frmLapKeHoachNamCreate)(Sub(f)
+                                                      f.cmbNam_hoc.SelectedItem = Nam_hoc
+                                                      f.dtmFromDate.Value = monday.AddDays(7)
+                                                      Assert.Equal({"Kế hoạch này đã được tạo, bạn có tạo lại không?"}, Messages(Sub() f.cmdCreate.PerformClick(), DialogResult.No))
+                                                  End Sub, Sub() main.mnuLapKeHoachNam.PerformClick())
+            Assert.Equal(ids.Take(52), CheckWeeks(ID_kh, monday, monday.AddDays(364), 52))
         End Using
     End Sub
 End Class
