@@ -47,11 +47,13 @@ Public Class frmPhanBoCaHoc
                 clsLop = New GarviLin.BLL.Business.Lop_BLL()
 
                 ' The combo index is the shift code: 0, 1 and 2 follow the order of the items.
-                ' Changing the shift reloads from the database, so any moves not yet saved are
-                ' dropped.
+                ' Changing the shift reloads both grids from the database, so any moves not yet
+                ' saved are dropped, and the filters are applied again.
                 Dim dtb As DataTable = clsLop.DanhSachLopCaHoc(cmbCa_hoc.SelectedIndex)
                 grdViewLopCaHoc.DataSource = dtb.DefaultView
                 lblSo_lop.Text = dtb.Rows.Count
+                grdViewLop.DataSource = clsLop.DanhSachLopCaHoc(-1).DefaultView
+                cmbID_he_SelectedIndexChanged(Nothing, Nothing)
             Else
                 grdViewLopCaHoc.DataSource = Nothing
             End If

@@ -229,6 +229,13 @@ Public Class CatalogueTests
                 f.cmbKhoa_hoc.SelectedValue = 2023
                 CType(f.grdViewLop.DataSource, DataView)(0)("Chon") = True
                 f.btnAdd.PerformClick()
+                ' Another shift before saving drops the move from both grids; move L0 again.
+                f.cmbCa_hoc.SelectedIndex = 0
+                f.cmbCa_hoc.SelectedIndex = 1
+                Assert.Equal({"L0" & Tag, "L1" & Tag}, Names(f.grdViewLop))
+                Assert.Equal({"L2" & Tag}, Names(f.grdViewLopCaHoc))
+                CType(f.grdViewLop.DataSource, DataView)(0)("Chon") = True
+                f.btnAdd.PerformClick()
                 Assert.Equal({"L1" & Tag}, Names(f.grdViewLop))
                 Assert.Equal("2", f.lblSo_lop.Text)
                 Assert.Equal({"Đã cập nhật ca học thành công !"}, Messages(Sub() f.cmdSave.PerformClick()))
