@@ -300,9 +300,9 @@ Public Class frmQuanLyDoiBuGio
     ''' <summary>
     ''' One handler serves every filter control. Text boxes and date pickers reload on Leave instead
     ''' of on each keystroke. Each reload binds a new view, so ticks not yet approved or withdrawn
-    ''' are replaced by what the query returns. That includes leaving the reason box.
+    ''' are replaced by what the query returns. The reason box is no filter, so leaving it keeps them.
     ''' </summary>
-    Private Sub cmbNam_hoc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbNam_hoc.SelectedIndexChanged, cmbHoc_ky.SelectedIndexChanged, txtHoc_phan.Leave, cmbID_cb.SelectedIndexChanged, cmbID_trang_thai.SelectedIndexChanged, cmbID_trang_thai_duyet.SelectedIndexChanged, txtLy_do_duyet.Leave, dtpTu_ngay.Leave, dtpDen_ngay.Leave
+    Private Sub cmbNam_hoc_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbNam_hoc.SelectedIndexChanged, cmbHoc_ky.SelectedIndexChanged, txtHoc_phan.Leave, cmbID_cb.SelectedIndexChanged, cmbID_trang_thai.SelectedIndexChanged, cmbID_trang_thai_duyet.SelectedIndexChanged, dtpTu_ngay.Leave, dtpDen_ngay.Leave
         Try
             If loader Then
                 Call Load_DangKyDoiBuGio()

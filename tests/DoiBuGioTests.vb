@@ -62,7 +62,10 @@ Public Class DoiBuGioTests
             f.cmbID_trang_thai_duyet.SelectedIndex = 1
             Assert.Equal({"B " & Tag & "|Văn" & Tag & "|Đăng ký đổi, bù giờ|Đã duyệt"}, Shown())
             CType(f.grdViewDoiBuGio.DataSource, DataView)(0)("Chon") = True
+            ' Typing the reason and leaving its box keeps the tick.
+            f.ActiveControl = f.txtLy_do_duyet
             f.txtLy_do_duyet.Text = "Trùng lịch thi"
+            f.ActiveControl = f.grdViewDoiBuGio
             Assert.Equal({"Hủy duyệt thành công!"}, Messages(Sub() f.cmdHuyDuyet.PerformClick()))
             Assert.Equal("2|Trùng lịch thi|admin", String.Join("|", DataAccess.GetDataTable("SELECT Duyet, Ly_do_huy_duyet, Nguoi_duyet FROM tkbDoiBuGio WHERE ID_doi_gio = @p0", r(2)).Rows(0).ItemArray))
             Assert.Equal(0, Id("SELECT Duyet FROM tkbDoiBuGio WHERE ID_doi_gio = @p0", r(1)))
