@@ -547,8 +547,12 @@ Public Class KeHoachMonTests
                 f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(21)
                 f.grdViewKHMon.BeginEdit(True)
                 Assert.Empty(Messages(Sub() f.grdViewKHMon.CurrentCell = f.grdViewKHMon.Rows(i).Cells(2)))
+                ' The grid's cells show the same end date and weeks before the edit is ended.
+                Dim cells As DataGridViewCellCollection = f.grdViewKHMon.Rows(i).Cells
+                Dim shown() As String = {CDate(cells(22).Value).ToString("dd/MM/yyyy"), cells(19).Value.ToString, cells(20).Value.ToString}
                 f.grdViewKHMon.EndEdit()
-                Return {CDate(r("Den_ngay")).ToString("dd/MM/yyyy"), r("Tu_tuan").ToString, r("Den_tuan").ToString}
+                Assert.Equal(shown, {CDate(r("Den_ngay")).ToString("dd/MM/yyyy"), r("Tu_tuan").ToString, r("Den_tuan").ToString})
+                Return shown
             End Function
         Try
             Using main As New frmMain
